@@ -1,0 +1,125 @@
+Namespace Quatevik.DTB
+''' <summary>
+''' Uses the same type codes and key rules as the MySQL generator, but writes no COMMENT clause.
+''' Column comments appear only as "--" lines above each column.
+''' </summary>
+Public Class Quatevik_DTB_CODE_MAKER_SQL_SqlServer
+    Inherits Quatevik_DTB_CODE_MAKER_SQL
+
+    Public Overrides Function getDescription() As String
+        Return "Class to generate the SQL code of our schema, for sqlServer Only, Version " & QUATEVIK_VERSION()
+    End Function
+
+    Public Overrides Function GenerateRow(ByRef oRow As Quatevik_DTB_Row, ByRef oStream As IO.StreamWriter, Optional ByVal bNext As Boolean = True) As Boolean
+
+        Dim sTypeValue As String = ""
+        Dim sValueType As String = ""
+        Dim sNullable As String = ""
+        Dim sKey As String = ""
+        Dim sKeyProperty As String = ""
+        Dim sDefaultValue As String = ""
+        Dim sComment As String = ""
+        Dim iLength As Integer = 0
+
+        Dim bIsNumeric As Boolean = False
+        Dim bIsPrimaryKey As Boolean = False
+        Dim bIsAutoIncrement As Boolean = False
+
+
+        If IsNothing(oRow) Then Return False
+        If IsNothing(oStream) Then Return False
+
+        sTypeValue = NoSpace(oRow.getValueType())
+
+        If sTypeValue = "" Then Return False
+
+        If sTypeValue.Equals("b") Then
+            sValueType = "BIT"
+        End If
+
+
+        If sTypeValue.Equals("dt") Then
+            sValueType = "DATETIME"
+        End If
+
+        If sTypeValue.Equals("n") Then
+            sValueType = "INTEGER"
+            bIsNumeric = True
+        End If
+
+        If sTypeValue.Equals("l") Then
+            sValueType = "BIGINT"
+            bIsNumeric = True
+        End If
+
+        If sTypeValue.Equals("x") Then
+            sValueType = "DOUBLE PRECISION"
+        End If
+
+
+        If sTypeValue.StartsWith("s") Then
+            If NoSpace(sTypeValue.Substring(1)) = "X" Then
+                sValueType = "VARCHAR "
+            ElseIf NoSpace(sTypeValue.Substring(1)) <> "" Then
+                If Integer.TryParse(NoSpace(sTypeValue.Substring(1)), iLength) Then
+                    sValueType = "VARCHAR(" & iLength.ToString() & ")"
+                End If
+            End If
+        End If
+
+        If sValueType = "" Then Return False
+
+
+        sKeyProperty = oRow.getKeyProperty()
+        If sKeyProperty = "primary" Then
+            sKey = "PRIMARY KEY"
+            bIsPrimaryKey = True
+        ElseIf sKeyProperty = "unique" Then
+            sKey = "UNIQUE"
+        ElseIf sKeyProperty = "other" Then
+            sKey = ""
+        ElseIf sKeyProperty = "" Then
+            sKey = ""
+        End If
+
+        ' Integer and bigint primary keys become IDENTITY(1,1), which starts at 1 and steps by 1.
+        If bIsNumeric And bIsPrimaryKey Then bIsAutoIncrement = True
+
+        If oRow.isNullable Then
+            sNullable = "NULL"
+        Else
+            sNullable = "NOT NULL"
+        End If
+
+        If NoSpace(oRow.getDefaultValue()) <> "" Then
+            sDefaultValue = NoSpace(oRow.getDefaultValue())
+        End If
+
+        ' Each carriage return in the comment starts a new "-- " line, and the final vbCr keeps
+        ' the definition on its own line.
+        If oRow.getComment() <> "" Then sComment = vbTab & "-- " & Replace(oRow.getComment(), vbCr, vbCr & "-- ") & vbCr
+
+        If bIsAutoIncrement Then
+            ' PRIMARY KEY is written directly here. The row's nullability and default are not
+            ' emitted for an identity column.
+            sComment = sComment & vbTab & oRow.getName() & " " & sValueType & " PRIMARY KEY IDENTITY(1,1) "
+        ElseIf sDefaultValue <> "" Then
+            sComment = sComment & vbTab & oRow.getName() & " " & sValueType & " " & sKey & " " & sNullable & " DEFAULT " & sDefaultValue
+        Else
+            sComment = sComment & vbTab & oRow.getName() & " " & sValueType & " " & sKey & " " & sNullable
+        End If
+
+        ' The comma is left off the last column so the closing parenthesis stays valid.
+        If bNext Then sComment = sComment & ","
+
+        oStream.WriteLine(sComment)
+        oStream.Flush()
+
+        Return True
+    End Function
+
+    Public Overrides Function ToString() As String
+        Return "SqlServer Code Maker"
+    End Function
+End Class
+End Namespace

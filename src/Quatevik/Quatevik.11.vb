@@ -1,0 +1,349 @@
+Imports System.Speech
+Namespace Quatevik
+Partial Public Class Quatevik
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' MouseDown for Green0. The Green1 to Green3 handlers repeat this body word for word, so a
+    ''' change here has to be made in each of them.
+    ''' </summary>
+    Private Sub Green0_MouseDown(sender As Object, e As MouseEventArgs) Handles Green0.MouseDown
+        Dim MyPawn As Integer
+        Dim PawnPositie As Integer
+        Dim Testboodschap As String
+        ' vbNewLine is a carriage return plus line feed, giving one report line per field.
+        Dim enter As String = vbNewLine
+        ' A right-click shows this report only in debug mode. Any other button, or a right-click
+        ' outside debug mode, falls to the left-click test below and is otherwise ignored.
+        If e.Button = MouseButtons.Right And DebugRun = True Then
+            ' CType throws if the sender is not a PictureBox. The Tag of this control is the key
+            ' PawnIndex resolves into Pawns.
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            MyPawn = PawnIndex(Kliek.Tag)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            Testboodschap = "Pawn:" & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
+            ' These three counts are totals for the pawn's colour, not for this single pawn.
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
+            ' Only pawns of the current player's colour get the "can move" line. Both branches end
+            ' with a blank line, so the field section always starts after one empty line.
+            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+                Else
+                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                End If
+            Else
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+            End If
+            ' A value of -1 means no board field matched the pawn's current location. The field,
+            ' type and in-use lines are then left out, and the report ends after the blank line of
+            ' the distance block.
+            If PawnPositie <> -1 Then
+                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
+                ' The type names are compared as exact strings. For entry and starting points, the
+                ' owner is found by the field's tag in the matching table. Any other type is shown
+                ' without an owner.
+                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                Else
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                End If
+
+                ' This is the last line of the report, so it gets no trailing newline.
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+
+            End If
+            ' The message box is modal, so this handler does not return until the box is closed.
+            MsgBox(Testboodschap, , "Pawn Information:")
+
+        ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            ' The index is stored before the flag is raised, so whatever reacts to PawnSelected
+            ' finds the pawn that was just clicked. The pawn is looked up by its Tag, not by the
+            ' control name.
+            PawnInxClicked = PawnIndex(Kliek.Tag)
+            PawnSelected = True
+        End If
+    End Sub
+
+    Private Sub Green0_MouseHover(sender As Object, e As System.EventArgs) Handles Green0.MouseHover
+        ' This check runs only while the shared focus frame is hidden, so a frame already shown is
+        ' left as it is. Windows Forms raises MouseHover once per entry into the control, not
+        ' repeatedly while the pointer rests.
+        If focuskader.Visible = False Then
+            Dim kliek As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(kliek)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' On entry the selectability check always runs, whatever the state of the focus frame, unlike
+    ''' the hover handler.
+    ''' </summary>
+    Private Sub Green1_MouseEnter(sender As Object, e As System.EventArgs) Handles Green1.MouseEnter
+        Dim kliek As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(kliek)
+    End Sub
+
+    ''' <summary>
+    ''' Leaving always hides the shared frame, even if another check had shown it. The next entry or
+    ''' hover then starts from a hidden frame.
+    ''' </summary>
+    Private Sub Green1_MouseLeave(sender As Object, e As System.EventArgs) Handles Green1.MouseLeave
+        focuskader.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green0_MouseDown.
+    ''' </summary>
+    Private Sub Green1_MouseDown(sender As Object, e As MouseEventArgs) Handles Green1.MouseDown
+        Dim MyPawn As Integer
+        Dim PawnPositie As Integer
+        Dim Testboodschap As String
+        Dim enter As String = vbNewLine
+        If e.Button = MouseButtons.Right And DebugRun = True Then
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            MyPawn = PawnIndex(Kliek.Tag)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            Testboodschap = "Pawn:" & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
+            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+                Else
+                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                End If
+            Else
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+            End If
+            If PawnPositie <> -1 Then
+                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
+                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                Else
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                End If
+
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+
+            End If
+            MsgBox(Testboodschap, , "Pawn Information:")
+
+        ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(Kliek.Tag)
+            PawnSelected = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green0_MouseHover: it checks only while the frame is hidden.
+    ''' </summary>
+    Private Sub Green1_MouseHover(sender As Object, e As System.EventArgs) Handles Green1.MouseHover
+        If focuskader.Visible = False Then
+            Dim kliek As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(kliek)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green1_MouseEnter.
+    ''' </summary>
+    Private Sub Green2_MouseEnter(sender As Object, e As System.EventArgs) Handles Green2.MouseEnter
+        Dim kliek As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(kliek)
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green1_MouseLeave.
+    ''' </summary>
+    Private Sub Green2_MouseLeave(sender As Object, e As System.EventArgs) Handles Green2.MouseLeave
+        focuskader.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green0_MouseDown.
+    ''' </summary>
+    Private Sub Green2_MouseDown(sender As Object, e As MouseEventArgs) Handles Green2.MouseDown
+        Dim MyPawn As Integer
+        Dim PawnPositie As Integer
+        Dim Testboodschap As String
+        Dim enter As String = vbNewLine
+        If e.Button = MouseButtons.Right And DebugRun = True Then
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            MyPawn = PawnIndex(Kliek.Tag)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            Testboodschap = "Pawn:" & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
+            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+                Else
+                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                End If
+            Else
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+            End If
+            If PawnPositie <> -1 Then
+                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
+                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                Else
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                End If
+
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+
+            End If
+            MsgBox(Testboodschap, , "Pawn Information:")
+
+        ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(Kliek.Tag)
+            PawnSelected = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green0_MouseHover.
+    ''' </summary>
+    Private Sub Green2_MouseHover(sender As Object, e As System.EventArgs) Handles Green2.MouseHover
+        If focuskader.Visible = False Then
+            Dim kliek As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(kliek)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green1_MouseEnter.
+    ''' </summary>
+    Private Sub Green3_MouseEnter(sender As Object, e As System.EventArgs) Handles Green3.MouseEnter
+        Dim kliek As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(kliek)
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green1_MouseLeave.
+    ''' </summary>
+    Private Sub Green3_MouseLeave(sender As Object, e As System.EventArgs) Handles Green3.MouseLeave
+        focuskader.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green0_MouseDown.
+    ''' </summary>
+    Private Sub Green3_MouseDown(sender As Object, e As MouseEventArgs) Handles Green3.MouseDown
+        Dim MyPawn As Integer
+        Dim PawnPositie As Integer
+        Dim Testboodschap As String
+        Dim enter As String = vbNewLine
+        If e.Button = MouseButtons.Right And DebugRun = True Then
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            MyPawn = PawnIndex(Kliek.Tag)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            Testboodschap = "Pawn:" & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
+            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+                Else
+                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                End If
+            Else
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+            End If
+            If PawnPositie <> -1 Then
+                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
+                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                Else
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                End If
+
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+
+            End If
+            MsgBox(Testboodschap, , "Pawn Information:")
+
+        ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(Kliek.Tag)
+            PawnSelected = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same as Green0_MouseHover.
+    ''' </summary>
+    Private Sub Green3_MouseHover(sender As Object, e As System.EventArgs) Handles Green3.MouseHover
+        If focuskader.Visible = False Then
+            Dim kliek As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(kliek)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This uses the same selectability check as the green pawns, with the sender as the pawn.
+    ''' </summary>
+    Private Sub Black0_MouseEnter(sender As Object, e As EventArgs) Handles Black0.MouseEnter
+        Dim kliek As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(kliek)
+    End Sub
+
+    ''' <summary>
+    ''' This hides the shared frame just as the green leave handlers do.
+    ''' </summary>
+    Private Sub Black0_MouseLeave(sender As Object, e As EventArgs) Handles Black0.MouseLeave
+        focuskader.Visible = False
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,395 @@
+Namespace Quatevik
+Partial Public Class Quatevik
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Red0_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red0.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
+        ' This handler is wired only to Red0, so sender is taken as its PictureBox without a
+        ' check.
+        Dim myPawn As PictureBox = sender
+
+        SetSelectPawnToegestaanJN(myPawn)
+    End Sub
+    Private Sub Red0_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red0.MouseLeave
+        ' Leaving the pawn always hides the frame, which lets a later hover know the check must be
+        ' run again.
+        focuskader.Visible = False
+    End Sub
+    ''' <summary>
+    ''' A right-click in debug mode shows the pawn's details. A left-click while mouse moves are
+    ''' allowed records this pawn as the chosen one.
+    ''' </summary>
+    Private Sub Red0_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red0.MouseDown
+        ' And does not short-circuit, so both flags are read on every press. A right-click outside
+        ' debug mode, and any other button, falls through both branches and does nothing.
+        If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
+
+            Dim HndlPawn As PictureBox
+            Dim HndPawnNaam As Integer
+            Dim Pawninx As Integer
+
+            Const newline = vbCrLf
+            Dim info As String
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            ' The pawn's Tag must hold a value PawnIndex maps to an index into Pawns. HndPawnNaam
+            ' below is the same index under a second name.
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            HndPawnNaam = Pawninx
+
+            info = "Pawn:" & newline
+            Dim Matrixpawnlocation As Integer
+
+            ' -1 means the current location has no matrix entry. In that case the field details at
+            ' the end of the message are left out.
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+
+            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
+            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Pawn Name: " & HndlPawn.Name & newline
+            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
+            ' These totals are looked up by this pawn's colour, not by the pawn itself.
+            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
+            ' Whether the pawn can move this turn is reported only for pawns of the player whose
+            ' turn it is. Other pawns show just their distance.
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
+                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+                    info = info & "Can move this turn = Yes" & newline & newline
+                Else
+                    info = info & "Can move this turn = No" & newline & newline
+                End If
+
+            Else
+                ' The double newline ends the pawn block in both branches, leaving a blank line
+                ' before the field details.
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+            End If
+            If Not Matrixpawnlocation = -1 Then
+                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
+                ' Only home entry and starting fields are looked up in their maps, keyed by the
+                ' field tag, so such a tag must be present as a key there.
+                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                Else
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                End If
+
+                ' This is the last line of the message, so no newline follows it.
+                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+            End If
+            ' MsgBox is modal, so nothing else on the form reacts until the box is closed.
+            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+
+        ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            'dan mag gespeeld worden zowel door gebruiker als PC
+
+            Dim HndlPawn As PictureBox
+            Dim Pawninx As Integer
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            ' The index is stored before PawnSelected is raised. Keep that order so the flag never
+            ' goes with the index of an earlier click.
+            PawnInxClicked = Pawninx
+            PawnSelected = True
+        End If
+    End Sub
+    Private Sub Red0_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red0.MouseHover
+        ' MouseHover is raised once the pointer rests on the pawn. The check is redone only while
+        ' the frame is hidden, so a pawn the cursor already sits over gets re-evaluated, and
+        ' nothing is repeated while the frame is up.
+        If focuskader.Visible = False Then
+            Dim myPawn As PictureBox = sender
+            SetSelectPawnToegestaanJN(myPawn)
+        End If
+    End Sub
+    Private Sub Red1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red1.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
+        Dim myPawn As PictureBox = sender
+
+        SetSelectPawnToegestaanJN(myPawn)
+
+    End Sub
+    Private Sub Red1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red1.MouseLeave
+        focuskader.Visible = False
+    End Sub
+    ''' <summary>
+    ''' Same body as Red0_MouseDown. A change there must be copied to every pawn's handler.
+    ''' </summary>
+    Private Sub Red1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red1.MouseDown
+        If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
+            Dim HndlPawn As PictureBox
+            Dim HndPawnNaam As Integer
+            Dim Pawninx As Integer
+
+            Const newline = vbCrLf
+            Dim info As String
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            ' The Tag of Red1 must map through PawnIndex to Red1's own entry in Pawns, or the
+            ' details shown belong to another pawn.
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            HndPawnNaam = Pawninx
+
+            info = "Pawn:" & newline
+            Dim Matrixpawnlocation As Integer
+
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+
+            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
+            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Pawn Name: " & HndlPawn.Name & newline
+            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
+            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
+                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+                    info = info & "Can move this turn = Yes" & newline & newline
+                Else
+                    info = info & "Can move this turn = No" & newline & newline
+                End If
+
+            Else
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+            End If
+            If Not Matrixpawnlocation = -1 Then
+                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
+                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                Else
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                End If
+
+                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+            End If
+            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+
+        ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            'dan mag gespeeld worden zowel door gebruiker als PC
+
+            Dim HndlPawn As PictureBox
+            Dim Pawninx As Integer
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            ' Index first, then the flag, as in Red0.
+            PawnInxClicked = Pawninx
+            PawnSelected = True
+        End If
+    End Sub
+    Private Sub Red1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red1.MouseHover
+        ' Re-check only while the frame is hidden, as for Red0.
+        If focuskader.Visible = False Then
+            Dim myPawn As PictureBox = sender
+            SetSelectPawnToegestaanJN(myPawn)
+        End If
+    End Sub
+
+    Private Sub Red2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red2.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
+        Dim myPawn As PictureBox = sender
+
+        SetSelectPawnToegestaanJN(myPawn)
+    End Sub
+    Private Sub Red2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red2.MouseLeave
+        focuskader.Visible = False
+    End Sub
+    ''' <summary>
+    ''' Same body as Red0_MouseDown. Keep the copies in step.
+    ''' </summary>
+    Private Sub Red2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red2.MouseDown
+        If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
+
+            Dim HndlPawn As PictureBox
+            Dim HndPawnNaam As Integer
+            Dim Pawninx As Integer
+
+            Const newline = vbCrLf
+            Dim info As String
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            ' The Tag of Red2 must map to Red2's own entry in Pawns.
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            HndPawnNaam = Pawninx
+
+            info = "Pawn:" & newline
+            Dim Matrixpawnlocation As Integer
+
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+
+            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
+            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Pawn Name: " & HndlPawn.Name & newline
+            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
+            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
+                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+                    info = info & "Can move this turn = Yes" & newline & newline
+                Else
+                    info = info & "Can move this turn = No" & newline & newline
+                End If
+
+            Else
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+            End If
+            If Not Matrixpawnlocation = -1 Then
+                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
+                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                Else
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                End If
+
+                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+            End If
+            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+
+        ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            'dan mag gespeeld worden zowel door gebruiker als PC
+
+            Dim HndlPawn As PictureBox
+            Dim Pawninx As Integer
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            ' Index first, then the flag, as in Red0.
+            PawnInxClicked = Pawninx
+            PawnSelected = True
+        End If
+    End Sub
+    Private Sub Red2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red2.MouseHover
+        If focuskader.Visible = False Then
+            Dim myPawn As PictureBox = sender
+            SetSelectPawnToegestaanJN(myPawn)
+        End If
+    End Sub
+    Private Sub Red3_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red3.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
+        Dim myPawn As PictureBox = sender
+
+        SetSelectPawnToegestaanJN(myPawn)
+    End Sub
+    Private Sub Red3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red3.MouseLeave
+        focuskader.Visible = False
+    End Sub
+    ''' <summary>
+    ''' Same body as Red0_MouseDown. Keep the copies in step.
+    ''' </summary>
+    Private Sub Red3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red3.MouseDown
+        If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
+
+            Dim HndlPawn As PictureBox
+            Dim HndPawnNaam As Integer
+            Dim Pawninx As Integer
+
+            Const newline = vbCrLf
+            Dim info As String
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            ' The Tag of Red3 must map to Red3's own entry in Pawns.
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            HndPawnNaam = Pawninx
+
+            info = "Pawn:" & newline
+            Dim Matrixpawnlocation As Integer
+
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+
+            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
+            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Pawn Name: " & HndlPawn.Name & newline
+            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
+            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
+                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+                    info = info & "Can move this turn = Yes" & newline & newline
+                Else
+                    info = info & "Can move this turn = No" & newline & newline
+                End If
+
+            Else
+                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+            End If
+            If Not Matrixpawnlocation = -1 Then
+                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
+                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                Else
+                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                End If
+
+                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+            End If
+            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+
+        ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
+            'dan mag gespeeld worden zowel door gebruiker als PC
+
+            Dim HndlPawn As PictureBox
+            Dim Pawninx As Integer
+
+            'bepaal welke pawn er wordt aangeklikt
+            HndlPawn = CType(sender, PictureBox)
+            Pawninx = PawnIndex(HndlPawn.Tag)
+            ' Index first, then the flag, as in Red0.
+            PawnInxClicked = Pawninx
+            PawnSelected = True
+        End If
+    End Sub
+    Private Sub Red3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red3.MouseHover
+        If focuskader.Visible = False Then
+            Dim myPawn As PictureBox = sender
+            SetSelectPawnToegestaanJN(myPawn)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Blue pawns use the same hover handling as red. SetSelectPawnToegestaanJN gets the Blue0
+    ''' PictureBox itself.
+    ''' </summary>
+    Private Sub Blue0_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Blue0.MouseEnter 'overload handles is attached to windows forms 'designer ge-maked in Designer.vb file
+        Dim myPawn As PictureBox = sender
+
+        SetSelectPawnToegestaanJN(myPawn)
+    End Sub
+    Private Sub Blue0_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Blue0.MouseLeave
+        ' Hiding the frame here lets a later hover on any pawn run the check again.
+        focuskader.Visible = False
+    End Sub
+
+End Class
+End Namespace

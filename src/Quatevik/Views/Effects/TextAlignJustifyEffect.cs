@@ -1,0 +1,12 @@
+using Xamarin.Forms;
+
+namespace Quatevik.Views.Effects
+{
+    public class TextAlignJustifyEffect : RoutingEffect
+    {
+        public TextAlignJustifyEffect() : base("QuatevikEffects.TextAlignJustifyEffect")
+        {
+
+        }
+    }
+}
