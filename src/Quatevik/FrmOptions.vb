@@ -18,7 +18,7 @@ Public Class FrmOptions
         ' chk_automove_CheckedChanged updates My.Settings.AutoMove without saving, so this Save is
         ' what persists that option.
         My.Settings.Save()
-        Me.Hide()
+        Me.Close()
         ' The form is disposed after closing, so each showing needs a new instance.
         Me.Dispose()
     End Sub
@@ -26,7 +26,7 @@ Public Class FrmOptions
         ' Only the auto-move value is put back here. The voice, language, volume and rate handlers
         ' have already saved their changes.
         AutomaticIfOnlyOneAvailable = AutoMoveOldValue
-        Me.Hide()
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub FrmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -20,49 +20,49 @@ Partial Public Class Quatevik
             ' PawnIndex resolves into Pawns.
             Dim Kliek As PictureBox = CType(sender, PictureBox)
             MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
             Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
             Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
             ' These three counts are totals for the pawn's colour, not for this single pawn.
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
             ' Only pawns of the current player's colour get the "can move" line. Both branches end
             ' with a blank line, so the field section always starts after one empty line.
-            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns(MyPawn).CanMoveThisGo = True Then
                     Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
                 Else
                     Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
             End If
             ' A value of -1 means no board field matched the pawn's current location. The field,
             ' type and in-use lines are then left out, and the report ends after the blank line of
             ' the distance block.
             If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
+                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
                 ' The type names are compared as exact strings. For entry and starting points, the
                 ' owner is found by the field's tag in the matching table. Any other type is shown
                 ' without an owner.
-                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
                 End If
 
                 ' This is the last line of the report, so it gets no trailing newline.
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
 
             End If
             ' The message box is modal, so this handler does not return until the box is closed.
@@ -116,39 +116,39 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun = True Then
             Dim Kliek As PictureBox = CType(sender, PictureBox)
             MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
             Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
             Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
-            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns(MyPawn).CanMoveThisGo = True Then
                     Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
                 Else
                     Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
             End If
             If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
-                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
+                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
                 End If
 
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
 
             End If
             MsgBox(Testboodschap, , "Pawn Information:")
@@ -196,39 +196,39 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun = True Then
             Dim Kliek As PictureBox = CType(sender, PictureBox)
             MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
             Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
             Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
-            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns(MyPawn).CanMoveThisGo = True Then
                     Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
                 Else
                     Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
             End If
             If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
-                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
+                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
                 End If
 
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
 
             End If
             MsgBox(Testboodschap, , "Pawn Information:")
@@ -276,39 +276,39 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun = True Then
             Dim Kliek As PictureBox = CType(sender, PictureBox)
             MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns.Item(MyPawn).MyCurrentLocation)
+            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
             Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns.Item(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns.Item(MyPawn).MyAlias & enter
+            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
+            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
             Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns.Item(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns.Item(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns.Item(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns.Item(MyPawn).MyCurrentLocation & enter
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns.Item(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns.Item(MyPawn).MyColor) & enter
-            If PlayerSequence.Item(CurrentPlayer).MyColor = Pawns.Item(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns.Item(MyPawn).CanMoveThisGo = True Then
+            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
+            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
+            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
+            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
+            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
+            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
+                If Pawns(MyPawn).CanMoveThisGo = True Then
                     Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
                 Else
                     Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns.Item(MyPawn).CurrentDistanceFromHome & enter & enter
+                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
             End If
             If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos.Item(PawnPositie).MyTag & enter
-                If Matrixpos.Item(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos.Item(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos.Item(PawnPositie).MyTag) & enter
+                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
+                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
+                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos.Item(PawnPositie).VeldType & enter
+                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
                 End If
 
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos.Item(PawnPositie).InUseBy
+                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
 
             End If
             MsgBox(Testboodschap, , "Pawn Information:")

@@ -276,7 +276,7 @@ Partial Public Class Quatevik
         ' InUseBy holds the pawn's control name. It is used both as the Controls key and to find
         ' the pawn in Pawns.
         Dim mypawn As PictureBox = TryCast(Me.Controls(Matrixpos(iMatrixpos).InUseBy), PictureBox)
-        Dim pawnID As Integer = GetPawnArrayID(Matrixpos(iMatrixpos).InUseBy)
+        Dim pawnID As Integer = PawnIndex(Matrixpos(iMatrixpos).InUseBy)
         Dim [mybase] As PictureBox = TryCast(Me.Controls(Pawns(pawnID).MyBaseLocation), PictureBox)
         mypawn.BringToFront()
         Call Shoot(mypawn)

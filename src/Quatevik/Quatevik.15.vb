@@ -242,7 +242,7 @@ Partial Public Class Quatevik
             Bron = Init.StartingPoints(Init.PlayerSequence(Init.CurrentPlayer).MyColor)
             BronPos = MatrixPos4KwadrantMember(Bron)
             ' Taken before BronPos is overwritten below. It is needed afterwards as the shooter.
-            BronPawn = GetPawnArrayID(Init.Matrixpos(BronPos).InUseBy)
+            BronPawn = PawnIndex(Init.Matrixpos(BronPos).InUseBy)
             Bestemming = MatrixNumberNextPosition(BronPos, CInt(Oog))
             BronPicBox = CType(Controls(Init.Matrixpos(BronPos).InUseBy), PictureBox)
             bestemmingPicBox = CType(Controls(Bestemming), PictureBox)

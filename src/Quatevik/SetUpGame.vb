@@ -263,7 +263,7 @@ Public Class SetUpGame
         ' 2, which gives a count of 3. CurrentPlayer 0 means the first checked colour in red,
         ' blue, black, green order plays first.
         CurrentPlayer = 0
-        Me.Hide()
+        Me.Close()
         Return
     End Sub
 

@@ -1,0 +1,54 @@
+Imports Quatevik
+
+Public Class GameStartTests
+
+    <Fact>
+    Sub TheBoardOpensWithTheVoicesOfTheSpeechStandIn()
+        Ui.Run(Sub()
+                   Dim board = Ui.Board()
+                   Dim english = Init.Talen.First(Function(t) t.Culture = "en-US")
+                   Assert.Equal("en", english.Land)
+                   Assert.Equal(english.Voice, board.txt_voice.Text)
+                   Assert.True(board.chk_speech.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub SetupWithoutPlayersAsksAndCancelsOnNo()
+        Ui.Run(Sub()
+                   Dim board = Ui.Board()
+                   Init.GameInSession = False
+                   Dim stayedOpen As Boolean
+                   Ui.WhenOpen(Of SetUpGame)(Sub(f)
+                                                 For Each c In {f.chk_red, f.chk_blue, f.chk_green, f.chk_black}
+                                                     c.Checked = False
+                                                 Next
+                                                 Ui.Answer("Yes")
+                                                 f.btn_ok.PerformClick()
+                                                 stayedOpen = f.Visible AndAlso Not Init.CancelWasPressed
+                                                 Ui.Answer("No")
+                                                 f.btn_ok.PerformClick()
+                                             End Sub)
+                   board.pb_menu.ContextMenu.MenuItems(0).PerformClick()
+                   Assert.True(stayedOpen)
+                   Assert.Equal(frmTalen.Get_Message("LDO-00001"), board.lst_history.Items(0))
+                   Assert.False(Init.CancelWasPressed)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub OptionsSavesTheAutoMoveChoiceOnOk()
+        Ui.Run(Sub()
+                   Dim board = Ui.Board()
+                   Dim expected = If(Init.AutomaticIfOnlyOneAvailable = 1, "7", "1")
+                   Ui.WhenOpen(Of FrmOptions)(Sub(f)
+                                                  f.chk_automove.Checked = Not f.chk_automove.Checked
+                                                  f.btn_ok.PerformClick()
+                                              End Sub)
+                   board.pb_menu.ContextMenu.MenuItems(3).PerformClick()
+                   Global.My.MySettings.Default.Reload()
+                   Assert.Equal(expected, Global.My.MySettings.Default.AutoMove)
+               End Sub)
+    End Sub
+
+End Class
