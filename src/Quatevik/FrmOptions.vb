@@ -19,15 +19,12 @@ Public Class FrmOptions
         ' what persists that option.
         My.Settings.Save()
         Me.Close()
-        ' The form is disposed after closing, so each showing needs a new instance.
-        Me.Dispose()
     End Sub
     Private Sub btn_cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_cancel.Click
         ' Only the auto-move value is put back here. The voice, language, volume and rate handlers
         ' have already saved their changes.
         AutomaticIfOnlyOneAvailable = AutoMoveOldValue
         Me.Close()
-        Me.Dispose()
     End Sub
     Private Sub FrmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FormisLoading = True

@@ -307,8 +307,9 @@ Partial Public Class Quatevik
             Init.CurrentPlayer = NextPlayer(Oog)
             If Init.AllPlayersFinisished Then Exit Sub
 
-            ' When now, the current operator is getting the Compulsory move ...
-            Call PrepareOrPerformNextMove()
+            ' When now, the current operator is getting the Compulsory move ... On a six PerformMove
+            ' goes on with this throw, so the next throw waits until it has.
+            If Oog <> "6" Then Call PrepareOrPerformNextMove()
 
 
         Catch ex As Exception
@@ -462,6 +463,16 @@ Partial Public Class Quatevik
 
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' The focus frame lies over the pawn it marks, so a click on the frame is a click on that pawn.
+    ''' </summary>
+    Private Sub focuskader_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles focuskader.MouseDown
+        If e.Button = MouseButtons.Left And Init.ZetMetMuisToegestaan Then
+            Init.PawnInxClicked = PawnIndex(focuskader.Parent.Tag)
+            Init.PawnSelected = True
+        End If
     End Sub
 
     Private Sub pb_menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pb_menu.Click

@@ -329,6 +329,7 @@ Partial Public Class Quatevik
                 CancelWasPressed = False
                 txt_dice_result.Text = ""
                 txt_dice_instruction.Text = ""
+                GameStage = "Idle"
                 SetUpGame.ShowDialog()
             Else 'Cancel
                 Exit Sub

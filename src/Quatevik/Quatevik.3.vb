@@ -141,9 +141,6 @@ Partial Public Class Quatevik
             ' Rnd returns a value from 0 up to but not including 1, so this gives 1 to 6. A value
             ' of 0.0 gives 1, and 0.99 gives Floor(5.94) + 1 = 6.
             Gooi = CInt(Math.Floor(6 * Rnd())) + 1
-            ' Gegooid takes the random value. The forced six below changes only Gooi, which drives
-            ' the image and the result text.
-            Gegooid = Gooi
 
             ' Every roll made while the game runs and no pawn is in the field is counted. The roll
             ' that brings the counter to MaxTriesForSix becomes a six. With MaxTriesForSix = 3 and
@@ -160,6 +157,9 @@ Partial Public Class Quatevik
                     Gooi = "6"
                 End If
             End If
+            ' Gegooid takes the throw as played, the forced six included; Spreek redraws the die
+            ' from it.
+            Gegooid = Gooi
 
 
             ' Gooi is always 1 to 6 here, so every roll gets a face image.
