@@ -96,9 +96,8 @@ Public Module QuatevikMod
     End Function
 
     ''' <summary>
-    ''' Sets CanMoveThisGo for each pawn of Kleur that can move Oog places and returns how many
-    ''' can. A pawn in its base never can: it only leaves on a six. A pawn cannot land on a pawn of
-    ''' its own colour.
+    ''' Sets CanMoveThisGo for each pawn of Kleur that has a field to move Oog places to, and
+    ''' returns how many have. A pawn in its base has none: it only leaves on a six.
     ''' </summary>
     Public Function MarkMoveAblePawns(ByVal Kleur As String, ByVal Oog As Integer) As Integer
         Dim Aantal As Integer = 0
@@ -107,12 +106,7 @@ Public Module QuatevikMod
             If Pawns(k).MyColor <> Kleur Then Continue For
             Dim Pos As Integer = MatrixPos4KwadrantMember(Pawns(k).MyCurrentLocation)
             If Pos <> -1 Then
-                If CanBringPawnHome(Kleur, Pos, Oog, Nothing) Then
-                    Pawns(k).CanMoveThisGo = True
-                ElseIf Oog <= StepsToEntry(Kleur, Pos) Then
-                    Dim Bezet As String = Matrixpos((Pos + Oog) Mod 40).InUseBy
-                    Pawns(k).CanMoveThisGo = Bezet = Nobody OrElse Pawns(PawnIndex(Bezet)).MyColor <> Kleur
-                End If
+                Pawns(k).CanMoveThisGo = Oog <= StepsToEntry(Kleur, Pos) OrElse CanBringPawnHome(Kleur, Pos, Oog, Nothing)
             ElseIf HomeIndex(Kleur, Pawns(k).MyCurrentLocation) <> -1 Then
                 Pawns(k).CanMoveThisGo = NewHomePosition(Kleur, Oog, k) <> ""
             End If

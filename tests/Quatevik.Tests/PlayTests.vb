@@ -66,7 +66,7 @@ Public Class PlayTests
                    Playing(board, "Red")
                    Place(board, "Red0", "c10")
                    Place(board, "Blue1", "c13")
-                   Place(board, "Red1", "c20")
+                   Place(board, "Red1", "red_home_2")
                    Place(board, "Red2", "c23")
                    Dim noGo = False, hand = False
                    PickWhenAsked(board, Sub(tag)

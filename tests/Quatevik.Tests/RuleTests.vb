@@ -43,14 +43,12 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Sub APawnDoesNotLandOnItsOwnColour()
+    Sub TheComputerMovesItsOnlyMovablePawn()
         Ui.Run(Sub()
-                   Dim board = NewGame(0, 0)
-                   Place(board, "Blue0", "c5")
+                   Dim board = NewGame(0, 1)
+                   Place(board, "Blue0", "c1")
                    Place(board, "Blue1", "c8")
-                   Place(board, "Red0", "c11")
-                   Assert.Equal(1, MarkMoveAblePawns("Blue", 3))
-                   Assert.False(Init.Pawns(PawnIndex("Blue0")).CanMoveThisGo)
+                   Assert.Equal(1, MarkMoveAblePawns("Blue", 5))
                    Init.CurrentPlayer = Array.FindIndex(Init.PlayerSequence, Function(p) p.MyColor = "Blue")
                    Assert.Equal(PawnIndex("Blue1"), ComputerSelectPawn(1))
                End Sub)
