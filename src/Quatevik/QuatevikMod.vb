@@ -31,20 +31,14 @@ Public Module QuatevikMod
     ''' Index in Matrixpos of a track field ("c17" gives 17), or -1 for a base or home field.
     ''' </summary>
     Public Function MatrixPos4KwadrantMember(ByVal Tag As String) As Integer
-        For i As Integer = 0 To Matrixpos.Length - 1
-            If Matrixpos(i).MyTag = Tag Then Return i
-        Next
-        Return -1
+        Return Array.FindIndex(Matrixpos, Function(v) v.MyTag = Tag)
     End Function
 
     ''' <summary>
     ''' Index in Pawns of the pawn with this tag ("Black1" gives 9), or -1.
     ''' </summary>
     Public Function PawnIndex(ByVal Tag As String) As Integer
-        For i As Integer = 0 To Pawns.Length - 1
-            If Pawns(i).MyTag = Tag Then Return i
-        Next
-        Return -1
+        Return Array.FindIndex(Pawns, Function(p) p.MyTag = Tag)
     End Function
 
     Public Function AantalInBase(ByVal Kleur As String) As Integer

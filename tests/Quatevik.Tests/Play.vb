@@ -73,6 +73,13 @@ Module Play
         Return tick
     End Function
 
+    Sub WaitForTheDie(board As Global.Quatevik.Quatevik)
+        Dim until = Now.AddSeconds(5)
+        Do While board.Timer.Enabled AndAlso Now < until
+            Application.DoEvents()
+        Loop
+    End Sub
+
     Function Location(pawn As String) As String
         Return Init.Pawns(QuatevikMod.PawnIndex(pawn)).MyCurrentLocation
     End Function

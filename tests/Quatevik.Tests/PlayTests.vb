@@ -26,10 +26,7 @@ Public Class PlayTests
                    Playing(board, "Red")
                    Raise(board.pb_dice, "OnClick", EventArgs.Empty)
                    Assert.Same(Global.My.MyProject.Forms.graphics.dice_gif.Image, board.pb_dice.Image)
-                   Dim until = Now.AddSeconds(5)
-                   Do While board.Timer.Enabled AndAlso Now < until
-                       Application.DoEvents()
-                   Loop
+                   WaitForTheDie(board)
                    Assert.Contains(History(board), Function(h) h Like "Ann threw [1-6]")
                    Assert.False(Init.DiceClickBeingProcessed)
                End Sub)

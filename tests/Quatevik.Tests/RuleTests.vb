@@ -12,10 +12,7 @@ Public Class RuleTests
                    Playing(board, "Red")
                    Init.TriesforSixCounter = Init.MaxTriesForSix - 1
                    Raise(board.pb_dice, "OnClick", EventArgs.Empty)
-                   Dim until = Now.AddSeconds(5)
-                   Do While board.Timer.Enabled AndAlso Now < until
-                       Application.DoEvents()
-                   Loop
+                   WaitForTheDie(board)
                    Assert.Contains(frmTalen.Get_Message("LDO-00006", "Ann", "6"), History(board))
                    Assert.Equal("c32", Location("Red0"))
                End Sub)
