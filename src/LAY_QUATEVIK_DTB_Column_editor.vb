@@ -60,7 +60,7 @@ Partial Public Class LAY_QUATEVIK_DTB_Column_editor
         Return True
     End Function
     Public Overridable Function getQuatevik_DTB_Column() As DTB.Quatevik_DTB_Row
-        Return Me.getQuatevik_DTB_Column()
+        Return Me.oColumn
     End Function
     Public Function viewToObj(ByVal oCol As Quatevik_DTB_Row) As Boolean
         If IsNothing(oCol) Then Return False
