@@ -8,7 +8,11 @@ Module Example
         Dim file = If(args.Length > 1, args(1), "")
         Select Case If(args.Length > 0, args(0), "")
             Case "dgv" : Application.Run(New WIN_QUATEVIK_DGV_Editor())
-            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv")
+            Case "ftp" : Dim ftp As New WIN_QUATEVIK_FTP_Connexion(file) : ftp.ShowDialog()
+                If ftp.getTheSelectedFTP() IsNot Nothing AndAlso args.Length > 3 Then ftp.getTheSelectedFTP().ImportFiles(args(2), args(3))
+            Case "install" : Console.WriteLine(Quatevik.UP.Globals.install(New Quatevik.UP.Quatevik_Up(file, ""), IO.Path.GetFullPath(If(args.Length > 2, args(2), "up.ini"))))
+            Case "progress" : Application.Run(New WIN_QUATEVIK_UP_Progression(New Quatevik.UP.Quatevik_Up(file, args(2)), args.Length < 4 OrElse args(3) <> "undo"))
+            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv, ftp <ini> [folder local-folder], install <package> [ini], progress <package> <folder> [undo]")
         End Select
     End Sub
 End Module

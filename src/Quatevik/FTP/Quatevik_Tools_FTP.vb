@@ -141,7 +141,7 @@ Namespace Quatevik.FTP
         Protected sUser As String = ""
         Private sPwd As String = ""
         ''' <summary>
-        ''' The timeout is passed as-is to FtpWebRequest.Timeout, which is in milliseconds.
+        ''' The timeout goes to FtpWebRequest.Timeout, which is in milliseconds; 0 is no timeout.
         ''' </summary>
         Protected nTimeOut As Integer = 0
 
@@ -265,7 +265,7 @@ Namespace Quatevik.FTP
             ' on one instance must not overlap.
             oFTP = DirectCast(System.Net.FtpWebRequest.Create(sFTPFolder), System.Net.FtpWebRequest)
             oFTP.Method = System.Net.WebRequestMethods.Ftp.GetFileSize
-            oFTP.Timeout = nTimeOut
+            oFTP.Timeout = If(nTimeOut = 0, System.Threading.Timeout.Infinite, nTimeOut)
             oFTP.UseBinary = True
             oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").UserName = sUser
             oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").Password = sPwd
@@ -309,7 +309,7 @@ Namespace Quatevik.FTP
 
             oFTP = DirectCast(System.Net.FtpWebRequest.Create(sFTPFolder), System.Net.FtpWebRequest)
             oFTP.Method = System.Net.WebRequestMethods.Ftp.ListDirectory
-            oFTP.Timeout = nTimeOut
+            oFTP.Timeout = If(nTimeOut = 0, System.Threading.Timeout.Infinite, nTimeOut)
             oFTP.UseBinary = True
             oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").UserName = sUser
             oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").Password = sPwd
@@ -459,7 +459,7 @@ Namespace Quatevik.FTP
 
             oFTP = DirectCast(System.Net.FtpWebRequest.Create(sDownloadFolder), System.Net.FtpWebRequest)
             oFTP.Method = System.Net.WebRequestMethods.Ftp.DownloadFile
-            oFTP.Timeout = nTimeOut
+            oFTP.Timeout = If(nTimeOut = 0, System.Threading.Timeout.Infinite, nTimeOut)
             oFTP.UseBinary = True
             oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").UserName = sUser
             oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").Password = sPwd

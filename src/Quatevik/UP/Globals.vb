@@ -188,6 +188,7 @@ Public Module Globals
 		While i < lst_sLIC_Files.Count
 									
 			oMsg = New MSG.Quatevik_Msg(sTempPath & "/"  & lst_sLIC_Files(i))				
+			oMsg.setPath(sTempPath & "/" & oMsg.getPath)
 			oLic = New WIN_QUATEVIK_UP_Licence(oMsg,sLang)
 			
 			If i= 0 then
@@ -227,6 +228,7 @@ Public Module Globals
 		If oDeploy.getCancelStatus Then
 			Return ""
 		End if
+		oUpPackage.setPath(oDeploy.getPath)
 		
 		oProgress = New WIN_QUATEVIK_UP_Progression(oUpPackage,True)
 		oProgress.ShowDialog

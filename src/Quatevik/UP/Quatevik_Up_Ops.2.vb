@@ -152,6 +152,7 @@ Namespace Quatevik.UP
             Dim sFileTarget As String = ""
             If MyBase.doTask(sPackFileName, sPath) = False Then Return False
             If (Trim(getCreationPath()) = "") Then Return False
+            If (sPath.EndsWith("/") = False) And (sPath.EndsWith("\") = False) Then sPath = sPath & "/"
             If (Trim(getTarget()) = "") Then
                 sFileTarget = sPath & Trim(getCreationPath())
             Else
@@ -285,6 +286,7 @@ Namespace Quatevik.UP
             If IsNothing(sPackFileName) Then Return False
             If IsNothing(sPath) Then Return False
             If (Trim(getCreationPath()) = "") Then Return False
+            If (sPath.EndsWith("/") = False) And (sPath.EndsWith("\") = False) Then sPath = sPath & "/"
             If (Trim(getTarget()) = "") Then
                 sTarget = sPath & Trim(getCreationPath())
             Else
@@ -303,7 +305,9 @@ Namespace Quatevik.UP
             Dim sTarget As String = ""
             If IsNothing(sPackFileName) Then Return False
             If IsNothing(sPath) Then Return False
-            If (Trim(getCreationPath()) = "") Then Return False
+            ' The delete op undoes through here too, and it has a target but no creation path.
+            If (Trim(getCreationPath()) = "") And (Trim(getTarget()) = "") Then Return False
+            If (sPath.EndsWith("/") = False) And (sPath.EndsWith("\") = False) Then sPath = sPath & "/"
             If (Trim(getTarget()) = "") Then
                 sTarget = sPath & Trim(getCreationPath())
             Else
@@ -393,6 +397,7 @@ Namespace Quatevik.UP
             ' Either path is enough here. An op built from XML gets its path from TGT, since SRC
             ' is never read for this type.
             If (Trim(Me.getCreationPath()) = "") And (Trim(Me.getTarget()) = "") Then Return False
+            If (sPath.EndsWith("/") = False) And (sPath.EndsWith("\") = False) Then sPath = sPath & "/"
             If (Trim(Me.getTarget()) = "") Then
                 sTarget = sPath & Trim(Me.getCreationPath())
             Else
