@@ -8,7 +8,14 @@ Module Example
         Dim file = If(args.Length > 1, args(1), "")
         Select Case If(args.Length > 0, args(0), "")
             Case "dgv" : Application.Run(New WIN_QUATEVIK_DGV_Editor())
-            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv")
+            Case "connexion"
+                Dim w As New WIN_QUATEVIK_DTB_Connexion(file) : Application.Run(w)
+                If w.getTheSelectedConnection() IsNot Nothing Then Console.WriteLine("Connected to " & w.getTheSelectedConnection().getName() & ": " & w.getTheSelectedConnection().open())
+            Case "manager" : Application.Run(New WIN_QUATEVIK_DTB_Management())
+            Case "query" : Application.Run(New WIN_QUATEVIK_DTB_Query(New Quatevik.DTB.Quatevik_DTB_Connexion("", "", If(args.Length > 2, args(2), ""), file, "sql_server_ce")))
+            Case "designer" : Application.Run(New WIN_QUATEVIK_DTB_Conception(New Quatevik.DTB.Quatevik_DTB_Schema(file), file))
+            Case "codemaker" : Application.Run(New WIN_QUATEVIK_DTB_Code_Maker(New List(Of Quatevik.DTB.Quatevik_DTB_CODE_MAKER) From {New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_MySql(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_POSTGRE(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_SqlServer(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()}))
+            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv, connexion <ini>, manager, query <sdf> [password], designer <schema.xml>, codemaker")
         End Select
     End Sub
 End Module

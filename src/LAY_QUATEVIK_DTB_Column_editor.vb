@@ -84,7 +84,7 @@ Partial Public Class LAY_QUATEVIK_DTB_Column_editor
         SAI_sTN.Text = oCol.getTrueName
         ' An unknown key kind is appended so the stored value is never dropped.
         If Quatevik_Tools.Find(oCol.getKeyProperty, Me.lst_sKeyType) < 0 Then Me.lst_sKeyType.Add(oCol.getKeyProperty)
-        COMBO_Key.SelectedText = oCol.getKeyProperty
+        COMBO_Key.SelectedItem = oCol.getKeyProperty
         lst = oCol.getAviableType
         If IsSomething(lst) Then
             ' The column's own type list replaces the default one, and unknown types are appended
@@ -93,8 +93,7 @@ Partial Public Class LAY_QUATEVIK_DTB_Column_editor
             COMBO_Type.DataSource = lst_sValueType
         End If
         If Quatevik_Tools.Find(oCol.getValueType, Me.lst_sValueType) < 0 Then Me.lst_sValueType.Add(oCol.getValueType)
-        COMBO_Type.SelectedIndex = -1
-        COMBO_Type.SelectedText = oCol.getValueType
+        COMBO_Type.SelectedItem = oCol.getValueType
         SAI_Name.Text = oCol.getName
         SAI_Default.Text = oCol.getDefaultValue
         CHK_Nullable.Checked = oCol.isNullable()

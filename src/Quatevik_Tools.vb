@@ -17,7 +17,7 @@ Imports System.Xml
 
 #End Region
 #End Region
-Module Quatevik_Tools
+Public Module Quatevik_Tools
     Public Function QUATEVIK_VERSION() As String
         Return "0.4.5.6"
     End Function

@@ -53,8 +53,14 @@ Namespace System.Data.SqlServerCe
             Return Command.ExecuteScalar()
         End Function
 
+        ''' <summary>
+        ''' As SQL Server Compact counts: the rows an INSERT, UPDATE or DELETE touched, -1 for any other
+        ''' statement (SQLite would give the count of the last change before it).
+        ''' </summary>
         Public Function ExecuteNonQuery() As Integer
-            Return Command.ExecuteNonQuery()
+            Dim nRows = Command.ExecuteNonQuery()
+            If Regex.IsMatch(Command.CommandText, "^(?:\s|--[^\n]*\n|/\*.*?\*/)*(?:INSERT|UPDATE|DELETE)\b", RegexOptions.IgnoreCase Or RegexOptions.Singleline) Then Return nRows
+            Return -1
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose

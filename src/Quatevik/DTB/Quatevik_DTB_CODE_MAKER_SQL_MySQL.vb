@@ -33,7 +33,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
         If IsNothing(oStream) Then Return False
 
         ' Type codes are b, dt, n, l, x, or s followed by a length. For example "s50" gives
-        ' VARCHAR(50) and "sX" gives VARCHAR with no length.
+        ' VARCHAR(50) and "sX" gives TEXT, MySQL's string with no length (its VARCHAR needs one).
         sTypeValue = NoSpace(oRow.getValueType())
 
         If sTypeValue = "" Then Return False
@@ -64,7 +64,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
 
         If sTypeValue.StartsWith("s") Then
             If NoSpace(sTypeValue.Substring(1)) = "X" Then
-                sValueType = "VARCHAR "
+                sValueType = "TEXT "
             ElseIf NoSpace(sTypeValue.Substring(1)) <> "" Then
                 ' A suffix that is not a number, such as "sab", leaves the type empty, so the row
                 ' is rejected below.
@@ -104,10 +104,10 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
         End If
 
         If oRow.getComment() <> "" Then
-            ' Each carriage return starts a new "-- " line, and the trailing vbCr puts the column
-            ' definition on its own line. For example "a" & vbCr & "b" gives the lines "-- a" and
-            ' "-- b".
-            sComment = vbTab & "-- " & Replace(oRow.getComment(), vbCr, vbCr & "-- ") & vbCr
+            ' Each carriage return starts a new "-- " line, and the trailing vbCrLf puts the column
+            ' definition on its own line (MySQL ends a "--" comment only at a line feed). For example
+            ' "a" & vbCr & "b" gives the lines "-- a" and "-- b".
+            sComment = vbTab & "-- " & Replace(oRow.getComment(), vbCr, vbCr & "-- ") & vbCrLf
         End If
 
 

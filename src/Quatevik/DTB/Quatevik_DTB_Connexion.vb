@@ -204,7 +204,7 @@ Public Class Quatevik_DTB_Connexion
 	''' connection; otherwise the result of ExecuteModifyQuery.
 	''' </summary>
 	Protected Overridable Function executeNoDataReturn (ByVal sQuery As String) As Integer
-		Dim bResult As Boolean = False
+		Dim nResult As Integer = 0
 		If IsNothing(sQuery) 								Then Return -1 
 		If NoSpace(sQuery) = ""                             Then Return -2 
 		If IsNothing(oConnection_SQL_SERVER) And _
@@ -214,18 +214,18 @@ Public Class Quatevik_DTB_Connexion
 			If Not bNativeOpen Then 
 				oConnection_SQL_SERVER.Open() :  bNativeOpen = True
 			End If
-			bResult = ExecuteModifyQuery(oConnection_SQL_SERVER,sQuery)
+			nResult = ExecuteModifyQuery(oConnection_SQL_SERVER,sQuery)
 			' The SQL Server connection is closed after each statement and reopened by the next
 			' call; the Compact connection stays open.
 			oConnection_SQL_SERVER.Close() : bNativeOpen = False
-			Return CInt(bResult)
+			Return nResult
 		End If
 		If isCompact() Then
 			If Not bCEOpen Then 
 				oConnection_SQL_SERVER_CE.Open() : bCEOpen = True
 			End If
-			bResult = ExecuteModifyQuery(oConnection_SQL_SERVER_CE,sQuery)
-			Return CInt(bResult)
+			nResult = ExecuteModifyQuery(oConnection_SQL_SERVER_CE,sQuery)
+			Return nResult
 		End If
 		Return ExecuteModifyQuery(oConnection_OLE_DB,sQuery)
 	End Function

@@ -99,9 +99,9 @@ Public Class Quatevik_DTB_Module
     End Function
 
     ''' <summary>
-    ''' Resolves "Module.Table.Column". Only a first segment equal to this module's name is handled
-    ''' here; any other module name yields Nothing. Within this module, an unknown table hands the
-    ''' whole path to the schema, while an unknown column in a known table yields Nothing.
+    ''' Resolves "Module.Table.Column". A first segment equal to this module's name is looked up in its
+    ''' tables, where an unknown table or column yields Nothing; any other module name is handed to
+    ''' the schema.
     ''' </summary>
     Public Function getColumnsFromPath(sPath As String) As Quatevik_DTB_Row
         Dim oRow As Quatevik_DTB_Row
@@ -114,9 +114,9 @@ Public Class Quatevik_DTB_Module
                 Dim oTable As Quatevik_DTB_Table = getTable(lst(1))
                 If (IsSomething(oTable)) Then
                     oRow = oTable.getRow(lst(2))
-                ElseIf (IsSomething(oSchem)) Then
-                    oRow = oSchem.getColumnsFromPath(sPath)
                 End If
+            ElseIf (IsSomething(oSchem)) Then
+                oRow = oSchem.getColumnsFromPath(sPath)
             End If
         End If
 
@@ -408,7 +408,7 @@ Public Class Quatevik_DTB_Module
         'Info Dt
         lst = oXML.CreateElement("Dt")
         oInfo.AppendChild(lst)
-        lst.InnerText = New String("")
+        lst.InnerText = getDT()
 
         'Info Comment
         lst = oXML.CreateElement("Comment")

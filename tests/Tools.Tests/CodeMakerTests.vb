@@ -1,0 +1,49 @@
+''' <summary>
+''' The code maker window and its makers: each maker's script for the example schema, loaded into
+''' the engine it is written for (MariaDB and PostgreSQL as .ci/run starts them, the compact
+''' stand-in), and the VB.NET maker's classes compiled against the library.
+''' </summary>
+Public Class CodeMakerTests
+
+    <Fact>
+    Sub TheCodeMakerWindowWritesEachMakersScriptAndTheEnginesLoadThem()
+        Dim dir = Dtb.NewDir()
+        Dim makers As New List(Of Quatevik_DTB_CODE_MAKER) From {
+            New Quatevik_DTB_CODE_MAKER_SQL_MySql(), New Quatevik_DTB_CODE_MAKER_SQL_POSTGRE(), New Quatevik_DTB_CODE_MAKER_SQL_SqlServer(),
+            New Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE(), New Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()}
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_DTB_Code_Maker(makers)
+                       w.Show()
+                       Dtb.Find(Of TextBox)(w, "SAI_FileName").Text = Dtb.SchemaFile
+                       For i = 0 To makers.Count - 1
+                           Dtb.Find(Of TextBox)(w, "SAI_Path").Text = Directory.CreateDirectory(Path.Combine(dir, i.ToString())).FullName
+                           Dtb.Find(Of ListBox)(w, "LIST_Generators").SelectedIndex = i
+                           Assert.Equal(makers(i).getDescription(), Dtb.Find(Of TextBox)(w, "TXT_Description").Text)
+                           Dtb.Find(Of TextBox)(w, "SAI_Prefix").Text = If(i = 1, "public", "")
+                           Assert.True(w.generate())
+                       Next
+                   End Using
+               End Sub)
+        Dim script = Function(i As Integer) Path.Combine(dir, i.ToString(), DTB_DEFAULT_CREATION_FILENAME)
+
+        Const columns = "sales_invoice.id|sales_invoice.customer|sales_invoice.note|shop_customer.id|shop_customer.credit|shop_person.id|shop_person.name|shop_person.active|shop_person.birth"
+        Assert.Equal(columns, Dtb.MariaDb(script(0), "SELECT GROUP_CONCAT(table_name, '.', column_name ORDER BY table_name, ordinal_position SEPARATOR '|') FROM information_schema.columns WHERE table_schema = 'quatevik'"))
+        Assert.Equal(columns, Dtb.Psql(script(1), "SELECT string_agg(table_name || '.' || column_name, '|' ORDER BY table_name, ordinal_position) FROM information_schema.columns WHERE table_schema = 'public'"))
+        Assert.Equal("sales_invoice>shop_customer|shop_customer>shop_person", Dtb.Psql(script(1), "SELECT string_agg(conrelid::regclass || '>' || confrelid::regclass, '|' ORDER BY conrelid::regclass::text) FROM pg_constraint WHERE contype = 'f'"))
+        Assert.Contains("CREATE TABLE sales_invoice (", File.ReadAllText(script(2)))
+
+        Dim sdf = Path.Combine(dir, "made.sdf")
+        Dim engine As New System.Data.SqlServerCe.SqlCeEngine("Data Source='" & sdf & "'")
+        engine.CreateDatabase()
+        Dim cnx As New Quatevik_DTB_Connexion("", "", "", sdf, "sql_server_ce")
+        cnx.open()
+        cnx.update(File.ReadAllText(script(3)))
+        Assert.Equal(1, cnx.insert("INSERT INTO shop_person (name) VALUES ('Ann')"))
+        Assert.Equal("1", cnx.DataFromQuery("SELECT id FROM shop_person").getCellValueString(0, 0))
+        Assert.Equal(1, cnx.insert("INSERT INTO sales_invoice (customer, note) VALUES (1, 'paid')"))
+
+        Assert.True(File.Exists(Path.Combine(dir, "4", "SHOP_Customer.vb")))
+        Dtb.CompileAgainstTheLibrary(Directory.GetFiles(Path.Combine(dir, "4"), "*.vb"))
+    End Sub
+
+End Class
