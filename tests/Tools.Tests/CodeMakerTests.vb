@@ -46,4 +46,46 @@ Public Class CodeMakerTests
         Dtb.CompileAgainstTheLibrary(Directory.GetFiles(Path.Combine(dir, "4"), "*.vb"))
     End Sub
 
+    Private Shared Function Row(maker As Quatevik_DTB_CODE_MAKER_SQL, type As String, Optional key As String = "", Optional last As Boolean = False) As String
+        Dim oRow As New Quatevik_DTB_Row()
+        oRow.setName("c")
+        oRow.setValuetype(type)
+        oRow.setKeyType(key)
+        Using stream As New MemoryStream(), writer As New StreamWriter(stream)
+            If Not maker.GenerateRow(oRow, writer, Not last) Then Return Nothing
+            writer.Flush()
+            Return Text.Encoding.UTF8.GetString(stream.ToArray()).Trim()
+        End Using
+    End Function
+
+    <Fact>
+    Sub EachMakerWritesItsEnginesTypesAndRefusesUnknownCodes()
+        Dim mysql As New Quatevik_DTB_CODE_MAKER_SQL_MySql(), pg As New Quatevik_DTB_CODE_MAKER_SQL_POSTGRE()
+        Dim server As New Quatevik_DTB_CODE_MAKER_SQL_SqlServer(), ce As New Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE(), sql As New Quatevik_DTB_CODE_MAKER_SQL()
+        Assert.Equal({"c BIT  NOT NULL,", "c DATETIME  NOT NULL,", "c DOUBLE PRECISION  NOT NULL,", "c VARCHAR(40)  NOT NULL,", "c TEXT   NOT NULL"},
+                     {Row(mysql, "b"), Row(mysql, "dt"), Row(mysql, "x"), Row(mysql, "s40"), Row(mysql, "sX", last:=True)})
+        Assert.Equal("c BIGINT PRIMARY KEY AUTO_INCREMENT NOT NULL,", Row(mysql, "l", "primary"))
+        Assert.Equal({"c serial PRIMARY KEY NOT NULL,", "c bigint PRIMARY KEY NOT NULL,", "c float  NOT NULL,", "c varchar   NOT NULL,"},
+                     {Row(pg, "n", "primary"), Row(pg, "l", "primary"), Row(pg, "x"), Row(pg, "sX")})
+        Assert.Equal({"c INTEGER PRIMARY KEY IDENTITY(1,1) ,", "c DOUBLE PRECISION UNIQUE NOT NULL,"}, {Row(server, "n", "primary"), Row(server, "x", "unique")})
+        Assert.Equal({"c BIGINT PRIMARY KEY IDENTITY(1,1) ,", "c FLOAT  NOT NULL,", "c NVARCHAR(8)  NOT NULL,"}, {Row(ce, "l", "primary"), Row(ce, "x"), Row(ce, "s8")})
+        Assert.Equal("c INTEGER PRIMARY KEY NOT NULL,", Row(sql, "n", "primary"))
+        For Each maker In {sql, mysql, pg, server, ce}
+            Assert.Null(Row(maker, "q"))
+            Assert.Null(Row(maker, "sab"))
+        Next
+    End Sub
+
+    <Fact>
+    Sub AMakerNeedsASchemaAndAnExistingFolder()
+        Dim maker As New Quatevik_DTB_CODE_MAKER_SQL_MySql()
+        Assert.False(maker.generate(Dtb.NewDir()))
+        maker.setSchema(New Quatevik_DTB_Schema(Dtb.SchemaFile))
+        Assert.False(maker.generate(Path.Combine(Dtb.NewDir(), "missing")))
+        Assert.False(maker.setsFilename(" "))
+        Assert.Equal(DTB_DEFAULT_CREATION_FILENAME, maker.getsFilename())
+        Dim vb As New Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()
+        Assert.False(vb.generate(Dtb.NewDir()))
+    End Sub
+
 End Class

@@ -72,3 +72,213 @@ Module Dtb
         Exec("dotnet", "build """ & Path.Combine(dir, "Generated.vbproj") & """ -nologo -v q")
     End Sub
 End Module
+
+''' <summary>
+''' Saved connections, the connection object, the database manager, the query window and the
+''' compact database built from a schema, all on the compact stand-in.
+''' </summary>
+Public Class DatabaseTests
+
+    Private Shared Function NewCompact(dir As String, name As String) As String
+        Dim sdf = Path.Combine(dir, name)
+        Dim engine As New System.Data.SqlServerCe.SqlCeEngine("Data Source='" & sdf & "'; LCID=1033; Password=pw; Encrypt = TRUE;")
+        engine.CreateDatabase()
+        Return sdf
+    End Function
+
+    <Fact>
+    Sub TheConnectionWindowConnectsTheChosenSavedCompactDatabase()
+        Dim dir = Dtb.NewDir()
+        Dim sdf = NewCompact(dir, "saved.sdf")
+        Dim ini = Path.Combine(dir, "connections.ini")
+        File.WriteAllLines(ini, {"[connection0]", "name=Server", "srv=127.0.0.1", "dtb=Sales", "typ=sql_server",
+                                 "[connection1]", "name=Compact", "msg=A compact file", "pwd=pw", "dtb=" & sdf, "typ=sql_server_ce"})
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_DTB_Connexion(ini)
+                       Ui.WhenOpen(Of WIN_QUATEVIK_DTB_Connexion)(
+                           Sub(f)
+                               Dim combo = Dtb.Find(Of ComboBox)(f, "COMBO_DTB")
+                               Assert.Equal({"Server", "Compact"}, combo.Items.Cast(Of Object)().Select(Function(x) x.ToString()))
+                               combo.SelectedIndex = 1
+                               Assert.Equal("A compact file", Dtb.Find(Of TextBox)(f, "TXT_Desc_DTB").Text)
+                               Dtb.Find(Of CheckBox)(f, "CHK_Mark_As_Default").Checked = True
+                               Dtb.Find(Of Button)(f, "BTN_Connection").PerformClick()
+                           End Sub)
+                       w.ShowDialog()
+                       Dim cnx = w.getTheSelectedConnection()
+                       Assert.Equal(sdf, cnx.getName())
+                       Assert.True(cnx.isCompact())
+                       Assert.True(cnx.open())
+                       Assert.True(cnx.close())
+                   End Using
+               End Sub)
+        Assert.Equal("1", Quatevik.INI.Fcts.IniRead(ini, "data", "default_dtb_connection"))
+        Assert.Null(iniConnectionsGetN(ini, 2))
+        Assert.Equal(DTB_TYPE_SQL_SERVER, iniConnectionsGetN(ini, 0).getDTBType())
+    End Sub
+
+    <Fact>
+    Sub TheConnectionObjectReportsRowCountsAndReadsIntoAGridAndAData()
+        Dim sdf = NewCompact(Dtb.NewDir(), "people.sdf")
+        Ui.Run(Sub()
+                   Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", sdf, "sql_server_ce")
+                   Assert.True(cnx.open())
+                   Assert.False(cnx.open())
+                   cnx.update("CREATE TABLE person (id INTEGER PRIMARY KEY IDENTITY(1,1), name NVARCHAR(20), age INTEGER)")
+                   Assert.Equal(1, cnx.insert("INSERT INTO person (name, age) VALUES ('Ann', 30); INSERT INTO person (name, age) VALUES ('Bob', 40)"))
+                   Assert.Equal(2, cnx.update("UPDATE person SET age = age + 1"))
+                   Assert.Equal(1, cnx.delete("DELETE FROM person WHERE name = 'Bob'"))
+
+                   Const query = "SELECT p.id, p.name, age AS years FROM person p"
+                   Using grid As New DataGridView()
+                       CreateColumns(ExtractColumns(query), grid)
+                       Assert.Equal(1, cnx.ExecuteToDataGrid(query, grid, New ProgressBar()))
+                       Assert.Equal({"1", "Ann", "31"}, grid.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))
+                   End Using
+                   Dim data = cnx.DataFromQuery(query)
+                   Assert.Equal({"id", "name", "years"}, {data.getColumnName(0), data.getColumnName(1), data.getColumnName(2)})
+                   Assert.Equal(31, data.getCellValueInteger("years", 0))
+
+                   ' A statement the engine refuses is reported in a message box and counts 0 rows.
+                   Ui.Answer("OK")
+                   Assert.Equal(0, cnx.update("UPDATE nobody SET age = 1"))
+                   Assert.True(cnx.close())
+                   Assert.Null(cnx.DataFromQuery(query))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub QueriesWithoutTextOrConnectionGiveTheirCodes()
+        Dim cnx As New Quatevik_DTB_Connexion()
+        Assert.Equal(DTB_ERROR_STRING_IS_NOTHING, cnx.insert(Nothing))
+        Assert.Equal(DTB_ERROR_NO_QUERY, cnx.update(" " & vbCrLf))
+        Assert.Equal(DTB_ERROR_NO_CONNECTION, cnx.delete("DELETE FROM t"))
+        Assert.Equal(-3, cnx.ExecuteToDataGrid("SELECT a FROM t", Nothing))
+        Assert.False(cnx.configure("", "", "", "x.sdf", "Unkowned"))
+        Assert.Equal(DTB_TYPE_NONE, cnx.getDTBType())
+        Assert.Null(cnx.DataFromQuery("SELECT a FROM t"))
+        Assert.False(cnx.close())
+    End Sub
+
+    <Fact>
+    Sub TypeNamesConvertBothWays()
+        For Each t In {DTB_TYPE_SQL_SERVER, DTB_TYPE_SQL_SERVER_CE, DTB_TYPE_MYSQL, DTB_TYPE_OLEDB, DTB_TYPE_OTHER, DTB_TYPE_NONE}
+            Assert.Equal(t, ConvertStrToDTBType(ConvertDTBTypeToStr(t)))
+        Next
+        Assert.Equal("sql_server_ce", ConvertDTBTypeToStr(DTB_TYPE_SQL_SERVER_CE))
+        Assert.Equal(DTB_TYPE_NONE, ConvertStrToDTBType("SQL_SERVER"))
+        Assert.Equal(DTB_TYPE_SQL_SERVER, New Quatevik_DTB_Connexion("127.0.0.1", "sa", "pw", "Sales", "sql_server").getDTBType())
+        Assert.True(New Quatevik_DTB_Connexion("127.0.0.1", "sa", "pw", "Sales", "sql_server").isNative())
+    End Sub
+
+    <Fact>
+    Sub QuoteEscapesForEachEngine()
+        Const text = "it's C:\x" & vbCr & "y"
+        Assert.Equal("'it''s C:\\x' + NCHAR(13) + 'y'", Quote(text))
+        Assert.Equal(Quote(text), Quote(text, DTB_TYPE_SQL_SERVER_CE))
+        Assert.Equal(Quote(text), Quote(text, DTB_TYPE_POSTGRESQL))
+        Assert.Equal("'it\'s C:\\x\r\ny'", Quote(text, DTB_TYPE_MYSQL))
+        Assert.Equal("'" & text & "'", Quote(text, DTB_TYPE_OTHER))
+        Assert.Equal("(name LIKE '%a%' OR name LIKE '%b''c%')", StrToQueryLIKEInstructions("name", "%", "a, b'c", "%"))
+        Assert.Equal("(1, 2)", lstIntToQueryINInstructions(New List(Of Integer) From {1, 2}))
+    End Sub
+
+    <Fact>
+    Sub ColumnNamesComeFromTheSelectList()
+        Assert.Equal({"id", "n", "years"}, ExtractColumns("select DISTINCT p.id, COUNT(x, y) AS n, age as years" & vbCr & "from person p"))
+        Assert.Empty(ExtractColumns("UPDATE person SET age = 1"))
+        Assert.Empty(ExtractColumns("SELECT 1"))
+    End Sub
+
+    <Fact>
+    Sub TheManagerCreatesAndAttachesCompactDatabasesAndRunsAndSavesQueries()
+        Dim dir = Dtb.NewDir()
+        Dim attached = NewCompact(dir, "attached.sdf")
+        Dim created = Path.Combine(dir, "created.sdf")
+        Dim sql = Path.Combine(dir, "people.sql")
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_DTB_Management()
+                       w.Show()
+                       For Each f In {created, attached}
+                           Dim file = f
+                           Ui.WhenOpen(Of WIN_QUATEVIK_DTB_CreateCompactDTB)(
+                               Sub(d)
+                                   Dtb.Find(Of TextBox)(d, "SAI_File").Text = file
+                                   Dtb.Find(Of TextBox)(d, "SAI_Password").Text = "pw"
+                                   Dtb.Find(Of Button)(d, "BTN_Create").PerformClick()
+                               End Sub)
+                           Assert.True(w.addDTB(file = created))
+                       Next
+                       Dim tree = Dtb.Find(Of TreeView)(w, "TREE_Databases")
+                       Assert.Equal({created, attached}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+
+                       tree.SelectedNode = tree.Nodes(0).Nodes(0)
+                       w.addQuery()
+                       Dim tabs = Dtb.Find(Of TabControl)(w, "TBCTRL_Query")
+                       Dim query = CType(tabs.TabPages(0).Controls(0), LAY_QUATEVIK_DTB_Query)
+                       Dim text = Dtb.Find(Of TextBox)(query, "TXT_Query")
+                       text.Text = "CREATE TABLE person (id INTEGER PRIMARY KEY IDENTITY(1,1), name NVARCHAR(20));" & vbCrLf & "INSERT INTO person (name) VALUES ('Ann')"
+                       Dtb.Find(Of Button)(query, "BTN_Execute").PerformClick()
+                       Assert.Equal("Number of transactions : 1", Dtb.Find(Of Label)(query, "LAB_Info").Text)
+                       text.Text = "-- everyone" & vbCrLf & "SELECT id, name FROM person"
+                       Dtb.Find(Of Button)(query, "BTN_Execute").PerformClick()
+                       Dim grid = Dtb.Find(Of DataGridView)(query, "DGV_Results")
+                       Assert.Equal({"1", "Ann"}, grid.Rows.Cast(Of DataGridViewRow)().Single().Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))
+                       Assert.True(query.saveFile(sql))
+
+                       w.addQuery(sql)
+                       Dim reloaded = CType(tabs.TabPages(1).Controls(0), LAY_QUATEVIK_DTB_Query)
+                       Assert.Equal(text.Text, Dtb.Find(Of TextBox)(reloaded, "TXT_Query").Text)
+                       Assert.Equal(sql, Dtb.Find(Of Label)(reloaded, "LAB_Name").Text)
+                       tabs.SelectedIndex = 1
+                       Dtb.Find(Of Button)(reloaded, "BTN_Quit").PerformClick()
+                       Assert.Equal(1, tabs.TabPages.Count)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub TheQueryWindowExportsItsResultAndHandsTheFileToExcel()
+        Dim dir = Dtb.NewDir()
+        Dim sdf = NewCompact(dir, "export.sdf")
+        Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", sdf, "sql_server_ce")
+        cnx.open()
+        cnx.update("CREATE TABLE person (id INTEGER, name NVARCHAR(20)); INSERT INTO person VALUES (7, 'Ann')")
+        Dim log = Path.Combine(dir, "excel.log")
+        Dim xls = Path.Combine(dir, "result.xls")
+        Environment.SetEnvironmentVariable("PATH", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/Excel")) & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_LOG", log)
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_DTB_Query(cnx)
+                       w.Show()
+                       Dtb.Find(Of TextBox)(w, "SAI_Query").Text = "SELECT id, name FROM person"
+                       Dtb.Find(Of Button)(w, "BTN_Executer").PerformClick()
+                       Assert.Equal(1, Dtb.Find(Of DataGridView)(w, "DGV_Resultat").Rows.Count)
+                       Dtb.Find(Of TextBox)(w, "SAI_FileName").Text = xls
+                       Dtb.Find(Of Button)(w, "BTN_XLS").PerformClick()
+                   End Using
+               End Sub)
+        Assert.Contains("<Data ss:Type=""String"">Ann</Data>", File.ReadAllText(xls))
+        For i = 1 To 100
+            If File.Exists(log) Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.Equal(xls, File.ReadAllText(log).Trim())
+    End Sub
+
+    <Fact>
+    Sub ACompactDatabaseIsBuiltFromASchema()
+        Dim dir = Dtb.NewDir()
+        Dim oSch As New Quatevik_DTB_Schema(Dtb.SchemaFile)
+        Dim sdf = Path.Combine(dir, "shop.sdf")
+        Assert.True(SQL_CE_CreateCompact(sdf, Path.Combine(dir, "sql"), oSch, "pw"))
+        Assert.True(File.Exists(Path.Combine(dir, "sql", "creation.sql")))
+        Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", sdf, "sql_server_ce")
+        cnx.open()
+        Assert.Equal(1, cnx.insert("INSERT INTO shop_customer (id, credit) VALUES (4, 2.5)"))
+        Assert.Equal("2.5", cnx.DataFromQuery("SELECT credit FROM shop_customer").getCellValueString(0, 0))
+        Assert.False(SQL_CE_CreateCompact(" ", dir, oSch, "pw"))
+        Assert.False(SQL_CE_CreateCompact(sdf, dir, Nothing, "pw"))
+    End Sub
+
+End Class

@@ -17,6 +17,7 @@ Public Class SchemaTests
         back.save(Path.Combine(dir, "b.xml"))
         Assert.Equal(File.ReadAllText(Path.Combine(dir, "a.xml")), File.ReadAllText(Path.Combine(dir, "b.xml")))
         Assert.Equal(oSch.getAllPossiblePaths(), back.getAllPossiblePaths())
+        Assert.Equal("2024-01-15", back.getModule("Shop").getDT())
         Assert.Equal("Shop.Person", back.getTable("Shop.Customer").getForeignPath())
         Assert.Same(back.getColumnsFromPath("Shop.Person.Id"), back.getColumnsFromPath("Shop.Customer.Id").getOriginalRow())
         Assert.Equal({"System"}, back.getModule("Shop").getImportList())
