@@ -68,10 +68,12 @@ Namespace System.Data.SqlServerCe
         End Sub
 
         ''' <summary>
-        ''' The compact dialect in SQLite's words: an identity column is SQLite's own row id.
+        ''' The compact dialect in SQLite's words: an identity column is SQLite's own row id, and a text
+        ''' joined with + NCHAR(n) + (as the library quotes a carriage return) is joined with || char(n) ||.
         ''' </summary>
         Friend Shared Function ToSqlite(sql As String) As String
             Const Identity As String = "IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)"
+            sql = Regex.Replace(sql, "'\s*\+\s*NCHAR\s*\(\s*(\d+)\s*\)\s*\+\s*'", "' || char($1) || '", RegexOptions.IgnoreCase)
             Return Regex.Replace(sql, "\b(?:INT|INTEGER|BIGINT)\s+(?:PRIMARY\s+KEY\s+" & Identity & "|" & Identity & "(?:\s+NOT\s+NULL)?\s+PRIMARY\s+KEY)", "INTEGER PRIMARY KEY AUTOINCREMENT", RegexOptions.IgnoreCase)
         End Function
     End Class

@@ -128,12 +128,14 @@ Public Class DatabaseTests
                    Assert.Equal(1, cnx.insert("INSERT INTO person (name, age) VALUES ('Ann', 30); INSERT INTO person (name, age) VALUES ('Bob', 40)"))
                    Assert.Equal(2, cnx.update("UPDATE person SET age = age + 1"))
                    Assert.Equal(1, cnx.delete("DELETE FROM person WHERE name = 'Bob'"))
+                   Assert.Equal(1, cnx.update("UPDATE person SET name = " & Quote("A'n" & vbCr & "n", DTB_TYPE_SQL_SERVER_CE) & " WHERE id = 1"))
+                   Assert.Equal("A'n" & vbCr & "n", cnx.DataFromQuery("SELECT name FROM person").getCellValueString(0, 0))
 
                    Const query = "SELECT p.id, p.name, age AS years FROM person p"
                    Using grid As New DataGridView()
                        CreateColumns(ExtractColumns(query), grid)
                        Assert.Equal(1, cnx.ExecuteToDataGrid(query, grid, New ProgressBar()))
-                       Assert.Equal({"1", "Ann", "31"}, grid.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))
+                       Assert.Equal({"1", "A'n" & vbCr & "n", "31"}, grid.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))
                    End Using
                    Dim data = cnx.DataFromQuery(query)
                    Assert.Equal({"id", "name", "years"}, {data.getColumnName(0), data.getColumnName(1), data.getColumnName(2)})
