@@ -1,3 +1,5 @@
+Imports Quatevik.DTB
+
 ''' <summary>
 ''' The code maker window and its makers: each maker's script for the example schema, loaded into
 ''' the engine it is written for (MariaDB and PostgreSQL as .ci/run starts them, the compact

@@ -1,4 +1,4 @@
-Imports System.Diagnostics
+Imports Quatevik.DTB
 
 ''' <summary>
 ''' What the database tests share: a fresh folder, the example schema, the windows' controls by
@@ -19,9 +19,9 @@ Module Dtb
     ''' Runs a program to its end and gives its standard output; a failure shows its error output.
     ''' </summary>
     Function Exec(program As String, arguments As String, Optional input As String = Nothing, Optional env As String = Nothing) As String
-        Dim p As New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .RedirectStandardInput = input IsNot Nothing}
+        Dim p As New Diagnostics.ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .RedirectStandardInput = input IsNot Nothing}
         If env IsNot Nothing Then p.EnvironmentVariables(env.Split("="c)(0)) = env.Split("="c)(1)
-        Using proc = Process.Start(p)
+        Using proc = Diagnostics.Process.Start(p)
             If input IsNot Nothing Then proc.StandardInput.Write(input) : proc.StandardInput.Close()
             Dim err = proc.StandardError.ReadToEndAsync()
             Dim out = proc.StandardOutput.ReadToEnd()

@@ -1,3 +1,5 @@
+Imports Quatevik.DTB
+
 ''' <summary>
 ''' The schema model (modules, tables, rows, their paths and inheritance, XML load, save and
 ''' import) and the schema designer window.
