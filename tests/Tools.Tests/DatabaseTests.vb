@@ -69,6 +69,8 @@ Module Dtb
         For Each f In files
             File.Copy(f, Path.Combine(dir, Path.GetFileName(f)))
         Next
+        Directory.CreateDirectory(Path.Combine(dir, "out"))
+        File.Copy(GetType(System.Data.SqlServerCe.SqlCeEngine).Assembly.Location, Path.Combine(dir, "out", "System.Data.SqlServerCe.dll"))
         File.WriteAllText(Path.Combine(dir, "generated.targets"), "<Project><ItemGroup><Compile Include=""" & dir & "/*.vb"" /></ItemGroup></Project>")
         Exec("dotnet", "build """ & Path.Combine(root, "src", "App.vbproj") & """ --no-restore -nologo -v q -p:BuildProjectReferences=false" &
              " -p:CustomAfterMicrosoftCommonTargets=" & Path.Combine(dir, "generated.targets") & " -p:OutDir=" & dir & "/out/ -p:IntermediateOutputPath=" & dir & "/obj/")
