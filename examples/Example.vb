@@ -8,7 +8,8 @@ Module Example
         Dim file = If(args.Length > 1, args(1), "")
         Select Case If(args.Length > 0, args(0), "")
             Case "dgv" : Application.Run(New WIN_QUATEVIK_DGV_Editor())
-            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv")
+            Case "xml" : Application.Run(New WIN_QUATEVIK_XML_Analyzer(file))
+            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv, xml <file.xml>")
         End Select
     End Sub
 End Module

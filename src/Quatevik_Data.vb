@@ -413,10 +413,10 @@ Public Class Quatevik_Data
         End While
 
         '--- --- extraction des lignes
-        While lst_Lines.Count() < lst_sLine.Count()
+        While lst_Lines.Count() < lst_sLine.Count() - 1
 
             addLine()
-            ary_sSplit = Quatevik_Tools.arrayToList(Split(lst_sLine.Item(lst_Lines.Count - 1), ";"))
+            ary_sSplit = Quatevik_Tools.arrayToList(Split(lst_sLine.Item(lst_Lines.Count), ";"))
             nIndex = 0
             While nIndex < ary_sSplit.Count
                 setCellValueString(nIndex, lst_Lines.Count - 1, ary_sSplit.Item(nIndex))

@@ -20,6 +20,7 @@ Public Class Quatevik_Document
             nCurrentDiv += 1
 
         End While
+        If Not sDebug Is Nothing Then sDebug = sDebug & sSSDebug
         Return True
     End Function
     Public Function Zero() As Boolean

@@ -1123,9 +1123,9 @@ Module Quatevik_Tools
         ReDim t_sB(DGV_Table.ColumnCount - 1)
 
         Do While n < t_sA.Length
-            ' Every cell in both rows must hold a value, since ToString is called on it directly.
-            t_sA(n) = DGV_Table.Rows(nIndexA).Cells.Item(n).Value.ToString
-            t_sB(n) = DGV_Table.Rows(nIndexB).Cells.Item(n).Value.ToString
+            ' CStr keeps an empty cell (Nothing, as in a row just added) empty.
+            t_sA(n) = CStr(DGV_Table.Rows(nIndexA).Cells.Item(n).Value)
+            t_sB(n) = CStr(DGV_Table.Rows(nIndexB).Cells.Item(n).Value)
             n = n + 1
         Loop
         DGV_Table.Rows(nIndexA).SetValues(t_sB)

@@ -54,7 +54,7 @@ Partial Class WIN_QUATEVIK_DGV_Editor
         '
         Me.BTN_XLS_Load.Location = New System.Drawing.Point(14, 12)
         Me.BTN_XLS_Load.Name = "BTN_XLS_Load"
-        Me.BTN_XLS_Load.Size = New System.Drawing.Size(75, 23)
+        Me.BTN_XLS_Load.Size = New System.Drawing.Size(75, 25)
         Me.BTN_XLS_Load.TabIndex = 1
         Me.BTN_XLS_Load.Text = "Load"
         Me.BTN_XLS_Load.UseVisualStyleBackColor = True
@@ -63,7 +63,7 @@ Partial Class WIN_QUATEVIK_DGV_Editor
         '
         Me.BTN_XLS_File.Location = New System.Drawing.Point(95, 12)
         Me.BTN_XLS_File.Name = "BTN_XLS_File"
-        Me.BTN_XLS_File.Size = New System.Drawing.Size(75, 23)
+        Me.BTN_XLS_File.Size = New System.Drawing.Size(75, 25)
         Me.BTN_XLS_File.TabIndex = 2
         Me.BTN_XLS_File.Text = "File"
         Me.BTN_XLS_File.UseVisualStyleBackColor = True
@@ -82,7 +82,7 @@ Partial Class WIN_QUATEVIK_DGV_Editor
         Me.BTN_XLS_Save.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.BTN_XLS_Save.Location = New System.Drawing.Point(697, 12)
         Me.BTN_XLS_Save.Name = "BTN_XLS_Save"
-        Me.BTN_XLS_Save.Size = New System.Drawing.Size(75, 23)
+        Me.BTN_XLS_Save.Size = New System.Drawing.Size(75, 25)
         Me.BTN_XLS_Save.TabIndex = 4
         Me.BTN_XLS_Save.Text = "XLS"
         Me.BTN_XLS_Save.UseVisualStyleBackColor = True
@@ -92,7 +92,7 @@ Partial Class WIN_QUATEVIK_DGV_Editor
         Me.BTN_CSV_Save.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.BTN_CSV_Save.Location = New System.Drawing.Point(697, 41)
         Me.BTN_CSV_Save.Name = "BTN_CSV_Save"
-        Me.BTN_CSV_Save.Size = New System.Drawing.Size(75, 23)
+        Me.BTN_CSV_Save.Size = New System.Drawing.Size(75, 25)
         Me.BTN_CSV_Save.TabIndex = 8
         Me.BTN_CSV_Save.Text = "CSV"
         Me.BTN_CSV_Save.UseVisualStyleBackColor = True
@@ -110,7 +110,7 @@ Partial Class WIN_QUATEVIK_DGV_Editor
         '
         Me.BTN_CSV_File.Location = New System.Drawing.Point(95, 42)
         Me.BTN_CSV_File.Name = "BTN_CSV_File"
-        Me.BTN_CSV_File.Size = New System.Drawing.Size(75, 23)
+        Me.BTN_CSV_File.Size = New System.Drawing.Size(75, 25)
         Me.BTN_CSV_File.TabIndex = 6
         Me.BTN_CSV_File.Text = "File"
         Me.BTN_CSV_File.UseVisualStyleBackColor = True
@@ -119,7 +119,7 @@ Partial Class WIN_QUATEVIK_DGV_Editor
         '
         Me.BTN_CSV_Load.Location = New System.Drawing.Point(14, 41)
         Me.BTN_CSV_Load.Name = "BTN_CSV_Load"
-        Me.BTN_CSV_Load.Size = New System.Drawing.Size(75, 23)
+        Me.BTN_CSV_Load.Size = New System.Drawing.Size(75, 25)
         Me.BTN_CSV_Load.TabIndex = 5
         Me.BTN_CSV_Load.Text = "Load"
         Me.BTN_CSV_Load.UseVisualStyleBackColor = True

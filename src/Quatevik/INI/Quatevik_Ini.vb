@@ -220,7 +220,7 @@ Public Class Quatevik_Ini
 
         oWriter.Close()
 
-        Return False
+        Return True
 
     End Function
 

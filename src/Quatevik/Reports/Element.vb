@@ -15,8 +15,7 @@ MustInherit	Public Class Element
     '-------------------------- Partie publique -----------------------------------
     '------------------------------------------------------------------------------
     Public Function getTagNumber(ByVal sTag As String) As Integer
-        ' AddTag treats a Find result of Count or more as absent, so an unknown tag gives a number
-        ' outside the list.
+        ' Find answers -3 for an unknown tag, a number outside the list.
         Return Find(sTag,lst_sTags)
     End Function
     
@@ -46,7 +45,7 @@ MustInherit	Public Class Element
 		nResult = -1
 		
 		nResult = Find(sTag,lst_sTags)
-		If (nResult >= lst_sTags.Count) Then lst_sTags.Add(sTag) : nResult = lst_sTags.Count - 1
+		If (nResult < 0) Then lst_sTags.Add(sTag) : nResult = lst_sTags.Count - 1
 		
 		Return nResult 
 	End Function

@@ -1,0 +1,129 @@
+''' <summary>
+''' The in-memory table Quatevik_Data, the grid helpers of Quatevik_Tools and the grid editor
+''' window.
+''' </summary>
+Public Class DataTests
+    Const People As String = "Name;City;Age" & vbCr & "Alice;Paris;31" & vbCr & "Bob;Lyon;42" & vbCr & "Carol;Nice;27"
+
+    Private Shared Function Grid() As DataGridView
+        Return New DataGridView With {.AllowUserToAddRows = False}
+    End Function
+
+    <Fact>
+    Sub ACsvGoesThroughAGridBackToCsvAndToExcelXml()
+        Dim csv = Path.GetTempFileName()
+        File.WriteAllText(csv, People)
+        Dim table As New Quatevik_Data()
+        Assert.True(table.LoadCSVFromFile(csv))
+        Dim g = Grid()
+        Assert.True(table.exportToDGV(g))
+        Assert.Equal("City", g.Columns(1).HeaderText)
+        Assert.Equal("Nice", g.Rows(2).Cells(1).Value)
+
+        Dim back As New Quatevik_Data()
+        Assert.True(back.LoadFromDGV(g))
+        Dim saved = Path.GetTempFileName()
+        Assert.True(back.SaveToCSV(saved))
+        Assert.Equal(People, File.ReadAllText(saved))
+
+        Dim xls = Path.GetTempFileName()
+        Assert.True(back.SaveToXml(xls))
+        Dim x As New System.Xml.XmlDocument()
+        x.Load(xls)
+        Dim rows = x.GetElementsByTagName("Row")
+        Assert.Equal(4, rows.Count)
+        Assert.Equal("Bob", rows(2).FirstChild.InnerText)
+        Assert.Equal("4", x.GetElementsByTagName("Table")(0).Attributes("ss:ExpandedRowCount").Value)
+    End Sub
+
+    <Fact>
+    Sub CsvTextTakesItsFirstLineAsTheColumnNames()
+        Dim table As New Quatevik_Data()
+        Assert.True(table.LoadCSVFromTxt(People))
+        Assert.Equal(3, table.getNumberOfLines())
+        Assert.Equal("Alice", table.getCellValueString("Name", 0))
+        Assert.Equal(27, table.getCellValueInteger("Age", 2))
+        Assert.False(table.LoadCSVFromTxt("   "))
+    End Sub
+
+    <Fact>
+    Sub CellsOutsideTheTableAndTextThatIsNoNumberGiveTheDocumentedAnswers()
+        Dim table As New Quatevik_Data(2, 1)
+        Assert.Equal(1, table.setColumnName(1, "n"))
+        Assert.Equal(-2, table.setColumnName(2, "x"))
+        Assert.False(table.setCellValueString(0, 1, "x"))
+        Assert.Equal("", table.getCellValueString("nope", 0))
+        Assert.True(table.setCellValueString("n", 0, "abc"))
+        Assert.Equal(0, table.getCellValueInteger("n", 0))
+        Assert.True(Double.IsNaN(table.getCellValueDouble("n", 0)))
+        Assert.Equal(-2, table.insertColumn(2, "end"))
+        Assert.Equal(2, table.addColumn("end", "d"))
+        Assert.Equal("d", table.getCellValueString(2, 0))
+        Assert.Equal(0, table.deleteColumn(0))
+        Assert.Equal("abc", table.getCellValueString(0, 0))
+        Dim empty As New Quatevik_Data()
+        Assert.False(empty.SaveToCSV(Path.GetTempFileName()))
+    End Sub
+
+    <Fact>
+    Sub TheGridHelpersImportExportAndMoveRowsEvenEmptyOnes()
+        Dim g = Grid()
+        Dim csv = Path.GetTempFileName()
+        File.WriteAllText(csv, People)
+        Assert.True(DGV_importCSV(g, csv))
+        Assert.False(DGV_exportCSV(g, "  "))
+        Dim xls As New TextBox With {.Text = Path.GetTempFileName()}
+        Assert.True(exportXLSFromDGV(g, xls))
+        Assert.Contains("<Data ss:Type=""String"">Carol</Data>", File.ReadAllText(xls.Text))
+
+        g.Rows.Add()
+        g.ClearSelection()
+        g.Rows(3).Selected = True
+        g.Rows(2).Selected = True
+        Assert.True(DGV_TopSelectedRows(g))
+        Assert.Equal({"Carol", Nothing, "Alice", "Bob"}, g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+        Assert.Equal({0, 1}, DGV_GetSelectedIndex(g))
+        Assert.True(DGV_DownSelectedRows(g))
+        Assert.Equal({"Alice", "Carol", Nothing, "Bob"}, g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+        Assert.False(DGV_SwitchRows(g, 1, 1))
+        Assert.False(DGV_SwitchRows(g, 1, 4))
+    End Sub
+
+    <Fact>
+    Sub AProgressCellRefusesAStepPastItsMaximum()
+        Dim g = Grid()
+        g.Columns.Add(New DataGridViewProgressColumn())
+        g.Rows.Add()
+        Dim cell = CType(g.Rows(0).Cells(0), DataGridViewProgressCell)
+        Assert.True(PGZero(cell, 10))
+        Assert.True(PGPlus(cell, 7))
+        Assert.False(PGPlus(cell, 4))
+        Assert.Equal(7, CInt(cell.Value))
+        cell.Minimum = 20
+        Assert.Equal(0, cell.Minimum)
+    End Sub
+
+    <Fact>
+    Sub TheGridEditorLoadsACsvAddsAndMovesRowsAndSavesIt()
+        Dim csv = Path.GetTempFileName()
+        File.WriteAllText(csv, People)
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_DGV_Editor()
+                       w.Show()
+                       w.SAI_CSV_Filename.Text = csv
+                       w.BTN_CSV_Load.PerformClick()
+                       Assert.Equal(3, w.DGV_Tableset.RowCount)
+                       w.BTN_Add_Row.PerformClick()
+                       w.DGV_Tableset.ClearSelection()
+                       w.DGV_Tableset.Rows(3).Selected = True
+                       w.BTN_Top.PerformClick()
+                       w.DGV_Tableset.Rows(0).SetValues("Dave", "Metz", "55")
+                       w.DGV_Tableset.ClearSelection()
+                       w.DGV_Tableset.Rows(1).Selected = True
+                       w.BTN_Bottom.PerformClick()
+                       w.BTN_CSV_Save.PerformClick()
+                   End Using
+               End Sub)
+        Assert.Equal("Name;City;Age" & vbCr & "Dave;Metz;55" & vbCr & "Bob;Lyon;42" & vbCr & "Carol;Nice;27" & vbCr & "Alice;Paris;31", File.ReadAllText(csv))
+    End Sub
+End Class
