@@ -19,7 +19,8 @@ Module Example
             Case "query" : Application.Run(New WIN_QUATEVIK_DTB_Query(New Quatevik.DTB.Quatevik_DTB_Connexion("", "", If(args.Length > 2, args(2), ""), file, "sql_server_ce")))
             Case "designer" : Application.Run(New WIN_QUATEVIK_DTB_Conception(New Quatevik.DTB.Quatevik_DTB_Schema(file), file))
             Case "codemaker" : Application.Run(New WIN_QUATEVIK_DTB_Code_Maker(New List(Of Quatevik.DTB.Quatevik_DTB_CODE_MAKER) From {New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_MySql(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_POSTGRE(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_SqlServer(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE(), New Quatevik.DTB.Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()}))
-            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv, ftp <ini> [folder local-folder], install <package> [ini], progress <package> <folder> [undo], connexion <ini>, manager, query <sdf> [password], designer <schema.xml>, codemaker")
+            Case "xml" : Application.Run(New WIN_QUATEVIK_XML_Analyzer(file))
+            Case Else : Console.WriteLine("Example <window> [file...]; windows: dgv, xml <file.xml>, ftp <ini> [folder local-folder], install <package> [ini], progress <package> <folder> [undo], connexion <ini>, manager, query <sdf> [password], designer <schema.xml>, codemaker")
         End Select
     End Sub
 End Module
