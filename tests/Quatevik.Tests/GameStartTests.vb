@@ -5,7 +5,7 @@ Public Class GameStartTests
     <Fact>
     Sub TheBoardOpensWithTheVoicesOfTheSpeechStandIn()
         Ui.Run(Sub()
-                   Dim board = Ui.Board()
+                   Dim board = Play.Board()
                    Dim english = Init.Talen.First(Function(t) t.Culture = "en-US")
                    Assert.Equal("en", english.Land)
                    Assert.Equal(english.Voice, board.txt_voice.Text)
@@ -16,7 +16,7 @@ Public Class GameStartTests
     <Fact>
     Sub SetupWithoutPlayersAsksAndCancelsOnNo()
         Ui.Run(Sub()
-                   Dim board = Ui.Board()
+                   Dim board = Play.Board()
                    Init.GameInSession = False
                    Dim stayedOpen As Boolean
                    Ui.WhenOpen(Of SetUpGame)(Sub(f)
@@ -39,7 +39,7 @@ Public Class GameStartTests
     <Fact>
     Sub OptionsSavesTheAutoMoveChoiceOnOk()
         Ui.Run(Sub()
-                   Dim board = Ui.Board()
+                   Dim board = Play.Board()
                    Dim expected = If(Init.AutomaticIfOnlyOneAvailable = 1, "7", "1")
                    Ui.WhenOpen(Of FrmOptions)(Sub(f)
                                                   f.chk_automove.Checked = Not f.chk_automove.Checked

@@ -6,6 +6,23 @@ Imports System.Reflection
 ''' die's result text, and the mouse on a pawn.
 ''' </summary>
 Module Play
+    Private Opened As Boolean
+
+    ''' <summary>
+    ''' The board as the game's start makes it: its default instance, shown once, on a first run
+    ''' in English.
+    ''' </summary>
+    Function Board() As Global.Quatevik.Quatevik
+        If Not Opened Then
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Global.My.MySettings.Default.Reset()
+            Global.My.MyProject.Forms.Quatevik.Show()
+            Application.DoEvents()
+            Opened = True
+        End If
+        Return Global.My.MyProject.Forms.Quatevik
+    End Function
+
     Sub Raise(c As Control, method As String, e As EventArgs)
         c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
@@ -14,7 +31,7 @@ Module Play
     ''' A new game of red and blue from the menu's Setup dialog; 0 is a human, 1 the computer.
     ''' </summary>
     Function NewGame(red As Integer, blue As Integer, Optional redAlias As String = "Ann", Optional blueAlias As String = "Bob") As Global.Quatevik.Quatevik
-        Dim board = Ui.Board()
+        Dim board = Play.Board()
         board.chk_speech.Checked = False
         Init.GameInSession = False
         Ui.WhenOpen(Of SetUpGame)(Sub(f)

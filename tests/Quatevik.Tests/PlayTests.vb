@@ -117,7 +117,7 @@ Public Class PlayTests
     <Fact>
     Sub TheTestButtonSpeaksWithTheVoiceRateAndVolumeOfOptionsAndClearEmptiesTheHistory()
         Ui.Run(Sub()
-                   Dim board = Ui.Board()
+                   Dim board = Play.Board()
                    Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "fake-espeak")
                    IO.Directory.CreateDirectory(dir)
                    Dim said = IO.Path.Combine(dir, "said")
