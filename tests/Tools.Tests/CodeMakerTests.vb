@@ -9,19 +9,19 @@ Public Class CodeMakerTests
 
     <Fact>
     Sub TheCodeMakerWindowWritesEachMakersScriptAndTheEnginesLoadThem()
-        Dim dir = Dtb.NewDir()
+        Dim dir = NewDir()
         Dim makers As New List(Of Quatevik_DTB_CODE_MAKER) From {
             New Quatevik_DTB_CODE_MAKER_SQL_MySql(), New Quatevik_DTB_CODE_MAKER_SQL_POSTGRE(), New Quatevik_DTB_CODE_MAKER_SQL_SqlServer(),
             New Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE(), New Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()}
         Ui.Run(Sub()
                    Using w As New WIN_QUATEVIK_DTB_Code_Maker(makers)
                        w.Show()
-                       Dtb.Find(Of TextBox)(w, "SAI_FileName").Text = Dtb.SchemaFile
+                       Find(Of TextBox)(w, "SAI_FileName").Text = Dtb.SchemaFile
                        For i = 0 To makers.Count - 1
-                           Dtb.Find(Of TextBox)(w, "SAI_Path").Text = Directory.CreateDirectory(Path.Combine(dir, i.ToString())).FullName
-                           Dtb.Find(Of ListBox)(w, "LIST_Generators").SelectedIndex = i
-                           Assert.Equal(makers(i).getDescription(), Dtb.Find(Of TextBox)(w, "TXT_Description").Text)
-                           Dtb.Find(Of TextBox)(w, "SAI_Prefix").Text = If(i = 1, "public", "")
+                           Find(Of TextBox)(w, "SAI_Path").Text = Directory.CreateDirectory(Path.Combine(dir, i.ToString())).FullName
+                           Find(Of ListBox)(w, "LIST_Generators").SelectedIndex = i
+                           Assert.Equal(makers(i).getDescription(), Find(Of TextBox)(w, "TXT_Description").Text)
+                           Find(Of TextBox)(w, "SAI_Prefix").Text = If(i = 1, "public", "")
                            Assert.True(w.generate())
                        Next
                    End Using
@@ -81,13 +81,13 @@ Public Class CodeMakerTests
     <Fact>
     Sub AMakerNeedsASchemaAndAnExistingFolder()
         Dim maker As New Quatevik_DTB_CODE_MAKER_SQL_MySql()
-        Assert.False(maker.generate(Dtb.NewDir()))
+        Assert.False(maker.generate(NewDir()))
         maker.setSchema(New Quatevik_DTB_Schema(Dtb.SchemaFile))
-        Assert.False(maker.generate(Path.Combine(Dtb.NewDir(), "missing")))
+        Assert.False(maker.generate(Path.Combine(NewDir(), "missing")))
         Assert.False(maker.setsFilename(" "))
         Assert.Equal(DTB_DEFAULT_CREATION_FILENAME, maker.getsFilename())
         Dim vb As New Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()
-        Assert.False(vb.generate(Dtb.NewDir()))
+        Assert.False(vb.generate(NewDir()))
     End Sub
 
 End Class

@@ -1,19 +1,10 @@
 Imports Quatevik.DTB
 
 ''' <summary>
-''' What the database tests share: a fresh folder, the example schema, the windows' controls by
-''' name, and the servers .ci/run starts.
+''' What the database tests share: the example schema and the servers .ci/run starts.
 ''' </summary>
 Module Dtb
     ReadOnly Property SchemaFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "schema.xml")
-
-    Function NewDir() As String
-        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "qv-dtb-" & Guid.NewGuid().ToString("N"))).FullName
-    End Function
-
-    Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return CType(parent.Controls.Find(name, True).Single(), T)
-    End Function
 
     ''' <summary>
     ''' Runs a program to its end and gives its standard output; a failure shows its error output.
@@ -92,7 +83,7 @@ Public Class DatabaseTests
 
     <Fact>
     Sub TheConnectionWindowConnectsTheChosenSavedCompactDatabase()
-        Dim dir = Dtb.NewDir()
+        Dim dir = NewDir()
         Dim sdf = NewCompact(dir, "saved.sdf")
         Dim ini = Path.Combine(dir, "connections.ini")
         File.WriteAllLines(ini, {"[connection0]", "name=Server", "srv=127.0.0.1", "dtb=Sales", "typ=sql_server",
@@ -101,12 +92,12 @@ Public Class DatabaseTests
                    Using w As New WIN_QUATEVIK_DTB_Connexion(ini)
                        Ui.WhenOpen(Of WIN_QUATEVIK_DTB_Connexion)(
                            Sub(f)
-                               Dim combo = Dtb.Find(Of ComboBox)(f, "COMBO_DTB")
+                               Dim combo = Find(Of ComboBox)(f, "COMBO_DTB")
                                Assert.Equal({"Server", "Compact"}, combo.Items.Cast(Of Object)().Select(Function(x) x.ToString()))
                                combo.SelectedIndex = 1
-                               Assert.Equal("A compact file", Dtb.Find(Of TextBox)(f, "TXT_Desc_DTB").Text)
-                               Dtb.Find(Of CheckBox)(f, "CHK_Mark_As_Default").Checked = True
-                               Dtb.Find(Of Button)(f, "BTN_Connection").PerformClick()
+                               Assert.Equal("A compact file", Find(Of TextBox)(f, "TXT_Desc_DTB").Text)
+                               Find(Of CheckBox)(f, "CHK_Mark_As_Default").Checked = True
+                               Find(Of Button)(f, "BTN_Connection").PerformClick()
                            End Sub)
                        w.ShowDialog()
                        Dim cnx = w.getTheSelectedConnection()
@@ -123,7 +114,7 @@ Public Class DatabaseTests
 
     <Fact>
     Sub TheConnectionObjectReportsRowCountsAndReadsIntoAGridAndAData()
-        Dim sdf = NewCompact(Dtb.NewDir(), "people.sdf")
+        Dim sdf = NewCompact(NewDir(), "people.sdf")
         Ui.Run(Sub()
                    Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", sdf, "sql_server_ce")
                    Assert.True(cnx.open())
@@ -198,7 +189,7 @@ Public Class DatabaseTests
 
     <Fact>
     Sub TheManagerCreatesAndAttachesCompactDatabasesAndRunsAndSavesQueries()
-        Dim dir = Dtb.NewDir()
+        Dim dir = NewDir()
         Dim attached = NewCompact(dir, "attached.sdf")
         Dim created = Path.Combine(dir, "created.sdf")
         Dim sql = Path.Combine(dir, "people.sql")
@@ -209,35 +200,35 @@ Public Class DatabaseTests
                            Dim file = f
                            Ui.WhenOpen(Of WIN_QUATEVIK_DTB_CreateCompactDTB)(
                                Sub(d)
-                                   Dtb.Find(Of TextBox)(d, "SAI_File").Text = file
-                                   Dtb.Find(Of TextBox)(d, "SAI_Password").Text = "pw"
-                                   Dtb.Find(Of Button)(d, "BTN_Create").PerformClick()
+                                   Find(Of TextBox)(d, "SAI_File").Text = file
+                                   Find(Of TextBox)(d, "SAI_Password").Text = "pw"
+                                   Find(Of Button)(d, "BTN_Create").PerformClick()
                                End Sub)
                            Assert.True(w.addDTB(file = created))
                        Next
-                       Dim tree = Dtb.Find(Of TreeView)(w, "TREE_Databases")
+                       Dim tree = Find(Of TreeView)(w, "TREE_Databases")
                        Assert.Equal({created, attached}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
 
                        tree.SelectedNode = tree.Nodes(0).Nodes(0)
                        w.addQuery()
-                       Dim tabs = Dtb.Find(Of TabControl)(w, "TBCTRL_Query")
+                       Dim tabs = Find(Of TabControl)(w, "TBCTRL_Query")
                        Dim query = CType(tabs.TabPages(0).Controls(0), LAY_QUATEVIK_DTB_Query)
-                       Dim text = Dtb.Find(Of TextBox)(query, "TXT_Query")
+                       Dim text = Find(Of TextBox)(query, "TXT_Query")
                        text.Text = "CREATE TABLE person (id INTEGER PRIMARY KEY IDENTITY(1,1), name NVARCHAR(20));" & vbCrLf & "INSERT INTO person (name) VALUES ('Ann')"
-                       Dtb.Find(Of Button)(query, "BTN_Execute").PerformClick()
-                       Assert.Equal("Number of transactions : 1", Dtb.Find(Of Label)(query, "LAB_Info").Text)
+                       Find(Of Button)(query, "BTN_Execute").PerformClick()
+                       Assert.Equal("Number of transactions : 1", Find(Of Label)(query, "LAB_Info").Text)
                        text.Text = "-- everyone" & vbCrLf & "SELECT id, name FROM person"
-                       Dtb.Find(Of Button)(query, "BTN_Execute").PerformClick()
-                       Dim grid = Dtb.Find(Of DataGridView)(query, "DGV_Results")
+                       Find(Of Button)(query, "BTN_Execute").PerformClick()
+                       Dim grid = Find(Of DataGridView)(query, "DGV_Results")
                        Assert.Equal({"1", "Ann"}, grid.Rows.Cast(Of DataGridViewRow)().Single().Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))
                        Assert.True(query.saveFile(sql))
 
                        w.addQuery(sql)
                        Dim reloaded = CType(tabs.TabPages(1).Controls(0), LAY_QUATEVIK_DTB_Query)
-                       Assert.Equal(text.Text, Dtb.Find(Of TextBox)(reloaded, "TXT_Query").Text)
-                       Assert.Equal(sql, Dtb.Find(Of Label)(reloaded, "LAB_Name").Text)
+                       Assert.Equal(text.Text, Find(Of TextBox)(reloaded, "TXT_Query").Text)
+                       Assert.Equal(sql, Find(Of Label)(reloaded, "LAB_Name").Text)
                        tabs.SelectedIndex = 1
-                       Dtb.Find(Of Button)(reloaded, "BTN_Quit").PerformClick()
+                       Find(Of Button)(reloaded, "BTN_Quit").PerformClick()
                        Assert.Equal(1, tabs.TabPages.Count)
                    End Using
                End Sub)
@@ -245,7 +236,7 @@ Public Class DatabaseTests
 
     <Fact>
     Sub TheQueryWindowExportsItsResultAndHandsTheFileToExcel()
-        Dim dir = Dtb.NewDir()
+        Dim dir = NewDir()
         Dim sdf = NewCompact(dir, "export.sdf")
         Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", sdf, "sql_server_ce")
         cnx.open()
@@ -257,11 +248,11 @@ Public Class DatabaseTests
         Ui.Run(Sub()
                    Using w As New WIN_QUATEVIK_DTB_Query(cnx)
                        w.Show()
-                       Dtb.Find(Of TextBox)(w, "SAI_Query").Text = "SELECT id, name FROM person"
-                       Dtb.Find(Of Button)(w, "BTN_Executer").PerformClick()
-                       Assert.Equal(1, Dtb.Find(Of DataGridView)(w, "DGV_Resultat").Rows.Count)
-                       Dtb.Find(Of TextBox)(w, "SAI_FileName").Text = xls
-                       Dtb.Find(Of Button)(w, "BTN_XLS").PerformClick()
+                       Find(Of TextBox)(w, "SAI_Query").Text = "SELECT id, name FROM person"
+                       Find(Of Button)(w, "BTN_Executer").PerformClick()
+                       Assert.Equal(1, Find(Of DataGridView)(w, "DGV_Resultat").Rows.Count)
+                       Find(Of TextBox)(w, "SAI_FileName").Text = xls
+                       Find(Of Button)(w, "BTN_XLS").PerformClick()
                    End Using
                End Sub)
         Assert.Contains("<Data ss:Type=""String"">Ann</Data>", File.ReadAllText(xls))
@@ -274,7 +265,7 @@ Public Class DatabaseTests
 
     <Fact>
     Sub ACompactDatabaseIsBuiltFromASchema()
-        Dim dir = Dtb.NewDir()
+        Dim dir = NewDir()
         Dim oSch As New Quatevik_DTB_Schema(Dtb.SchemaFile)
         Dim sdf = Path.Combine(dir, "shop.sdf")
         Assert.True(SQL_CE_CreateCompact(sdf, Path.Combine(dir, "sql"), oSch, "pw"))

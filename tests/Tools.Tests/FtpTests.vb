@@ -7,16 +7,6 @@ Imports Quatevik.FTP
 <Collection("vsftpd")>
 Public Class FtpTests
 
-    Private Shared Function NewDir() As String
-        Dim d = Path.Combine(Path.GetTempPath(), "ftp-" & Path.GetRandomFileName())
-        Directory.CreateDirectory(d)
-        Return d
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(f As Control, name As String) As T
-        Return DirectCast(f.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Served(name As String) As Byte()
         Return File.ReadAllBytes(Path.Combine(FtpServer.Root(), name))
     End Function
@@ -34,11 +24,11 @@ Public Class FtpTests
         Ui.Run(Sub()
                    Using w As New WIN_QUATEVIK_FTP_Connexion(ini)
                        Ui.WhenOpen(Of WIN_QUATEVIK_FTP_Connexion)(Sub(f)
-                                                                       Dim combo = Ctl(Of ComboBox)(f, "COMBO_FTP")
+                                                                       Dim combo = Find(Of ComboBox)(f, "COMBO_FTP")
                                                                        names = combo.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
                                                                        combo.SelectedIndex = 1
-                                                                       desc = Ctl(Of TextBox)(f, "TXT_Desc_DTB").Text
-                                                                       Ctl(Of Button)(f, "BTN_Connection").PerformClick()
+                                                                       desc = Find(Of TextBox)(f, "TXT_Desc_DTB").Text
+                                                                       Find(Of Button)(f, "BTN_Connection").PerformClick()
                                                                    End Sub)
                        w.ShowDialog()
                        oFTP = w.getTheSelectedFTP()

@@ -7,12 +7,6 @@ Imports Quatevik.MSG
 <Collection("vsftpd")>
 Public Class MsgTests
 
-    Private Shared Function NewDir() As String
-        Dim d = Path.Combine(Path.GetTempPath(), "msg-" & Path.GetRandomFileName())
-        Directory.CreateDirectory(d)
-        Return d
-    End Function
-
     <Fact>
     Sub AMessageInTwoLanguagesIsSavedAndLoadedBack()
         Dim file = Path.Combine(NewDir(), "news.msg")

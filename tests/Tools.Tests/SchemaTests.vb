@@ -8,7 +8,7 @@ Public Class SchemaTests
 
     <Fact>
     Sub ASchemaLoadsSavesImportsAndItsSavedFileLoadsBackTheSame()
-        Dim dir = Dtb.NewDir()
+        Dim dir = NewDir()
         Dim oSch As New Quatevik_DTB_Schema()
         Assert.True(oSch.load(Dtb.SchemaFile))
         Assert.Equal({"Shop", "Sales"}, oSch.getModulesName())
@@ -34,7 +34,7 @@ Public Class SchemaTests
 
     <Fact>
     Sub LoadRejectsOtherFilesAndLeavesTheSchemaEmpty()
-        Dim dir = Dtb.NewDir()
+        Dim dir = NewDir()
         Dim oSch As New Quatevik_DTB_Schema(Dtb.SchemaFile)
         File.WriteAllText(Path.Combine(dir, "other.xml"), "<?xml version=""1.0""?><Other><Modules/></Other>")
         File.WriteAllText(Path.Combine(dir, "bare.xml"), "<?xml version=""1.0""?><Quatevik_DTB/>")
@@ -115,29 +115,29 @@ Public Class SchemaTests
 
     <Fact>
     Sub TheDesignerShowsTheSelectedTablesColumnsAndSavesAnEdit()
-        Dim file = Path.Combine(Dtb.NewDir(), "schema.xml")
+        Dim file = Path.Combine(NewDir(), "schema.xml")
         System.IO.File.Copy(Dtb.SchemaFile, file)
         Ui.Run(Sub()
                    Using w As New WIN_QUATEVIK_DTB_Conception(New Quatevik_DTB_Schema(file), file)
                        w.Show()
-                       Dim tree = Dtb.Find(Of TreeView)(w, "TREE_Module_Table")
+                       Dim tree = Find(Of TreeView)(w, "TREE_Module_Table")
                        Assert.Equal({"Shop [Author = Alex]", "Sales [Author = Alex]"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
                        tree.SelectedNode = tree.Nodes(0)
-                       Assert.Equal("2024-01-15", Dtb.Find(Of TextBox)(w, "SAI_DT").Text)
+                       Assert.Equal("2024-01-15", Find(Of TextBox)(w, "SAI_DT").Text)
                        tree.SelectedNode = tree.Nodes(0).Nodes(1)
                        Assert.Equal("shop_customer #Customer", tree.SelectedNode.Text)
-                       Dim columns = Dtb.Find(Of Control)(w, "PNL_Columns").Controls
+                       Dim columns = Find(Of Control)(w, "PNL_Columns").Controls
                        Assert.Equal(2, columns.Count)
-                       Assert.Equal("unique", Dtb.Find(Of ComboBox)(columns(0), "COMBO_Key").SelectedItem)
-                       Assert.Equal("n", Dtb.Find(Of ComboBox)(columns(0), "COMBO_Type").SelectedItem)
-                       Assert.Equal("Shop.Person.Id", Dtb.Find(Of TextBox)(columns(0), "SAI_Foreign").Text)
-                       Assert.Equal("0", Dtb.Find(Of TextBox)(columns(1), "SAI_Default").Text)
+                       Assert.Equal("unique", Find(Of ComboBox)(columns(0), "COMBO_Key").SelectedItem)
+                       Assert.Equal("n", Find(Of ComboBox)(columns(0), "COMBO_Type").SelectedItem)
+                       Assert.Equal("Shop.Person.Id", Find(Of TextBox)(columns(0), "SAI_Foreign").Text)
+                       Assert.Equal("0", Find(Of TextBox)(columns(1), "SAI_Default").Text)
 
-                       Dtb.Find(Of TextBox)(columns(1), "SAI_Default").Text = "10"
-                       Dtb.Find(Of ComboBox)(columns(1), "COMBO_Type").SelectedItem = "l"
-                       Dtb.Find(Of CheckBox)(columns(1), "CHK_Nullable").Checked = True
-                       Dtb.Find(Of Button)(w, "BTN_Save").PerformClick()
-                       Dtb.Find(Of Button)(w, "BTN_Quit").PerformClick()
+                       Find(Of TextBox)(columns(1), "SAI_Default").Text = "10"
+                       Find(Of ComboBox)(columns(1), "COMBO_Type").SelectedItem = "l"
+                       Find(Of CheckBox)(columns(1), "CHK_Nullable").Checked = True
+                       Find(Of Button)(w, "BTN_Save").PerformClick()
+                       Find(Of Button)(w, "BTN_Quit").PerformClick()
                        Assert.False(w.Visible)
                    End Using
                End Sub)

@@ -8,16 +8,6 @@ Imports Quatevik.UP
 ''' </summary>
 Public Class UpTests
 
-    Private Shared Function NewDir() As String
-        Dim d = Path.Combine(Path.GetTempPath(), "up-" & Path.GetRandomFileName())
-        Directory.CreateDirectory(d)
-        Return d
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(f As Control, name As String) As T
-        Return DirectCast(f.Controls.Find(name, True)(0), T)
-    End Function
-
     ''' <summary>Puts a file into the package, as a program that builds packages does.</summary>
     Private Shared Sub Put(pkg As String, name As String, data As Byte())
         Using p = Package.Open(pkg, FileMode.OpenOrCreate)
@@ -135,22 +125,22 @@ Public Class UpTests
         Dim result = ""
         Ui.Run(Sub()
                    Ui.WhenOpen(Of WIN_QUATEVIK_MSG_LIST_Message_View)(Sub(f)
-                                                                            listed = Ctl(Of ListBox)(f, "LIST_Msg").Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
-                                                                            shown = Ctl(Of TextBox)(f, "TXT_Msg").Text
-                                                                            Ctl(Of Button)(f, "BTN_Quit").PerformClick()
+                                                                            listed = Find(Of ListBox)(f, "LIST_Msg").Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
+                                                                            shown = Find(Of TextBox)(f, "TXT_Msg").Text
+                                                                            Find(Of Button)(f, "BTN_Quit").PerformClick()
                                                                         End Sub)
                    Ui.WhenOpen(Of WIN_QUATEVIK_UP_Licence)(Sub(f)
-                                                                pictured = Ctl(Of PictureBox)(f, "IMG_Msg").Image IsNot Nothing
+                                                                pictured = Find(Of PictureBox)(f, "IMG_Msg").Image IsNot Nothing
                                                                 Ui.Answer("OK")
-                                                                Ctl(Of Button)(f, "BTN_Next").PerformClick()
+                                                                Find(Of Button)(f, "BTN_Next").PerformClick()
                                                                 refused = f.Visible
-                                                                Ctl(Of CheckBox)(f, "CHK_Agree").Checked = True
-                                                                Ctl(Of Button)(f, "BTN_Next").PerformClick()
+                                                                Find(Of CheckBox)(f, "CHK_Agree").Checked = True
+                                                                Find(Of Button)(f, "BTN_Next").PerformClick()
                                                             End Sub)
                    Ui.WhenOpen(Of WIN_QUATEVIK_UP_Deploy)(Sub(f)
-                                                               proposed = Ctl(Of TextBox)(f, "SAI_Path").Text
-                                                               Ctl(Of TextBox)(f, "SAI_Path").Text = chosen
-                                                               Ctl(Of Button)(f, "BTN_Next").PerformClick()
+                                                               proposed = Find(Of TextBox)(f, "SAI_Path").Text
+                                                               Find(Of TextBox)(f, "SAI_Path").Text = chosen
+                                                               Find(Of Button)(f, "BTN_Next").PerformClick()
                                                            End Sub)
                    result = Quatevik.UP.Globals.install(oUp, Path.Combine(dir, "up.ini"), Path.Combine(dir, "temp"), "en")
                End Sub)
