@@ -34,7 +34,17 @@ Namespace System.Speech.Synthesis
         ''' <summary>0 to 100, handed to espeak-ng as its amplitude.</summary>
         Public Property Volume As Integer = 100
 
+        ''' <summary>
+        ''' Asked of espeak-ng once a process: the game makes a synthesizer, and selects its voice, for
+        ''' every message it speaks.
+        ''' </summary>
+        Private Shared ReadOnly Installed As New Lazy(Of ReadOnlyCollection(Of InstalledVoice))(AddressOf ListVoices)
+
         Public Function GetInstalledVoices() As ReadOnlyCollection(Of InstalledVoice)
+            Return Installed.Value
+        End Function
+
+        Private Shared Function ListVoices() As ReadOnlyCollection(Of InstalledVoice)
             Dim voices As New List(Of InstalledVoice)
             Dim lines = Run("--voices", True).Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
             ' Columns: Pty Language Age/Gender VoiceName File [Other Languages]; the first line is the header.
