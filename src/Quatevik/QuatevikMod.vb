@@ -132,20 +132,22 @@ Public Module QuatevikMod
         Dim k As Integer = PawnIndex(Pion.Tag)
         Dim Kleur As String = Pawns(k).MyColor
         Dim Oud As Integer = MatrixPos4KwadrantMember(Pawns(k).MyCurrentLocation)
+        Dim OudHome As Integer = HomeIndex(Kleur, Pawns(k).MyCurrentLocation)
         If Oud <> -1 AndAlso Matrixpos(Oud).InUseBy = Pawns(k).MyTag Then
             Matrixpos(Oud).InUseBy = Nobody
             Matrixpos(Oud).PawnHandle = Nobody
-        ElseIf HomeIndex(Kleur, Pawns(k).MyCurrentLocation) <> -1 Then
-            HomeOf(Kleur)(HomeIndex(Kleur, Pawns(k).MyCurrentLocation)).InUseBy = Nobody
+        ElseIf OudHome <> -1 Then
+            HomeOf(Kleur)(OudHome).InUseBy = Nobody
         End If
 
         Dim Nieuw As Integer = MatrixPos4KwadrantMember(Bestemming.Name)
+        Dim NieuwHome As Integer = HomeIndex(Kleur, Bestemming.Name)
         If Nieuw <> -1 Then
             Matrixpos(Nieuw).InUseBy = Pawns(k).MyTag
             Matrixpos(Nieuw).PawnHandle = Pawns(k).MyTag
             Pawns(k).CurrentDistanceFromHome = StepsToEntry(Kleur, Nieuw) + 1
-        ElseIf HomeIndex(Kleur, Bestemming.Name) <> -1 Then
-            HomeOf(Kleur)(HomeIndex(Kleur, Bestemming.Name)).InUseBy = Pawns(k).MyTag
+        ElseIf NieuwHome <> -1 Then
+            HomeOf(Kleur)(NieuwHome).InUseBy = Pawns(k).MyTag
             Pawns(k).CurrentDistanceFromHome = 0
         Else
             Pawns(k).CurrentDistanceFromHome = 40
