@@ -395,7 +395,7 @@ Public Class Quatevik_Data
         End If
 
         '--- --- initialisation
-        clColumn.lineClear()
+        clColumn = New Quatevik_Data_Line()
         lst_Lines.Clear()
 
         '--- --- découpage du fichier texte en ligne
@@ -444,7 +444,7 @@ Public Class Quatevik_Data
         End If
 
         '--- --- initialisation
-        clColumn.lineClear()
+        clColumn = New Quatevik_Data_Line()
         lst_Lines.Clear()
         '--- --- lecture du fichier
         Dim file As New System.IO.StreamReader(sFilename, System.Text.Encoding.Default)
@@ -626,7 +626,7 @@ Public Class Quatevik_Data
         sHeader = sHeader & vbTab & vbTab & vbTab & "<Row>" & vbCr
         nIndexColumn = 0
         While nIndexColumn < clColumn.ary_clCell.Count
-            sHeader = sHeader & vbTab & vbTab & vbTab & vbTab & "<Cell><Data ss:Type=""String"">" & Quatevik_Tools.NoSpace(clColumn.ary_clCell.Item(nIndexColumn).getString()) & "</Data></Cell>" & vbCr
+            sHeader = sHeader & vbTab & vbTab & vbTab & vbTab & "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(Quatevik_Tools.NoSpace(clColumn.ary_clCell.Item(nIndexColumn).getString())) & "</Data></Cell>" & vbCr
             nIndexColumn += 1
         End While
         sHeader = sHeader & vbTab & vbTab & vbTab & "</Row>" & vbCr
@@ -648,7 +648,7 @@ Public Class Quatevik_Data
                 If lst_nColumnText.Contains(nIndexColumn) = True Then
                     sHeader = sHeader & vbTab & vbTab & vbTab & vbTab & "<Cell ss:StyleID=""s57""><Data ss:Type=""DateTime"">" & Quatevik_Tools.NoSpace(lst_Lines.Item(nIndexLine).ary_clCell.Item(nIndexColumn).getString()) & "</Data></Cell>" & vbCr
                 Else
-                    sHeader = sHeader & vbTab & vbTab & vbTab & vbTab & "<Cell><Data ss:Type=""String"">" & Quatevik_Tools.NoSpace(lst_Lines.Item(nIndexLine).ary_clCell.Item(nIndexColumn).getString()) & "</Data></Cell>" & vbCr
+                    sHeader = sHeader & vbTab & vbTab & vbTab & vbTab & "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(Quatevik_Tools.NoSpace(lst_Lines.Item(nIndexLine).ary_clCell.Item(nIndexColumn).getString())) & "</Data></Cell>" & vbCr
                 End If
 
                 nIndexColumn += 1

@@ -47,6 +47,32 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Sub ASecondLoadIntoOneTableStartsFromItsOwnHeader()
+        Dim csv = Path.GetTempFileName()
+        File.WriteAllText(csv, "Client;Ville" & vbCr & "Chloé;Smith & Sons")
+        Dim table As New Quatevik_Data()
+        Assert.True(table.LoadCSVFromTxt(People))
+        Assert.True(table.LoadCSVFromFile(csv))
+        Assert.Equal(2, table.getNumberOfColumn())
+        Assert.True(table.LoadCSVFromTxt(People))
+        Assert.Equal(3, table.getNumberOfColumn())
+    End Sub
+
+    <Fact>
+    Sub AccentsAndAmpersandsSurviveACsvFileAndTheExcelXml()
+        Dim csv = Path.GetTempFileName()
+        File.WriteAllText(csv, "Client;Ville" & vbCr & "Chloé;Smith & Sons")
+        Dim table As New Quatevik_Data()
+        Assert.True(table.LoadCSVFromFile(csv))
+        Assert.Equal("Chloé", table.getCellValueString("Client", 0))
+        Dim xls = Path.GetTempFileName()
+        Assert.True(table.SaveToXml(xls))
+        Dim x As New System.Xml.XmlDocument()
+        x.Load(xls)
+        Assert.Equal("Smith & Sons", x.GetElementsByTagName("Row")(1).LastChild.InnerText)
+    End Sub
+
+    <Fact>
     Sub CellsOutsideTheTableAndTextThatIsNoNumberGiveTheDocumentedAnswers()
         Dim table As New Quatevik_Data(2, 1)
         Assert.Equal(1, table.setColumnName(1, "n"))

@@ -52,6 +52,16 @@ Public Class SepaTests
     End Sub
 
     <Fact>
+    Sub TheGroupHeaderEscapesItsTextsAndTheAmendmentFlagIsASchemaBoolean()
+        Dim s = TwoDebtors()
+        s.setName("Dupont & Fils")
+        Dim ns As XmlNamespaceManager = Nothing
+        Dim x = Written(s, ns)
+        Assert.Equal("Dupont & Fils", x.SelectSingleNode("//p:GrpHdr/p:InitgPty/p:Nm", ns).InnerText)
+        Assert.All(x.SelectNodes("//p:AmdmntInd", ns).Cast(Of XmlNode)(), Sub(n) Assert.Equal("false", n.InnerText))
+    End Sub
+
+    <Fact>
     Sub AmountsAreWrittenWithADotInEveryCultureAndUnknownCurrenciesAreEuros()
         Dim s = TwoDebtors()
         Dim d = s.lst_Cdtr(0).lst_Dbt(0)

@@ -148,7 +148,7 @@ Public Class SEPA
         oWriter.Write(s)
         oWriter.Flush()
 
-        s = vbTab & vbTab & vbTab & "<MsgId>" & getMsgId() & "</MsgId>" & vbCr
+        s = vbTab & vbTab & vbTab & "<MsgId>" & System.Security.SecurityElement.Escape(getMsgId()) & "</MsgId>" & vbCr
         oWriter.Write(s)
         oWriter.Flush()
 
@@ -167,7 +167,7 @@ Public Class SEPA
         oWriter.Write(s)
         oWriter.Flush()
 
-        s = vbTab & vbTab & vbTab & vbTab & vbTab & "<Nm>" & getName() & "</Nm>" & vbCr
+        s = vbTab & vbTab & vbTab & vbTab & vbTab & "<Nm>" & System.Security.SecurityElement.Escape(getName()) & "</Nm>" & vbCr
         oWriter.Write(s)
         oWriter.Flush()
 
@@ -175,11 +175,11 @@ Public Class SEPA
         oWriter.Write(s)
         oWriter.Flush()
 
-        s = vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "<TwnNm>" & getCity() & "</TwnNm>" & vbCr
+        s = vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "<TwnNm>" & System.Security.SecurityElement.Escape(getCity()) & "</TwnNm>" & vbCr
         oWriter.Write(s)
         oWriter.Flush()
 
-        s = vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "<Ctry>" & getCountry() & "</Ctry>" & vbCr
+        s = vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "<Ctry>" & System.Security.SecurityElement.Escape(getCountry()) & "</Ctry>" & vbCr
         oWriter.Write(s)
         oWriter.Flush()
 
@@ -195,7 +195,7 @@ Public Class SEPA
         oWriter.Write(s)
         oWriter.Flush()
 
-        s = vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "<BICOrBEI>" & sBic & "</BICOrBEI>" & vbCr
+        s = vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "<BICOrBEI>" & System.Security.SecurityElement.Escape(sBic) & "</BICOrBEI>" & vbCr
         oWriter.Write(s)
         oWriter.Flush()
 

@@ -273,7 +273,7 @@ Namespace Quatevik.SEPA
             sRet = sRet & SEPA_Dbt_Tab & vbTab & vbTab & "<MndtRltdInf>"
             sRet = sRet & SEPA_Dbt_Tab & vbTab & vbTab & vbTab & "<MndtId>" & System.Security.SecurityElement.Escape(Me.sKey) & "</MndtId>"
             sRet = sRet & SEPA_Dbt_Tab & vbTab & vbTab & vbTab & "<DtOfSgntr>" & System.Security.SecurityElement.Escape(Me.sDateOfSign) & "</DtOfSgntr>"
-            sRet = sRet & SEPA_Dbt_Tab & vbTab & vbTab & vbTab & "<AmdmntInd>False</AmdmntInd>"
+            sRet = sRet & SEPA_Dbt_Tab & vbTab & vbTab & vbTab & "<AmdmntInd>false</AmdmntInd>"
             sRet = sRet & SEPA_Dbt_Tab & vbTab & vbTab & "</MndtRltdInf>"
             sRet = sRet & SEPA_Dbt_Tab & vbTab & "</DrctDbtTx>"
             sRet = sRet & SEPA_Dbt_Tab & vbTab & "<DbtrAgt>"
