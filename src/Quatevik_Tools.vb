@@ -1718,7 +1718,7 @@ Module Quatevik_Tools
         sStreamOut.Close()
         sStreamIn.Close()
 
-        opc.CreateRelationship(New Uri(sPackFileNameTemp, UriKind.Relative), TargetMode.Internal, "application/octet-stream", Replace(sPackFileNameTemp, "/", "_"))
+        If Not opc.RelationshipExists(Replace(sPackFileNameTemp, "/", "_")) Then opc.CreateRelationship(New Uri(sPackFileNameTemp, UriKind.Relative), TargetMode.Internal, "application/octet-stream", Replace(sPackFileNameTemp, "/", "_"))
 
         opc.Close()
         Return True

@@ -55,20 +55,22 @@ Module Ui
     End Sub
 
     ''' <summary>
-    ''' Clicks the button with this text on the next message box.
+    ''' Clicks the button with this text on the next message box; with every, on each one until the
+    ''' timer returned is disposed.
     ''' </summary>
-    Sub Answer(buttonText As String)
+    Function Answer(buttonText As String, Optional every As Boolean = False) As IDisposable
         Dim tick As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler tick.Tick, Sub()
                                   For Each f In Application.OpenForms.OfType(Of Form)().ToList()
                                       Dim b = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = buttonText)
                                       If b IsNot Nothing Then
-                                          tick.Dispose()
+                                          If Not every Then tick.Dispose()
                                           b.PerformClick()
                                           Return
                                       End If
                                   Next
                               End Sub
         tick.Start()
-    End Sub
+        Return tick
+    End Function
 End Module

@@ -58,6 +58,38 @@ Public Class FtpTests
     End Sub
 
     <Fact>
+    Sub AFolderComesIntoARelativeLocalFolder()
+        Dim oFTP As New QUATEVIK_FTP("127.0.0.1:2126", "anonymous", "guest")
+        Dim cwd = Environment.CurrentDirectory
+        Environment.CurrentDirectory = NewDir()
+        Try
+            Ui.Run(Sub()
+                       Using Ui.Answer("OK", True)
+                           Assert.True(oFTP.ImportFiles("docs/", "local", New ProgressBar(), New ProgressBar()))
+                       End Using
+                   End Sub)
+            Assert.Equal({"a.txt", Path.Combine("sub", "b.txt")}, Directory.GetFiles("local", "*", SearchOption.AllDirectories).Select(Function(f) f.Substring(6)).OrderBy(Function(f) f).ToArray())
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
+    End Sub
+
+    <Fact>
+    Sub AListingLongerThanOneReadComesWhole()
+        Dim many = Path.Combine(FtpServer.Root(), "many")
+        Dim names = Enumerable.Range(0, 300).Select(Function(i) $"many-file-{i:000}.txt").ToArray()
+        Directory.CreateDirectory(many)
+        Try
+            For Each n In names
+                File.WriteAllText(Path.Combine(many, n), "")
+            Next
+            Assert.Equal(names, New QUATEVIK_FTP("127.0.0.1:2126", "anonymous", "guest").getListOfFiles("many/").OrderBy(Function(f) f).ToArray())
+        Finally
+            Directory.Delete(many, True)
+        End Try
+    End Sub
+
+    <Fact>
     Sub SavedConnectionsReadBackWhole()
         Dim ini = Path.Combine(NewDir(), "ftp.ini")
         File.WriteAllText(ini, "")

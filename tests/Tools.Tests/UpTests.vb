@@ -27,7 +27,7 @@ Public Class UpTests
     End Function
 
     <Fact>
-    Sub APackageIsSavedLoadedDeployedAndRolledBack()
+    Sub APackageIsSavedLoadedDeployedRolledBackAndDeployedAgain()
         Dim dir = NewDir()
         Dim app = Path.Combine(dir, "app")
         Directory.CreateDirectory(app)
@@ -52,6 +52,13 @@ Public Class UpTests
 
         Assert.True(back.undoTasks())
         Assert.Equal(before, Listing(app))
+
+        ' The package already holds the saved files of the first deploy.
+        Dim again = Path.Combine(dir, "again")
+        Directory.CreateDirectory(again)
+        File.WriteAllText(Path.Combine(again, "b.txt"), "b")
+        Assert.True(New Quatevik_Up(pkg, again).doTasks())
+        Assert.Equal({"b.txt=new b", "new.txt=new"}, Listing(again))
     End Sub
 
     <Fact>
@@ -95,11 +102,9 @@ Public Class UpTests
         Assert.False(oUp.load())
     End Sub
 
-    <Fact>
-    Sub TheWizardShowsMessagesAsksTheLicenceAndDeploysIntoTheChosenFolder()
-        Dim dir = NewDir()
+    ''' <summary>Two messages, a licence, the deploy window's texts and one file to create.</summary>
+    Private Shared Function WizardPackage(dir As String) As Quatevik_Up
         Dim pkg = Path.Combine(dir, "update.zip")
-        Dim chosen = Path.Combine(dir, "chosen")
         For Each m In {"a.msg", "b.msg", "terms.lic"}
             Dim oMsg As New Quatevik_Msg()
             oMsg.setTitle("en", "Title " & m)
@@ -116,7 +121,14 @@ Public Class UpTests
         oUp.setFileName(pkg)
         oUp.addOp(New Quatevik_Up_Ops_CRT("files/new.txt", "new.txt"))
         oUp.save()
+        Return oUp
+    End Function
 
+    <Fact>
+    Sub TheWizardShowsMessagesAsksTheLicenceAndDeploysIntoTheChosenFolder()
+        Dim dir = NewDir()
+        Dim oUp = WizardPackage(dir)
+        Dim chosen = Path.Combine(dir, "chosen")
         Dim listed As String() = Nothing
         Dim shown = ""
         Dim refused = False
@@ -151,5 +163,31 @@ Public Class UpTests
         Assert.Equal(Path.Combine(dir, "default"), proposed)
         Assert.Equal(chosen, result)
         Assert.Equal({"new.txt=new"}, Listing(chosen))
+    End Sub
+
+    <Fact>
+    Sub BackInTheDeployWindowGoesBackToTheLicence()
+        Dim dir = NewDir()
+        Dim oUp = WizardPackage(dir)
+        Dim licences = 0
+        Dim result = "not run"
+        Ui.Run(Sub()
+                   Dim agree = Sub(f As WIN_QUATEVIK_UP_Licence)
+                                   licences += 1
+                                   Find(Of CheckBox)(f, "CHK_Agree").Checked = True
+                                   Find(Of Button)(f, "BTN_Next").PerformClick()
+                               End Sub
+                   Ui.WhenOpen(Of WIN_QUATEVIK_MSG_LIST_Message_View)(Sub(f) Find(Of Button)(f, "BTN_Quit").PerformClick())
+                   Ui.WhenOpen(Of WIN_QUATEVIK_UP_Licence)(agree)
+                   Ui.WhenOpen(Of WIN_QUATEVIK_UP_Deploy)(Sub(f)
+                                                               Find(Of Button)(f, "BTN_Previous").PerformClick()
+                                                               Ui.WhenOpen(Of WIN_QUATEVIK_UP_Licence)(agree)
+                                                               Ui.WhenOpen(Of WIN_QUATEVIK_UP_Deploy)(Sub(g) Find(Of Button)(g, "BTN_Cancel").PerformClick())
+                                                           End Sub)
+                   result = Quatevik.UP.Globals.install(oUp, Path.Combine(dir, "up.ini"), Path.Combine(dir, "temp"), "en")
+               End Sub)
+        Assert.Equal(2, licences)
+        Assert.Equal("", result)
+        Assert.False(Directory.Exists(Path.Combine(dir, "default")))
     End Sub
 End Class

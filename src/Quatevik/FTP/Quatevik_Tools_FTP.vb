@@ -293,9 +293,7 @@ Namespace Quatevik.FTP
             Dim oList As IList(Of String) = New List(Of String)
             Dim oFTPResponse As System.Net.FtpWebResponse
             Dim stFilesList As System.IO.Stream = Nothing
-            Dim buffer As Byte()
             Dim sCompleteList As String = ""
-            Dim nStart As Integer = 0
             Dim sFTPFolder As String
 
             ' Nothing returns an empty list, while a blank string lists the base URL itself.
@@ -318,20 +316,14 @@ Namespace Quatevik.FTP
             oFTPResponse = DirectCast(oFTP.GetResponse(), System.Net.FtpWebResponse)
 
             stFilesList = oFTPResponse.GetResponseStream()
-            ' One Read call fills at most 4096 bytes. Only what that call returns is decoded
-            ' below.
-            buffer = New Byte(4095) {}
-
-            stFilesList.Read(buffer, nStart, buffer.Length)
-            ' GetString decodes the full buffer length. Whatever the Read did not fill stays zero
-            ' bytes and ends up after the last line of text.
-            sCompleteList = sCompleteList + System.Text.Encoding.UTF8.GetString(buffer)
+            ' The whole listing is read, however long it is.
+            sCompleteList = sCompleteList + New System.IO.StreamReader(stFilesList, System.Text.Encoding.UTF8).ReadToEnd()
             oFTPResponse.Close()
 
             oList = Quatevik_Tools.StrToLines(sCompleteList, True)
 
             If oList.Count > 0 Then
-                ' The last entry produced from the decoded text is dropped before returning.
+                ' The listing ends with a line end, so its last entry is empty and is dropped.
                 oList.RemoveAt(oList.Count - 1)
             End If
 
@@ -546,8 +538,8 @@ Namespace Quatevik.FTP
                 ' A listed name holding ".." or a rooted path would resolve outside sCopyName.
                 ' Such an entry is reported as failed and skipped. OrElse keeps ImportFile from
                 ' running when the check fails.
-                If Not isInsideFolder(sCopyName, sCopyName + "\" + oListFiles(i)) OrElse _
-                   Not ImportFile(sFolder + "/" + oListFiles(i), sCopyName + "\" + oListFiles(i), PG_DL) Then
+                If Not isInsideFolder(sCopyName, Path.Combine(sCopyName, oListFiles(i))) OrElse _
+                   Not ImportFile(sFolder + "/" + oListFiles(i), Path.Combine(sCopyName, oListFiles(i)), PG_DL) Then
                     ' A failed file shows a message and the loop continues. The function still
                     ' returns True.
                     MsgBox("Download File " + sFolder + "/" + oListFiles(i) + " ... Failed", MsgBoxStyle.Critical, "Public Class QUATEVIK_FTP, Public Function ImportFiles")
@@ -559,8 +551,8 @@ Namespace Quatevik.FTP
             REM //Download all sub directory
             i = 0
             While i < oListFolder.Count
-                If Not isInsideFolder(sCopyName, sCopyName + "\" + oListFolder(i)) OrElse _
-                   Not ImportFiles(sFolder + "/" + oListFolder(i) + "/", sCopyName + "\" + oListFolder(i), Nothing, PG_DL) Then
+                If Not isInsideFolder(sCopyName, Path.Combine(sCopyName, oListFolder(i))) OrElse _
+                   Not ImportFiles(sFolder + "/" + oListFolder(i) + "/", Path.Combine(sCopyName, oListFolder(i)), Nothing, PG_DL) Then
                     MsgBox("Download Sub Directory " + sFolder + "/" + oListFolder(i) + " ... Failed", MsgBoxStyle.Critical, "Public Class QUATEVIK_FTP, Public Function ImportFiles")
                 End If
                 Quatevik_Tools.PGPlus(PG_Total, 1)

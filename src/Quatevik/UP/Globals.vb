@@ -178,6 +178,7 @@ Public Module Globals
 		'Read MSG
 		oMSG_List = New WIN_QUATEVIK_MSG_LIST_Message_View(oFTP, sTempPath,sLang, 0)
 		' Modal window. Messages are read from the temp folder before any licence is shown.
+Messages:
 		oMSG_List.ShowDialog
 		
 		
@@ -185,6 +186,7 @@ Public Module Globals
 		' then rises by 1, which goes back one licence; for example, from licence 2 back to
 		' licence 1. The first licence has no step back.
 		i=0
+Licences:
 		While i < lst_sLIC_Files.Count
 									
 			oMsg = New MSG.Quatevik_Msg(sTempPath & "/"  & lst_sLIC_Files(i))				
@@ -222,12 +224,18 @@ Public Module Globals
 		End If
 		
 		
-		' Cancelling here returns before the progress window runs.
+		' Cancelling here returns before the progress window runs; Previous goes back to the
+		' last licence, or to the messages where there is none.
 		oDeploy = New WIN_QUATEVIK_UP_Deploy(sIniFileName,Quatevik_Up_INI_Default_UP_SECTION_NAME)
 		oDeploy.ShowDialog
 		If oDeploy.getCancelStatus Then
 			Return ""
 		End if
+		If Not oDeploy.getNextStatus Then
+			i = lst_sLIC_Files.Count - 1
+			If i < 0 Then GoTo Messages
+			GoTo Licences
+		End If
 		oUpPackage.setPath(oDeploy.getPath)
 		
 		oProgress = New WIN_QUATEVIK_UP_Progression(oUpPackage,True)
