@@ -214,6 +214,10 @@ Public Class WIN_QUATEVIK_DTB_Management
 
         tmpCtrl = DirectCast(sender, Control)
 
+        ' Mono's TabControl fails on removing the page that holds the focus, and shows no page after
+        ' removing the selected one: the focus leaves the page and the next tab is chosen first.
+        TBCTRL_Query.Focus()
+        TBCTRL_Query.SelectedIndex = TBCTRL_Query.SelectedIndex + 1
         TBCTRL_Query.Controls.RemoveByKey(Replace(tmpCtrl.Name, "LAY_", "TABPG_"))
     End Sub
 

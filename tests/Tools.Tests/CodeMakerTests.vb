@@ -48,6 +48,26 @@ Public Class CodeMakerTests
         Dtb.CompileWithTheLibrary(Directory.GetFiles(Path.Combine(dir, "4"), "*.vb"))
     End Sub
 
+    <Fact>
+    Sub TheVbNetMakersKeyedColumnsReachTheirOwnFieldOrTheInheritedOne()
+        Dim dir = NewDir()
+        Dim row = Function(name As String, key As String, foreign As String) "<Row name=""" & name & """ deploy_name=""" & name & """ key=""" & key & """ foreign=""" & foreign & """ type=""n""/>"
+        File.WriteAllText(Path.Combine(dir, "library.xml"), "<?xml version=""1.0""?><Quatevik_DTB><Modules><Module><Info><Name>Library</Name></Info><Tables>" &
+            "<Table name=""Book"" deploy_name=""book""><Rows>" & row("Id", "primary", "") & "</Rows></Table>" &
+            "<Table name=""Ebook"" deploy_name=""ebook"" inherit=""Library.Book""><Rows>" & row("Id", "unique", "Library.Book.Id") & "</Rows></Table>" &
+            "<Table name=""Loan"" deploy_name=""loan""><Rows>" & row("Id", "primary", "") & row("nBook", "foreign", "Library.Book.Id") & "</Rows></Table>" &
+            "</Tables></Module></Modules></Quatevik_DTB>")
+        Dim maker As New Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()
+        maker.setSchema(New Quatevik_DTB_Schema(Path.Combine(dir, "library.xml")))
+        Assert.True(maker.generate(dir))
+        Dim built = Reflection.Assembly.Load(File.ReadAllBytes(Dtb.CompileWithTheLibrary(Directory.GetFiles(dir, "*.vb"))))
+        Dim loan As Object = built.CreateInstance("Library.Loan"), ebook As Object = built.CreateInstance("Library.Ebook")
+        loan.setnBook(42)
+        Assert.Equal({42, 0}, {loan.getnBook(), loan.getId()})
+        ebook.setId(7)
+        Assert.Equal(7, ebook.getId())
+    End Sub
+
     Private Shared Function Row(maker As Quatevik_DTB_CODE_MAKER_SQL, type As String, Optional key As String = "", Optional last As Boolean = False) As String
         Dim oRow As New Quatevik_DTB_Row()
         oRow.setName("c")

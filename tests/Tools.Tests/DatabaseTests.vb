@@ -49,9 +49,9 @@ Module Dtb
 
     ''' <summary>
     ''' Builds the files into the library, beside its own classes: they call its Friend module
-    ''' Quatevik_Tools.
+    ''' Quatevik_Tools. Gives the path of that build.
     ''' </summary>
-    Sub CompileWithTheLibrary(files As String())
+    Function CompileWithTheLibrary(files As String()) As String
         Dim dir = NewDir()
         Dim root = AppDomain.CurrentDomain.BaseDirectory
         Do Until File.Exists(Path.Combine(root, "Quatevik.slnx"))
@@ -65,7 +65,8 @@ Module Dtb
         File.WriteAllText(Path.Combine(dir, "generated.targets"), "<Project><ItemGroup><Compile Include=""" & dir & "/*.vb"" /></ItemGroup></Project>")
         Exec("dotnet", "build """ & Path.Combine(root, "src", "App.vbproj") & """ --no-restore -nologo -v q -p:BuildProjectReferences=false" &
              " -p:CustomAfterMicrosoftCommonTargets=" & Path.Combine(dir, "generated.targets") & " -p:OutDir=" & dir & "/out/ -p:IntermediateOutputPath=" & dir & "/obj/")
-    End Sub
+        Return Path.Combine(dir, "out", "App.dll")
+    End Function
 End Module
 
 ''' <summary>
@@ -230,6 +231,30 @@ Public Class DatabaseTests
                        tabs.SelectedIndex = 1
                        Find(Of Button)(reloaded, "BTN_Quit").PerformClick()
                        Assert.Equal(1, tabs.TabPages.Count)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ClosingAQueryTabLeavesTheManagerAndTheOtherTabUsable()
+        Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", NewCompact(NewDir(), "tabs.sdf"), "sql_server_ce")
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_DTB_Management(New List(Of Quatevik_DTB_Connexion) From {cnx})
+                       w.Show()
+                       Dim tree = Find(Of TreeView)(w, "TREE_Databases")
+                       tree.SelectedNode = tree.Nodes(0).Nodes(0)
+                       Dim tabs = Find(Of TabControl)(w, "TBCTRL_Query")
+                       For Each names In {({"only"}), ({"one", "two"})}
+                           For Each name In names
+                               w.addQuery(name)
+                           Next
+                           ' The Close pressed holds the focus, as after a click.
+                           Dim quit = Find(Of Button)(tabs.TabPages("TABPG_" & names(0)), "BTN_Quit")
+                           Assert.True(quit.Focus())
+                           quit.PerformClick()
+                           Assert.Equal(names.Length - 1, tabs.TabPages.Count)
+                       Next
+                       Assert.True(tabs.TabPages("TABPG_two").Visible)
                    End Using
                End Sub)
     End Sub

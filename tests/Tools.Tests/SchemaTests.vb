@@ -147,4 +147,21 @@ Public Class SchemaTests
         Assert.Equal({"unique", "n"}, {back.getColumnsFromPath("Shop.Customer.Id").getKeyProperty(), back.getColumnsFromPath("Shop.Customer.Id").getValueType()})
     End Sub
 
+    <Fact>
+    Sub TheDesignerSavesAModuleEditMadeBeforeAnotherNodeWasChosen()
+        Dim file = Path.Combine(NewDir(), "schema.xml")
+        System.IO.File.Copy(Dtb.SchemaFile, file)
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_DTB_Conception(New Quatevik_DTB_Schema(file), file)
+                       w.Show()
+                       Dim tree = Find(Of TreeView)(w, "TREE_Module_Table")
+                       tree.SelectedNode = tree.Nodes(0)
+                       Find(Of TextBox)(w, "SAI_Comment").Text = "Edited"
+                       tree.SelectedNode = tree.Nodes(0).Nodes(0)
+                       Find(Of Button)(w, "BTN_Save").PerformClick()
+                   End Using
+               End Sub)
+        Assert.Equal("Edited", New Quatevik_DTB_Schema(file).getModule("Shop").getComment())
+    End Sub
+
 End Class

@@ -118,11 +118,11 @@ Namespace Quatevik.DTB
 				Return sMethod
 			End If
 
-			' A column reads its own field when the row has no foreign path or no key property. A
-			' keyed column of a derived row forwards to the getter named by the last segment of
-			' sInherit. For example, "Shop.Parent.Id" gives "Return Me.getId()". writeMember tests
-			' for "unique" specifically, so the two tests have to be kept in step.
-			If( sInherit = "" Or oRow.getKeyProperty() = "") Then
+			' A column reads its own field unless writeMember left it out: a "unique" column with a
+			' foreign path forwards to the inherited getter named by the last segment of
+			' sInherit. For example, "Shop.Parent.Id" gives "Return MyBase.getId()". writeMember
+			' makes the same test, so the two tests have to be kept in step.
+			If( sInherit = "" Or Not(oRow.getKeyProperty() = "unique")) Then
 				sMethod += vbCr +vbTab+vbTab + createComment( "Method to get the member : "+ oRow.getTrueName() , nLanguage)
 				sMethod += vbCr +vbTab+vbTab + "Public Function get"+oRow.getTrueName()+"() AS "+sType
 
@@ -138,7 +138,7 @@ Namespace Quatevik.DTB
 				sMethod += vbCr +vbTab+vbTab + createComment( "Method to get the member : "+ oRow.getTrueName() , nLanguage)
 				sMethod += vbCr +vbTab+vbTab + "Public Function get"+oRow.getTrueName()+"() AS "+sType
 
-				sMethod += vbCr +vbTab+vbTab+vbTab + "Return Me.get"+lst_s(lst_s.Length - 1)+"() "
+				sMethod += vbCr +vbTab+vbTab+vbTab + "Return MyBase.get"+lst_s(lst_s.Length - 1)+"() "
 				sMethod += vbCr +vbTab+vbTab + "End Function "
 			End If
 
@@ -190,7 +190,7 @@ Namespace Quatevik.DTB
 				Return sMethod
 			End If
 
-			If( sInherit = "" Or oRow.getKeyProperty() = "") Then
+			If( sInherit = "" Or Not(oRow.getKeyProperty() = "unique")) Then
 				sMethod += vbCr +vbTab+vbTab + createComment( "Method to set the member : "+ oRow.getTrueName() , nLanguage)
 				sMethod += vbCr +vbTab+vbTab + "Public Function set"+oRow.getTrueName()+"( ByVal "+sValue+" As "+sType+") As Boolean"
 			
@@ -207,9 +207,9 @@ Namespace Quatevik.DTB
 				End If
 				sMethod += vbCr +vbTab+vbTab + createComment( "Method to set the member : "+ oRow.getTrueName() , nLanguage)
 				sMethod += vbCr +vbTab+vbTab + "Public Function set"+oRow.getTrueName()+"( ByVal "+sValue+" As "+sType+") As Boolean"
-				' A keyed column of a derived row forwards to the setter named by the last segment
-				' of sInherit and returns that setter's result.
-				sMethod += vbCr +vbTab+vbTab+vbTab + " Return Me.set"+lst_s(lst_s.Length - 1)+"( "+sValue+" ) "
+				' A "unique" column with a foreign path forwards to the inherited setter named by the
+				' last segment of sInherit and returns that setter's result.
+				sMethod += vbCr +vbTab+vbTab+vbTab + " Return MyBase.set"+lst_s(lst_s.Length - 1)+"( "+sValue+" ) "
 				sMethod += vbCr +vbTab+vbTab + "End Function "
 			End If
 
