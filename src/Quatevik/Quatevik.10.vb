@@ -92,7 +92,7 @@ Partial Public Class Quatevik
     ''' Hiding the frame on leave lets the next hover or enter check the next pawn afresh.
     ''' </summary>
     Private Sub Blue1_MouseLeave(sender As Object, e As EventArgs) Handles Blue1.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
 
     End Sub
 
@@ -171,7 +171,7 @@ Partial Public Class Quatevik
     ''' Same as Blue1: leaving hides the shared focus frame.
     ''' </summary>
     Private Sub Blue2_MouseLeave(sender As Object, e As EventArgs) Handles Blue2.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
 
     End Sub
 
@@ -248,7 +248,7 @@ Partial Public Class Quatevik
     ''' Leaving hides the shared focus frame.
     ''' </summary>
     Private Sub Blue3_MouseLeave(sender As Object, e As EventArgs) Handles Blue3.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
     Private Sub Blue3_MouseDown(sender As Object, e As MouseEventArgs) Handles Blue3.MouseDown
@@ -323,7 +323,7 @@ Partial Public Class Quatevik
     ''' Leaving hides the frame for green pawns too, since the frame is shared by every colour.
     ''' </summary>
     Private Sub Green0_MouseLeave(sender As Object, e As EventArgs) Handles Green0.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
 End Class

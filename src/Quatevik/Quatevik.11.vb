@@ -98,11 +98,11 @@ Partial Public Class Quatevik
     End Sub
 
     ''' <summary>
-    ''' Leaving always hides the shared frame, even if another check had shown it. The next entry or
-    ''' hover then starts from a hidden frame.
+    ''' Leaving hides the shared frame, even if another check had shown it, but the frame coming
+    ''' up under the pointer is no leaving. The next entry or hover then starts from a hidden frame.
     ''' </summary>
     Private Sub Green1_MouseLeave(sender As Object, e As System.EventArgs) Handles Green1.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
     ''' <summary>
@@ -182,7 +182,7 @@ Partial Public Class Quatevik
     ''' Same as Green1_MouseLeave.
     ''' </summary>
     Private Sub Green2_MouseLeave(sender As Object, e As System.EventArgs) Handles Green2.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
     ''' <summary>
@@ -262,7 +262,7 @@ Partial Public Class Quatevik
     ''' Same as Green1_MouseLeave.
     ''' </summary>
     Private Sub Green3_MouseLeave(sender As Object, e As System.EventArgs) Handles Green3.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
     ''' <summary>
@@ -342,7 +342,7 @@ Partial Public Class Quatevik
     ''' This hides the shared frame just as the green leave handlers do.
     ''' </summary>
     Private Sub Black0_MouseLeave(sender As Object, e As EventArgs) Handles Black0.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
 End Class

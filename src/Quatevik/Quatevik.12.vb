@@ -96,7 +96,7 @@ Partial Public Class Quatevik
     Private Sub Black1_MouseLeave(sender As Object, e As EventArgs) Handles Black1.MouseLeave
         ' 0 converts to False, hiding the frame when the pointer leaves the pawn and letting
         ' MouseHover highlight again.
-        focuskader.Visible = 0
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = 0
     End Sub
 
 
@@ -176,7 +176,7 @@ Partial Public Class Quatevik
     End Sub
 
     Private Sub Black2_MouseLeave(sender As Object, e As EventArgs) Handles Black2.MouseLeave
-        focuskader.Visible = 0
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = 0
     End Sub
 
     Private Sub Black2_MouseDown(sender As Object, e As MouseEventArgs) Handles Black2.MouseDown
@@ -250,7 +250,7 @@ Partial Public Class Quatevik
     End Sub
 
     Private Sub Black3_MouseLeave(sender As Object, e As EventArgs) Handles Black3.MouseLeave
-        focuskader.Visible = 0
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = 0
     End Sub
 
     Private Sub Black3_MouseDown(sender As Object, e As MouseEventArgs) Handles Black3.MouseDown

@@ -358,17 +358,14 @@ Partial Public Class Quatevik
         If DebugRun Then WriteLog("[PerformMove] Game running: " & PlayerSequence(CurrentPlayer).myAlias _
                                   & " threw " & Oog)
         Try
-            ' With no pawn in the field, only a six can do anything; otherwise the turn passes and
-            ' the index wraps to 0 after the last player.
+            ' With no pawn in the field, only a six can do anything; otherwise the turn passes to
+            ' the next player who has not finished.
             If AantalInVeld(PlayerSequence(CurrentPlayer).MyColor) = 0 And CDbl(Oog) <> 6 Then
                 Show_Message("LDO-00018", PlayerSequence(CurrentPlayer).myAlias, "", "", "", "")
                 If DebugRun Then WriteLog("[PerformMove] Game running: " & PlayerSequence(CurrentPlayer).myAlias _
                                           & " needed 6 to start a new pawn, next player shoots")
-                CurrentPlayer = CurrentPlayer + 1
+                CurrentPlayer = NextPlayer(Oog)
                 txt_dice_result.Text = ""
-                If CurrentPlayer > PlayerSequence.Length - 1 Then
-                    CurrentPlayer = 0
-                End If
                 If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = "Human Opponent" Then
                     txt_dice_instruction.Text = Get_Message("LDO-00019", PlayerSequence(CurrentPlayer).myAlias, "", "", "", "")
                     Show_Message("LDO-00010", PlayerSequence(CurrentPlayer).myAlias, "", "", "", "")

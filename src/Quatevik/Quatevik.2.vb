@@ -39,13 +39,15 @@ Partial Public Class Quatevik
 
             AutomaticIfOnlyOneAvailable = CInt(My.Settings.AutoMove)
 
-            Dim OldCursor As Bitmap = New Bitmap(graphics.pb_handje.Image)
+            ' Each cursor is made from the icon's file, as Mono takes a handle for an X cursor, and
+            ' 32 x 32, as Mono makes cursors only of whole bytes a row.
+            Dim OldCursor As Bitmap = New Bitmap(graphics.pb_handje.Image, 32, 32)
             Dim newicon As Icon = System.Drawing.Icon.FromHandle(OldCursor.GetHicon)
-            AanWijzer = New Cursor(newicon.Handle)
+            AanWijzer = New Cursor(New IO.MemoryStream(CType(New IconConverter().ConvertTo(newicon, GetType(Byte())), Byte())))
 
-            Dim Nogo_OldCursor As Bitmap = New Bitmap(graphics.pb_verboden_handje.Image)
+            Dim Nogo_OldCursor As Bitmap = New Bitmap(graphics.pb_verboden_handje.Image, 32, 32)
             Dim Nogo_newicon As Icon = System.Drawing.Icon.FromHandle(Nogo_OldCursor.GetHicon)
-            Nogo_AanWijzer = New Cursor(Nogo_newicon.Handle)
+            Nogo_AanWijzer = New Cursor(New IO.MemoryStream(CType(New IconConverter().ConvertTo(Nogo_newicon, GetType(Byte())), Byte())))
 
 
         Catch ex As Exception

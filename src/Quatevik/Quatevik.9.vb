@@ -10,9 +10,9 @@ Partial Public Class Quatevik
         SetSelectPawnToegestaanJN(myPawn)
     End Sub
     Private Sub Red0_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red0.MouseLeave
-        ' Leaving the pawn always hides the frame, which lets a later hover know the check must be
-        ' run again.
-        focuskader.Visible = False
+        ' Leaving the pawn hides the frame, which lets a later hover know the check must be run
+        ' again; the frame coming up under a pointer still on the pawn is no leaving.
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
     ''' <summary>
     ''' A right-click in debug mode shows the pawn's details. A left-click while mouse moves are
@@ -119,7 +119,7 @@ Partial Public Class Quatevik
 
     End Sub
     Private Sub Red1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red1.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
     ''' <summary>
     ''' Same body as Red0_MouseDown. A change there must be copied to every pawn's handler.
@@ -208,7 +208,7 @@ Partial Public Class Quatevik
         SetSelectPawnToegestaanJN(myPawn)
     End Sub
     Private Sub Red2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red2.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
     ''' <summary>
     ''' Same body as Red0_MouseDown. Keep the copies in step.
@@ -295,7 +295,7 @@ Partial Public Class Quatevik
         SetSelectPawnToegestaanJN(myPawn)
     End Sub
     Private Sub Red3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red3.MouseLeave
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
     ''' <summary>
     ''' Same body as Red0_MouseDown. Keep the copies in step.
@@ -388,7 +388,7 @@ Partial Public Class Quatevik
     End Sub
     Private Sub Blue0_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Blue0.MouseLeave
         ' Hiding the frame here lets a later hover on any pawn run the check again.
-        focuskader.Visible = False
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
 End Class

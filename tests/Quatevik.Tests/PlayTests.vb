@@ -82,6 +82,28 @@ Public Class PlayTests
     End Sub
 
     <Fact>
+    Sub APawnIsTakenWithThePointerLeftOnIt()
+        Ui.Run(Sub()
+                   Dim board = NewGame(0, 0)
+                   Playing(board, "Red")
+                   Place(board, "Red0", "c10")
+                   Place(board, "Red1", "c20")
+                   Dim framed = False
+                   Using PickWhenAsked(board, Sub(tag)
+                                                  ' The frame now lies under the pointer: the pawn hears it left.
+                                                  Cursor.Position = board.Red0.PointToScreen(New Drawing.Point(20, 20))
+                                                  Raise(board.Red0, "OnMouseLeave", EventArgs.Empty)
+                                                  framed = board.focuskader.Visible
+                                                  Cursor.Position = Drawing.Point.Empty
+                                              End Sub, "Red0")
+                       Roll(board, 3)
+                   End Using
+                   Assert.True(framed)
+                   Assert.Equal("c13", Location("Red0"))
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub WithAutoMoveTheOnlyMovablePawnMovesUnasked()
         Ui.Run(Sub()
                    Dim board = NewGame(0, 0)

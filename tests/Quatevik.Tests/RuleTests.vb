@@ -74,6 +74,18 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Sub AThrowWithoutASixPassesOverAFinishedPlayer()
+        Ui.Run(Sub()
+                   Dim board = NewGame(0, 0)
+                   Playing(board, "Red")
+                   Dim red = Init.CurrentPlayer
+                   Init.PlayerSequence(1 - red).HasFinished = True
+                   Roll(board, 3)
+                   Assert.Equal(red, Init.CurrentPlayer)
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub ASixGivesAnotherThrowAndFinishedPlayersAreSkipped()
         Ui.Run(Sub()
                    Dim board = NewGame(0, 0)
