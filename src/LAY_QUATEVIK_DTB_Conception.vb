@@ -31,18 +31,7 @@ Public Class LAY_QUATEVIK_DTB_Conception
     ''' </summary>
     Public Function apply() As Boolean
         If IsNothing(oLAY_Schema_Editor) Then Return False
-        For Each oEditor As Control In oLAY_Schema_Editor.PNL_Table.Controls
-            If TypeOf oEditor Is LAY_QUATEVIK_DTB_Module_editor Then
-                With CType(oEditor, LAY_QUATEVIK_DTB_Module_editor)
-                    .viewToObj(.getQuatevik_DTB_Module())
-                End With
-            ElseIf TypeOf oEditor Is LAY_QUATEVIK_DTB_Table_editor Then
-                With CType(oEditor, LAY_QUATEVIK_DTB_Table_editor)
-                    .viewToObj(.getQuatevik_DTB_Table())
-                End With
-            End If
-        Next
-        Return True
+        Return oLAY_Schema_Editor.applyEditor()
     End Function
 
     ''' <summary>

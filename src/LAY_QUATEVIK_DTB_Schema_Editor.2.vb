@@ -10,6 +10,23 @@ Partial Public Class LAY_QUATEVIK_DTB_Schema_Editor
         oSchema = oSchem
         Return plotsSchema()
     End Function
+    ''' <summary>
+    ''' Hands the fields of the open module or table editor (and its column editors) to the schema.
+    ''' </summary>
+    Public Function applyEditor() As Boolean
+        For Each oEditor As Control In PNL_Table.Controls
+            If TypeOf oEditor Is LAY_QUATEVIK_DTB_Module_editor Then
+                With CType(oEditor, LAY_QUATEVIK_DTB_Module_editor)
+                    .viewToObj(.getQuatevik_DTB_Module())
+                End With
+            ElseIf TypeOf oEditor Is LAY_QUATEVIK_DTB_Table_editor Then
+                With CType(oEditor, LAY_QUATEVIK_DTB_Table_editor)
+                    .viewToObj(.getQuatevik_DTB_Table())
+                End With
+            End If
+        Next
+        Return True
+    End Function
     '   TREE
     Private Sub TREE_Module_Table_Selected(sender As Object, e As TreeViewEventArgs)
         nodeManager()

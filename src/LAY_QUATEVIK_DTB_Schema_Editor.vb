@@ -72,10 +72,7 @@ Partial Public Class LAY_QUATEVIK_DTB_Schema_Editor
         If IsNothing(nNode) Then Return False
 
         ' The open editor hands its fields to the schema before it is cleared, so Save keeps them.
-        For Each oEditor As Object In PNL_Table.Controls
-            If TypeOf oEditor Is LAY_QUATEVIK_DTB_Module_editor Then oEditor.viewToObj(oEditor.getQuatevik_DTB_Module())
-            If TypeOf oEditor Is LAY_QUATEVIK_DTB_Table_editor Then oEditor.viewToObj(oEditor.getQuatevik_DTB_Table())
-        Next
+        applyEditor()
         ' Clearing first keeps only one editor shown; if the node has no layout the panel stays
         ' empty.
         PNL_Table.Controls.Clear()
