@@ -435,13 +435,20 @@ namespace Quatevik.ViewModels
         /// <param name="e"></param>
         private async void Connectivity_ConnectivityChanged(object sender, ConnectivityChangedEventArgs e)
         {
-            if (e.NetworkAccess == NetworkAccess.Internet)
+            try
             {
-                await HubConnectionService.HubConnection.InvokeAsync("Reconnect", OpponentConnectionId);
+                if (e.NetworkAccess == NetworkAccess.Internet)
+                {
+                    await HubConnectionService.HubConnection.InvokeAsync("Reconnect", OpponentConnectionId);
+                }
+                else
+                {
+                    await HubConnectionService.HubConnection.InvokeAsync("Disconnect", OpponentConnectionId);
+                }
             }
-            else
+            catch (Exception ex)
             {
-                await HubConnectionService.HubConnection.InvokeAsync("Disconnect", OpponentConnectionId);
+                Telemetry.TrackException($"{nameof(PlayOnlineViewModel)}.{nameof(Connectivity_ConnectivityChanged)}", ex);
             }
         }
 
@@ -1317,6 +1324,10 @@ namespace Quatevik.ViewModels
                     Telemetry.TrackEvent($"{GetType().Name}.{nameof(ExitGame)}", properties);
                 
                     this.NavigateToRootPage();
+                }
+                else
+                {
+                    CanNavigate = true;
                 }
             }
         }
