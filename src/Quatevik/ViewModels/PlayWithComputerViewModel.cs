@@ -496,11 +496,13 @@ namespace Quatevik.ViewModels
                             for (int i = 1; i <= DieValue; i++)
                             {
                                 destinationNode = destinationNode.Next;
+                                if (destinationNode == null)
+                                    break;
                             }
 
 
 
-                            if (destinationNode.Value.IsHome && (!destinationNode.Value.HasCoin || destinationNode.Value.Coins.All(c => !c.IsPlayerCoin)))
+                            if (destinationNode == null || (destinationNode.Value.IsHome && (!destinationNode.Value.HasCoin || destinationNode.Value.Coins.All(c => !c.IsPlayerCoin))))
                             {
                                 CoinsToHome.Add(currentNode);
                             }
@@ -552,6 +554,7 @@ namespace Quatevik.ViewModels
             catch (Exception ex)
             {
                 Telemetry.TrackException("PlayWithComputerViewModel.PlayForComputer", ex);
+                await ContinueOrSwitch();
 
             }
 
