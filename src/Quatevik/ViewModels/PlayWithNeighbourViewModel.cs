@@ -519,47 +519,44 @@ namespace Quatevik.ViewModels
 						return;
 					}
 
-					if (IsPlayer1Turn)
+					IsCoinSelectable = false;
+
+					var currentNode = IsPlayer1Turn ? Player1Nodes.Find(selectedBox) : Player2Nodes.Find(selectedBox);
+
+					bool canMove = await ValidatePlayerCoinMovement(DieValue, CurrentPlayer, currentNode);
+					if (canMove)
 					{
-						IsCoinSelectable = false;
+						bool killed = await MoveCoin(DieValue, CurrentPlayer, currentNode);
 
-						var currentNode = Player1Nodes.Find(selectedBox);
-
-						bool canMove = await ValidatePlayerCoinMovement(DieValue, CurrentPlayer, currentNode);
-						if (canMove)
+						if (killed)
 						{
-							bool killed = await MoveCoin(DieValue, CurrentPlayer, currentNode);
-
-							if (killed)
+							if (IsPlayer1Turn)
 							{
-								if (IsPlayer1Turn)
-								{
-									Player1.CanGoInnerBlock = true;
-								}
-								else
-								{
-									Player2.CanGoInnerBlock = true;
-								}
-
-								SetCanRoll(true);
-
-								string message = $"{CurrentPlayer.Name} - Roll Dice Again";
-
-								SetUserMessage(message);
-
-								return;
+								Player1.CanGoInnerBlock = true;
 							}
+							else
+							{
+								Player2.CanGoInnerBlock = true;
+							}
+
+							SetCanRoll(true);
+
+							string message = $"{CurrentPlayer.Name} - Roll Dice Again";
+
+							SetUserMessage(message);
+
+							return;
 						}
-						else
+					}
+					else
+					{
+						bool isMovementAvailable = await CheckIfMovementPossible(DieValue, CurrentPlayer);
+						if (isMovementAvailable)
 						{
-							bool isMovementAvailable = await CheckIfMovementPossible(DieValue, CurrentPlayer);
-							if (isMovementAvailable)
-							{
-								SetUserMessage($"{CurrentPlayer.Name} - You could not move the selected coin. Select other Coin to move");
-								IsCoinSelectable = true;
-								SetCanRoll(false);
-								return;
-							}
+							SetUserMessage($"{CurrentPlayer.Name} - You could not move the selected coin. Select other Coin to move");
+							IsCoinSelectable = true;
+							SetCanRoll(false);
+							return;
 						}
 					}
 
