@@ -12,7 +12,6 @@ using Xamarin.Forms.Xaml;
 
 namespace Quatevik.Views
 {
-    [DesignTimeVisible(true)]
     public partial class PlayWithComputerPage : GradientContentPage
     {
         private static DataTemplate CreateLockedCoinTemplate()
