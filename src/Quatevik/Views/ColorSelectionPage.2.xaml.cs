@@ -4,7 +4,6 @@ using Xamarin.Forms.Xaml;
 
 namespace Quatevik.Views
 {
-	[XamlCompilation(XamlCompilationOptions.Compile)]
 	public partial class ColorSelectionPage : GradientContentPage
 	{
 		public ColorSelectionPage()
