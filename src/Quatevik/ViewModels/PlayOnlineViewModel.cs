@@ -640,9 +640,8 @@ namespace Quatevik.ViewModels
         {
             MainThread.InvokeOnMainThreadAsync(async () =>
             {
-                Guid loggedInPlayer = IsFirstPlayer ? Player1Id : Player2Id;
                 Guid opponent = IsFirstPlayer ? Player2Id : Player1Id;
-                string message = string.Format("Opponent Exit. Congratulations! You won the game.", loggedInPlayer);
+                string message = "Opponent Exit. Congratulations! You won the game.";
 
                 // Show won message
                 this.SetUserMessage(message);
