@@ -154,28 +154,28 @@ Namespace Quatevik.DTB
 #End Region
 
         Public Function createComment(ByVal sTxt As String, Optional ByVal nLanguage As Integer = 0) As String
-            Dim b As String = New String("")
-            Dim c As String = New String("")
-            If IsNothing(sTxt) Then Return b
+            Dim sResult As String = New String("")
+            Dim sPrefix As String = New String("")
+            If IsNothing(sTxt) Then Return sResult
             Select Case nLanguage
-                Case 0 : b = "/*" + Replace(sTxt, "*/", "* /") + "*/"
+                Case 0 : sResult = "/*" + Replace(sTxt, "*/", "* /") + "*/"
                 ' Languages 1 to 8 only pick a line prefix. For example, language 6 with "a" vbCr
                 ' "b" gives "-- a" vbCr "-- b".
-                Case 1 : c = "//"
-                Case 2 : c = ";"
-                Case 3 : c = "'"
-                Case 4 : c = "//"
-                Case 5 : c = "//"
-                Case 6 : c = "--"
-                Case 7 : c = "#"
-                Case 8 : c = "//"
+                Case 1 : sPrefix = "//"
+                Case 2 : sPrefix = ";"
+                Case 3 : sPrefix = "'"
+                Case 4 : sPrefix = "//"
+                Case 5 : sPrefix = "//"
+                Case 6 : sPrefix = "--"
+                Case 7 : sPrefix = "#"
+                Case 8 : sPrefix = "//"
             End Select
-            ' c stays "" for language 0 and for unknown numbers. Language 0 returns the block form
-            ' and unknown numbers return "".
-            If c = "" Then Return b
+            ' sPrefix stays "" for language 0 and for unknown numbers. Language 0 returns the block
+            ' form and unknown numbers return "".
+            If sPrefix = "" Then Return sResult
             ' Lines are split only on vbCr. Every vbCr is followed by the prefix and a space.
-            b = c + " " + Replace(sTxt, vbCr, vbCr + c + " ")
-            Return b
+            sResult = sPrefix + " " + Replace(sTxt, vbCr, vbCr + sPrefix + " ")
+            Return sResult
         End Function
 #End Region
     End Module

@@ -1262,7 +1262,7 @@ Namespace Quatevik.DTB
 
 			Dim sLFile As String = ""
 			Dim oLog As System.IO.StreamWriter = Nothing
-			Dim sPath2 As String = ""
+			Dim sDirectory As String = ""
 
 			If( IsNothing(sPath) ) Then
 				Return (False)
@@ -1272,14 +1272,14 @@ Namespace Quatevik.DTB
 				Return (False)
 			End If
 
-			sPath2 = CompleteDirectory(sPath)
+			sDirectory = CompleteDirectory(sPath)
 
 			If( IsNothing(oSch) ) Then
 				Return (False)
 			End If
 
 			' The log is "Gegen.log" in the output directory, overwritten on each run.
-			sLFile = sPath2 + "Gegen.log"
+			sLFile = sDirectory + "Gegen.log"
 			' The log stream stays open for the whole run and is closed on every path after this
 			' point.
 			oLog = New System.IO.StreamWriter(sLFile, False)
@@ -1307,7 +1307,7 @@ Namespace Quatevik.DTB
 			While(nMod < nNbMods)
 				' A failed module closes the log, resets both progress bars and the label, and
 				' stops the remaining modules. Files already written stay in the output directory.
-				If( generateModule(sPath2, lst_oMod(nMod), oLog, LAB_Modules, PG_Table) = True ) Then
+				If( generateModule(sDirectory, lst_oMod(nMod), oLog, LAB_Modules, PG_Table) = True ) Then
 					oLog.WriteLine( "^_^ : Generation of module " + lst_oMod(nMod).getName() + " done" + vbCr )
 				Else
 					oLog.WriteLine( "X_x : Generation of module " + lst_oMod(nMod).getName() + " failed !!!"  )

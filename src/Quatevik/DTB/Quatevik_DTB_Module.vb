@@ -231,9 +231,10 @@ Public Class Quatevik_DTB_Module
     'FUNCTIONS FACTORY
     Public Function loadXML(ByRef oNode As XmlElement, Optional ByRef LAB_Module As Label = Nothing, Optional ByRef PG_Tables As ProgressBar = Nothing) As Boolean
         Dim oElementList As XmlNodeList
-        Dim lst As XmlElement
-        Dim lstImports As XmlElement
-        Dim lstTables As XmlElement
+        Dim oElement As XmlElement
+        Dim oImports As XmlElement
+        Dim oInfo As XmlElement
+        Dim oTables As XmlElement
         Dim i As Integer = 0
         Dim nMax As Integer = 0
 
@@ -248,51 +249,51 @@ Public Class Quatevik_DTB_Module
             If (oElementList.Count > 0) Then
                 ' Only the first Info element is read. Searching inside it keeps table Comment
                 ' elements, which sit under Tables, out of the module comment lookup.
-                lstTables = oElementList(0)
+                oInfo = oElementList(0)
 
                 'Get Name
-                oElementList = lstTables.GetElementsByTagName("Name")
+                oElementList = oInfo.GetElementsByTagName("Name")
                 If (Not (IsNothing(oElementList))) Then
                     If (oElementList.Count > 0) Then
-                        lst = oElementList(0)
-                        sName = NoSpace(lst.InnerText)
+                        oElement = oElementList(0)
+                        sName = NoSpace(oElement.InnerText)
                     End If
                 End If
 
                 'Get Author
-                oElementList = lstTables.GetElementsByTagName("Author")
+                oElementList = oInfo.GetElementsByTagName("Author")
                 If (Not (IsNothing(oElementList))) Then
                     If (oElementList.Count > 0) Then
-                        lst = oElementList(0)
-                        sAuthor = NoSpace(lst.InnerText)
+                        oElement = oElementList(0)
+                        sAuthor = NoSpace(oElement.InnerText)
                     End If
                 End If
 
                 'Get Dt
-                oElementList = lstTables.GetElementsByTagName("Dt")
+                oElementList = oInfo.GetElementsByTagName("Dt")
                 If (Not (IsNothing(oElementList))) Then
                     If (oElementList.Count > 0) Then
-                        lst = oElementList(0)
-                        sDT = NoSpace(lst.InnerText)
+                        oElement = oElementList(0)
+                        sDT = NoSpace(oElement.InnerText)
                     End If
                 End If
 
                 'Get Comment
-                oElementList = lstTables.GetElementsByTagName("Comment")
+                oElementList = oInfo.GetElementsByTagName("Comment")
                 If (Not (IsNothing(oElementList))) Then
                     If (oElementList.Count > 0) Then
-                        lst = oElementList(0)
-                        sComment = NoSpace(lst.InnerText)
+                        oElement = oElementList(0)
+                        sComment = NoSpace(oElement.InnerText)
                     End If
                 End If
 
                 'Get Imports
-                oElementList = lstTables.GetElementsByTagName("Imports")
+                oElementList = oInfo.GetElementsByTagName("Imports")
                 If (Not (IsNothing(oElementList))) Then
                     If (oElementList.Count > 0) Then
                         ' Imports are read from inside Info, where saveXML writes them.
-                        lstImports = oElementList(0)
-                        oElementList = lstImports.GetElementsByTagName("Import")
+                        oImports = oElementList(0)
+                        oElementList = oImports.GetElementsByTagName("Import")
                         If (Not (IsNothing(oElementList))) Then
                             i = 0
                             nMax = oElementList.Count
@@ -300,11 +301,11 @@ Public Class Quatevik_DTB_Module
                             LABMsg(LAB_Module, "Module : " & getName() & ", Imports")
 
                             While (i < nMax)
-                                lst = oElementList(i)
-                                If (addImport(NoSpace(lst.InnerText))) Then
-                                    LABMsg(LAB_Module, "Module : " & getName() & ", Imports : " & NoSpace(lst.InnerText) & " Done")
+                                oElement = oElementList(i)
+                                If (addImport(NoSpace(oElement.InnerText))) Then
+                                    LABMsg(LAB_Module, "Module : " & getName() & ", Imports : " & NoSpace(oElement.InnerText) & " Done")
                                 Else
-                                    LABMsg(LAB_Module, "Module : " & getName() & ", Imports : " & NoSpace(lst.InnerText) & " Failed")
+                                    LABMsg(LAB_Module, "Module : " & getName() & ", Imports : " & NoSpace(oElement.InnerText) & " Failed")
                                 End If
 
                                 i += 1
@@ -323,7 +324,7 @@ Public Class Quatevik_DTB_Module
         oElementList = oNode.GetElementsByTagName("Tables")
         If (Not (IsNothing(oElementList))) Then
             If (oElementList.Count > 0) Then
-                lstTables = oElementList(0)
+                oTables = oElementList(0)
                 oElementList = oNode.GetElementsByTagName("Table")
                 If (Not (IsNothing(oElementList))) Then
                     i = 0
@@ -332,8 +333,8 @@ Public Class Quatevik_DTB_Module
                     LABMsg(LAB_Module, "Module : " & getName() & ", Tables")
 
                     While (i < nMax)
-                        lst = oElementList(i)
-                        Dim oTable As New Quatevik_DTB_Table(lst)
+                        oElement = oElementList(i)
+                        Dim oTable As New Quatevik_DTB_Table(oElement)
 
                         ' A table is offered only when its deploy_name is non-empty. addTable then
                         ' checks uniqueness by true name, so a table can be skipped for either
@@ -367,8 +368,8 @@ Public Class Quatevik_DTB_Module
     Public Function saveXML(ByRef oParent As XmlElement, ByRef oXML As XmlDocument, Optional ByRef LAB_Module As Label = Nothing, Optional ByRef PG_Tables As ProgressBar = Nothing) As Boolean
         Dim nIndex As Integer = 0
         Dim nMaxIndex As Integer = 0
-        Dim ao As XmlAttribute
-        Dim lst As XmlElement
+        Dim oAtt As XmlAttribute
+        Dim oElement As XmlElement
 
         If (IsNothing(oParent)) Then Return (False)
         If (IsNothing(oXML)) Then Return (False)
@@ -379,13 +380,13 @@ Public Class Quatevik_DTB_Module
         oParent.AppendChild(oRoot)
 
         'Add Root Attributes
-        ao = oXML.CreateAttribute("id")
-        ao.Value = getId()
-        oRoot.Attributes.Append(ao)
+        oAtt = oXML.CreateAttribute("id")
+        oAtt.Value = getId()
+        oRoot.Attributes.Append(oAtt)
 
-        ao = oXML.CreateAttribute("version")
-        ao.Value = New String("")
-        oRoot.Attributes.Append(ao)
+        oAtt = oXML.CreateAttribute("version")
+        oAtt.Value = New String("")
+        oRoot.Attributes.Append(oAtt)
 
         'Add Root Sub Tags
         Dim oInfo As XmlElement
@@ -396,24 +397,24 @@ Public Class Quatevik_DTB_Module
         oRoot.AppendChild(oInfo)
 
         'Info Name
-        lst = oXML.CreateElement("Name")
-        oInfo.AppendChild(lst)
-        lst.InnerText = getName()
+        oElement = oXML.CreateElement("Name")
+        oInfo.AppendChild(oElement)
+        oElement.InnerText = getName()
 
         'Info Author
-        lst = oXML.CreateElement("Author")
-        oInfo.AppendChild(lst)
-        lst.InnerText = getAuthor()
+        oElement = oXML.CreateElement("Author")
+        oInfo.AppendChild(oElement)
+        oElement.InnerText = getAuthor()
 
         'Info Dt
-        lst = oXML.CreateElement("Dt")
-        oInfo.AppendChild(lst)
-        lst.InnerText = getDT()
+        oElement = oXML.CreateElement("Dt")
+        oInfo.AppendChild(oElement)
+        oElement.InnerText = getDT()
 
         'Info Comment
-        lst = oXML.CreateElement("Comment")
-        oInfo.AppendChild(lst)
-        lst.InnerText = getComment()
+        oElement = oXML.CreateElement("Comment")
+        oInfo.AppendChild(oElement)
+        oElement.InnerText = getComment()
 
         'Add Dependancy
         oDependancy = oXML.CreateElement("Imports")
@@ -425,9 +426,9 @@ Public Class Quatevik_DTB_Module
         nIndex = 0
 
         While (nIndex < max)
-            lst = oXML.CreateElement("Import")
-            lst.InnerText = lst_sImport(nIndex)
-            oDependancy.AppendChild(lst)
+            oElement = oXML.CreateElement("Import")
+            oElement.InnerText = lst_sImport(nIndex)
+            oDependancy.AppendChild(oElement)
 
             nIndex += 1
             ' nIndex is already incremented here, so the first import reads "1/3" for three

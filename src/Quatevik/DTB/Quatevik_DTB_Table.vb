@@ -202,7 +202,7 @@ Public Class Quatevik_DTB_Table
     ''' </summary>
     Public Function loadXML(ByRef oNode As XmlElement) As Boolean
         Dim oElementList As XmlNodeList
-        Dim lst As XmlElement
+        Dim oRowsElement As XmlElement
         Dim i As Integer = 0
         Dim nMax As Integer = 0
 
@@ -222,8 +222,8 @@ Public Class Quatevik_DTB_Table
             If (oElementList.Count > 0) Then
                 ' Only the first Rows element is read. Rows whose true name repeats are dropped by
                 ' add.
-                lst = oElementList(0)
-                oElementList = lst.GetElementsByTagName("Row")
+                oRowsElement = oElementList(0)
+                oElementList = oRowsElement.GetElementsByTagName("Row")
                 If (Not (IsNothing(oElementList))) Then
                     i = 0
                     nMax = oElementList.Count
@@ -261,37 +261,37 @@ Public Class Quatevik_DTB_Table
     Public Function saveXML(ByRef oParent As XmlElement, ByRef oXML As XmlDocument) As Boolean
         Dim nIndex As Integer = 0
         Dim nMaxIndex As Integer = 0
-        Dim ao As XmlAttribute
-        Dim lst As XmlElement
+        Dim oAtt As XmlAttribute
+        Dim oElement As XmlElement
 
         If (IsNothing(oParent)) Then Return (False)
         If (IsNothing(oXML)) Then Return (False)
 
         'Create Table Tag
-        lst = oXML.CreateElement("Table")
-        oParent.AppendChild(lst)
+        oElement = oXML.CreateElement("Table")
+        oParent.AppendChild(oElement)
 
         'Set Attributes
-        ao = oXML.CreateAttribute("name")
-        ao.Value = getTrueName()
-        lst.Attributes.Append(ao)
+        oAtt = oXML.CreateAttribute("name")
+        oAtt.Value = getTrueName()
+        oElement.Attributes.Append(oAtt)
 
-        ao = oXML.CreateAttribute("deploy_name")
-        ao.Value = getName()
-        lst.Attributes.Append(ao)
+        oAtt = oXML.CreateAttribute("deploy_name")
+        oAtt.Value = getName()
+        oElement.Attributes.Append(oAtt)
 
-        ao = oXML.CreateAttribute("inherit")
-        ao.Value = getForeignPath()
-        lst.Attributes.Append(ao)
+        oAtt = oXML.CreateAttribute("inherit")
+        oAtt.Value = getForeignPath()
+        oElement.Attributes.Append(oAtt)
 
-        ao = oXML.CreateAttribute("isview")
-        ao.Value = isView.ToString()
-        lst.Attributes.Append(ao)
+        oAtt = oXML.CreateAttribute("isview")
+        oAtt.Value = isView.ToString()
+        oElement.Attributes.Append(oAtt)
 
         'Add Rows Tag
         Dim oRows As XmlElement
         oRows = oXML.CreateElement("Rows")
-        lst.AppendChild(oRows)
+        oElement.AppendChild(oRows)
 
         'Add Rows
         nMaxIndex = getNumberOfRows()
@@ -303,7 +303,7 @@ Public Class Quatevik_DTB_Table
         'Add Comment
         Dim oComment As XmlElement
         oComment = oXML.CreateElement("Comment")
-        lst.AppendChild(oComment)
+        oElement.AppendChild(oComment)
         oComment.InnerText = getComment()
 
         Return (True)
