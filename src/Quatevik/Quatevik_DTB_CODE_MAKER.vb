@@ -118,9 +118,9 @@ Namespace Quatevik
             ' @param[in] bNext Optionnal, default value is true, if we add the coma after the sql line
             ' @return true if process well, else false
             Overridable Function GenerateRow(ByRef oRow As Quatevik_DTB_Row, ByRef oStream As StreamWriter, Optional ByVal bNext As Boolean = True) As Boolean
-                Dim sType, sDealing, sComment, sKey, sNull, sDefault As String
+                Dim sType, sValueType, sComment, sKey, sNull, sDefault As String
                 sType = ""
-                sDealing = ""
+                sValueType = ""
                 sComment = ""
                 sKey = ""
                 sNull = ""
@@ -139,34 +139,34 @@ Namespace Quatevik
                 If sType = "" Then Return False
 
                 If sType.Equals("b") = True Then
-                    sDealing = "BIT"
+                    sValueType = "BIT"
                 End If
                 If sType.Equals("dt") = True Then
-                    sDealing = "DATETIME"
+                    sValueType = "DATETIME"
                 End If
                 If sType.Equals("n") = True Then
-                    sDealing = "INTEGER"
+                    sValueType = "INTEGER"
                 End If
                 If sType.Equals("l") = True Then
-                    sDealing = "BIGINT"
+                    sValueType = "BIGINT"
                 End If
                 If sType.Equals("x") = True Then
-                    sDealing = "DOUBLE PRECISION"
+                    sValueType = "DOUBLE PRECISION"
                 End If
                 If sType.StartsWith("s") = True Then
-                    ' A bare "s", or an "s" followed by text that is not a number, leaves sDealing
+                    ' A bare "s", or an "s" followed by text that is not a number, leaves sValueType
                     ' empty, so the column is refused below.
                     If NoSpace(sType.Substring(1)) = "X" Then 'quatevik_x
-                        sDealing = "VARCHAR "
+                        sValueType = "VARCHAR "
                     Else
                         If NoSpace(sType.Substring(1)) <> "" Then
                             If Int32.TryParse(NoSpace(sType.Substring(1)), nChain) = True Then
-                                sDealing = "VARCHAR(" & nChain.ToString & ")"
+                                sValueType = "VARCHAR(" & nChain.ToString & ")"
                             End If
                         End If
                     End If
                 End If
-                If sDealing = "" Then Return False
+                If sValueType = "" Then Return False
 
                 ' Only primary, unique, foreign and other are translated; any other key text is
                 ' written into the SQL as it stands.
@@ -202,9 +202,9 @@ Namespace Quatevik
                     ' For example, column id with type n, key primary and not nullable gives a tab
                     ' then "id INTEGER PRIMARY KEY NOT NULL". An empty key leaves two spaces
                     ' between the type and the null clause.
-                    sComment = sComment & vbTab & oRow.getName() & " " & sDealing & " " & sKey & " " & sNull & " DEFAULT " & sDefault
+                    sComment = sComment & vbTab & oRow.getName() & " " & sValueType & " " & sKey & " " & sNull & " DEFAULT " & sDefault
                 Else
-                    sComment = sComment & vbTab & oRow.getName() & " " & sDealing & " " & sKey & " " & sNull
+                    sComment = sComment & vbTab & oRow.getName() & " " & sValueType & " " & sKey & " " & sNull
                 End If
                 ' The caller passes False for the last column so no comma is left before the
                 ' closing parenthesis.
