@@ -40,25 +40,25 @@ Public Class Quatevik_Msg_Txt
     ' #Save to XML
     Public Function saveXML(ByRef oElement As XmlElement, ByRef oXml As XmlDocument) As Boolean
 
-        Dim xeE As XmlElement
-        Dim xnN As XmlNode
+        Dim oTxtElement As XmlElement
+        Dim oNode As XmlNode
 
         If IsNothing(oElement) = True Then Return False
         If IsNothing(oXml) Then Return False
 
-        xeE = oXml.CreateElement("Txt")
+        oTxtElement = oXml.CreateElement("Txt")
 
-        xnN = oXml.CreateNode(XmlNodeType.Attribute, "Lang", Nothing)
-        xnN.Value = sLang
-        xeE.Attributes.Append(CType(xnN, XmlAttribute))
+        oNode = oXml.CreateNode(XmlNodeType.Attribute, "Lang", Nothing)
+        oNode.Value = sLang
+        oTxtElement.Attributes.Append(CType(oNode, XmlAttribute))
 
         ' The text is stored in a text node, so special characters are escaped when the XML is
         ' written.
-        xnN = oXml.CreateNode(XmlNodeType.Text, "Txt", Nothing)
-        xnN.Value = sText
-        xeE.AppendChild(xnN)
+        oNode = oXml.CreateNode(XmlNodeType.Text, "Txt", Nothing)
+        oNode.Value = sText
+        oTxtElement.AppendChild(oNode)
 
-        oElement.AppendChild(xeE)
+        oElement.AppendChild(oTxtElement)
 
         Return True
 
