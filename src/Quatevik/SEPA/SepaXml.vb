@@ -139,29 +139,29 @@ Namespace Quatevik.SEPA
 
         End Function
 
-        Public Function setIBAN(sNez As String) As Boolean
+        Public Function setIBAN(sNewIban As String) As Boolean
 
-            If (NoSpace(sNez) = "") Then Return (False)
+            If (NoSpace(sNewIban) = "") Then Return (False)
 
-            sIBAN = sNez
-
-            Return (True)
-
-        End Function
-
-        Public Function setBic(sStylo As String) As Boolean
-
-            If (NoSpace(sStylo) = "") Then Return (False)
-
-            sBic = sStylo
+            sIBAN = sNewIban
 
             Return (True)
 
         End Function
 
-        Public Function setUstrd(sUWhat As String) As Boolean
+        Public Function setBic(sNewBic As String) As Boolean
 
-            sUstrd = sUWhat
+            If (NoSpace(sNewBic) = "") Then Return (False)
+
+            sBic = sNewBic
+
+            Return (True)
+
+        End Function
+
+        Public Function setUstrd(sNewUstrd As String) As Boolean
+
+            sUstrd = sNewUstrd
 
             Return (True)
 
@@ -446,11 +446,11 @@ Namespace Quatevik.SEPA
             Dim sRet As String = ""
 
             Dim nIndex As Integer = 0
-            Dim sFRST As String = "FRST"
+            Dim sSeqTp As String = "FRST"
 
             ' bFirst picks the sequence type for the whole block, FRST for a first collection and
             ' RCUR otherwise, so one block carries a single sequence type.
-            If Not Me.bFirst Then sFRST = "RCUR"
+            If Not Me.bFirst Then sSeqTp = "RCUR"
 
             sRet = sRet & SEPA_Cdtr_Tab & "<PmtInf>"
             sRet = sRet & SEPA_Cdtr_Tab & vbTab & "<PmtInfId>" & System.Security.SecurityElement.Escape(Me.sId) & "</PmtInfId>"
@@ -467,7 +467,7 @@ Namespace Quatevik.SEPA
             sRet = sRet & SEPA_Cdtr_Tab & vbTab & vbTab & "<LclInstrm>"
             sRet = sRet & SEPA_Cdtr_Tab & vbTab & vbTab & vbTab & "<Cd>CORE</Cd>"
             sRet = sRet & SEPA_Cdtr_Tab & vbTab & vbTab & "</LclInstrm>"
-            sRet = sRet & SEPA_Cdtr_Tab & vbTab & vbTab & "<SeqTp>" & sFRST & "</SeqTp>"
+            sRet = sRet & SEPA_Cdtr_Tab & vbTab & vbTab & "<SeqTp>" & sSeqTp & "</SeqTp>"
             sRet = sRet & SEPA_Cdtr_Tab & vbTab & "</PmtTpInf>"
             sRet = sRet & SEPA_Cdtr_Tab & vbTab & "<ReqdColltnDt>" & System.Security.SecurityElement.Escape(Me.sReqDate) & "</ReqdColltnDt>"
             sRet = sRet & SEPA_Cdtr_Tab & vbTab & "<Cdtr>"
