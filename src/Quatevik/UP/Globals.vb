@@ -9,14 +9,14 @@ Public Module Globals
 			Return Nothing
 		End If
 		
-		Dim oNodeElements As System.Xml.XmlAttribute = oOP.Attributes.GetNamedItem("Type")
-		If IsNothing(oNodeElements) Then
+		Dim oTypeAttribute As System.Xml.XmlAttribute = oOP.Attributes.GetNamedItem("Type")
+		If IsNothing(oTypeAttribute) Then
 			Return Nothing
 		End If
-		If IsNothing(oNodeElements.Value) Then
+		If IsNothing(oTypeAttribute.Value) Then
 			Return Nothing
 		End If
-		Select Case oNodeElements.Value
+		Select Case oTypeAttribute.Value
 			Case "CRT"
 				Return New Quatevik_Up_Ops_CRT(oOP)
 			Case "UPG"

@@ -244,11 +244,11 @@ Namespace Quatevik.UP
             'Creation of the Operator List.
             oXD.FirstChild.AppendChild(oRoot)
             'recuperation of the xml document root.
-            Dim oCpt As Integer = 0
+            Dim nCpt As Integer = 0
             PGZero(PG_UI, lst_oOps.Count)
-            Do While oCpt < lst_oOps.Count
-                lst_oOps(oCpt).saveXML(oRoot, oXD)
-                oCpt = oCpt + 1
+            Do While nCpt < lst_oOps.Count
+                lst_oOps(nCpt).saveXML(oRoot, oXD)
+                nCpt = nCpt + 1
             Loop
             'filling the xml document with op operator XML
             Dim oZPK As Package

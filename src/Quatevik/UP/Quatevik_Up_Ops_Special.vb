@@ -45,10 +45,10 @@ Public Class Quatevik_Up_Ops_Special
 			Return False
 		End If
 		
-		Dim oNodeElements As System.Xml.XmlAttribute = oOP.Attributes.GetNamedItem("Type")
-		If Not IsNothing(oNodeElements) then
-			If Not IsNothing(oNodeElements.Value) Then
-				setType(oNodeElements.Value)
+		Dim oTypeAttribute As System.Xml.XmlAttribute = oOP.Attributes.GetNamedItem("Type")
+		If Not IsNothing(oTypeAttribute) then
+			If Not IsNothing(oTypeAttribute.Value) Then
+				setType(oTypeAttribute.Value)
 			End if
 		
 		End If
