@@ -169,10 +169,10 @@ Public Class Style
     ''' <returns></returns>
     ''' <remarks>For Nested tag creation</remarks>
     Public Overridable Function writeDocx(ByRef oParentNode As XmlElement, ByRef oDoc As XmlDocument, ByVal bRun As Boolean) As Boolean
-        Dim sDocXML As String = ""
+        Dim sPrefix As String = ""
         ' The prefix selects the rPr, rStyle and rFonts names for runs, or pPr and pStyle for
         ' paragraphs.
-        If bRun Then sDocXML = "r" Else sDocXML = "p" 'XML element name
+        If bRun Then sPrefix = "r" Else sPrefix = "p" 'XML element name
 
         Dim oColor As XmlElement, oBold As XmlElement, oAlign As XmlElement, oSize As XmlElement, oChar As XmlElement, oHighLight As XmlElement
         Dim oItalic As XmlElement, oAttr As XmlAttribute, oStyle As XmlElement, oIndent As XmlElement, oUnderLine As XmlElement, oPr As XmlElement
@@ -184,12 +184,12 @@ Public Class Style
         ' The properties element is appended even when no property is set, leaving it empty.
         ' Callers invoke this right after creating w:p or w:r, so it becomes the first child, as
         ' OpenXML requires.
-        oPr = oDoc.CreateElement("w:" & sDocXML & "Pr", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
+        oPr = oDoc.CreateElement("w:" & sPrefix & "Pr", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
         oParentNode.AppendChild(oPr)
 
         ' The style reference is the first child of the properties element.
         If Not sName = "" Then
-            oStyle = oDoc.CreateElement("w:" & sDocXML & "Style", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
+            oStyle = oDoc.CreateElement("w:" & sPrefix & "Style", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
             oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
             oAttr.Value = sName : oStyle.SetAttributeNode(oAttr)
             oPr.AppendChild(oStyle)
@@ -199,7 +199,7 @@ Public Class Style
             If Not sFont = "" Then
                 ' The same font is used for the ascii, hAnsi and cs slots, so Latin and
                 ' complex-script text get one face.
-                oChar = oDoc.CreateElement("w:" & sDocXML & "Fonts", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
+                oChar = oDoc.CreateElement("w:" & sPrefix & "Fonts", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                 oAttr = oDoc.CreateAttribute("w:ascii", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                 oAttr.Value = sFont : oChar.SetAttributeNode(oAttr)
                 oAttr = oDoc.CreateAttribute("w:hAnsi", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
