@@ -32,9 +32,9 @@ Public Module Globals
     ''' </summary>
     Public Function FindText(ByVal lst_o As List(Of Quatevik_Msg_Txt), ByVal nIndex As Integer) As String
 
-        If IsNothing(lst_o) = True Then Return New String(CType("", Char()))
-        If nIndex < 0 Then Return New String(CType("", Char()))
-        If nIndex >= lst_o.Count Then Return New String(CType("", Char()))
+        If IsNothing(lst_o) = True Then Return ""
+        If nIndex < 0 Then Return ""
+        If nIndex >= lst_o.Count Then Return ""
 
         Return lst_o(nIndex).getText
 
