@@ -327,13 +327,13 @@ Namespace Quatevik.UP
         Public Sub New()
             ' Fields start non-null so the accessors and Count work before any file is loaded.
             lst_oOps = New List(Of Quatevik_Up_Ops)
-            sFilename = New String("")
-            sPath = New String("")
+            sFilename = ""
+            sPath = ""
         End Sub
         Public Sub New(ByVal sFile As String, ByVal sDepPath As String)
             lst_oOps = New List(Of Quatevik_Up_Ops)
-            sFilename = New String("")
-            sPath = New String("")
+            sFilename = ""
+            sPath = ""
             setFileName(sFile)
             ' The result of load is not checked. A missing or invalid package leaves an empty op
             ' list, and an exception from load escapes the constructor. load does not use sPath,

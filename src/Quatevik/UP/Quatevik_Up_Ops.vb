@@ -7,7 +7,7 @@ Public MustInherit Class Quatevik_Up_Ops
 	
 	#Region "Attributes" 
 	'TGT  SRC  SVD
-	Protected sTGT As String = New String("")
+	Protected sTGT As String = ""
 	#End Region
 
 	#Region "Setter"

@@ -12,7 +12,7 @@ Namespace Quatevik.UP
         Inherits Quatevik_Up_Ops
         'Variables
         'File source of the operation.
-        Protected sCRT As String = New String("")
+        Protected sCRT As String = ""
         'Accessors
         'setCreationPath(): Boolean
         'Param: ByVal sPath As String
@@ -102,7 +102,6 @@ Namespace Quatevik.UP
         'Do the read operation.
         Public Overrides Function doTask(ByVal sPackFileName As String, ByVal sPath As String) As Boolean
             Dim sFileTarget As String = ""
-            Dim sCpdr As String = ""
             ' The base class checks run first, and a False from them stops before any path is
             ' built.
             If MyBase.doTask(sPackFileName, sPath) = False Then Return False
@@ -121,8 +120,7 @@ Namespace Quatevik.UP
             ' A TGT or SRC such as "..\..\x.dll" resolves outside sPath and is refused before any
             ' file is written.
             If Not isUnderPath(sPath, sFileTarget) Then Return False
-            sCpdr = getCreationPath()
-            Return ZIP_Load(sPackFileName, sFileTarget, sCpdr)
+            Return ZIP_Load(sPackFileName, sFileTarget, getCreationPath())
         End Function
         'isUnderPath()
         'Tells whether sFile resolves to a location inside the sBase folder.
@@ -194,7 +192,7 @@ Namespace Quatevik.UP
         Inherits Quatevik_Up_Ops_CRT
         'Variables
         'File source of the operation.
-        Protected sSVD As String = New String("")
+        Protected sSVD As String = ""
         'Accessors
         'setSavedPath(): Boolean
         'Param: ByVal sPath As String

@@ -5,8 +5,8 @@ Namespace Quatevik.UP
 Public Class Quatevik_Up_Ops_Special
 	Inherits Quatevik_Up_Ops
 	#Region "Attributes" 
-	Protected sType As String = New String("")
-	Protected sDesc As String = New String("")
+	Protected sType As String = ""
+	Protected sDesc As String = ""
 	#End Region
 
 	#Region "Setter"
