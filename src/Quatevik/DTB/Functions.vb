@@ -514,7 +514,6 @@ Public Module Functions
         Dim oReader As System.IO.StreamReader = Nothing
 
         Dim sQueries As String = ""
-        Dim bTmp As Boolean = False
 
         If NoSpace(sFilename) = "" Then Return False
         If NoSpace(sSQLDirectory) = "" Then Return False
@@ -544,10 +543,7 @@ Public Module Functions
         oReader.Dispose()
 
 
-        bTmp = (oNewBaseCnx.update(sQueries) <> 0)
-
-
-        Return bTmp
+        Return (oNewBaseCnx.update(sQueries) <> 0)
     End Function
 
 End Module

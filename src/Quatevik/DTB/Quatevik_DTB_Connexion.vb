@@ -81,11 +81,9 @@ Public Class Quatevik_DTB_Connexion
 	''' with locale 1033 and encryption on.
 	''' </summary>
 	Protected Function createArgsCE(sSrvIpV4 As String,sUsr As String,sPwd As String,sDtb As String) As String
-		Dim sResult As String = ""	
-		sResult &= "Data Source='"    & NoSpace(sDtb)   & "'; " _
+		Return "Data Source='"    & NoSpace(sDtb)   & "'; " _
 				 & "LCID=1033; "      & "Password="     & NoSpace(sPwd)             & "; " _
 				 &  "Encrypt = TRUE;"
-		Return sResult
 	End Function
 	
 	''' <summary>
@@ -106,23 +104,19 @@ Public Class Quatevik_DTB_Connexion
 	''' here.
 	''' </summary>
 	Protected Function configureNative(sSrvIpV4 As String,sUsr As String,sPwd As String,sDtb As String) As Boolean
-		Dim sParams As String = ""
 		oConnection_SQL_SERVER = Nothing
 		oConnection_SQL_SERVER_CE = Nothing
 		oConnection_OLE_DB = Nothing
-		sParams = createArgs(sSrvIpV4,sUsr,sPwd,sDtb)
-		oConnection_SQL_SERVER = New SqlClient.SqlConnection(sParams)
+		oConnection_SQL_SERVER = New SqlClient.SqlConnection(createArgs(sSrvIpV4,sUsr,sPwd,sDtb))
 		nType = 0
 		Return True
 	End Function
 	
 	Protected Function configureCE(sSrvIpV4 As String,sUsr As String,sPwd As String,sDtb As String) As Boolean
-		Dim sParams As String = ""
 		oConnection_SQL_SERVER = Nothing
 		oConnection_SQL_SERVER_CE = Nothing
 		oConnection_OLE_DB = Nothing
-		sParams = createArgsCE(sSrvIpV4,sUsr,sPwd,sDtb)
-		oConnection_SQL_SERVER_CE = New SqlServerCe.SqlCeConnection(sParams)
+		oConnection_SQL_SERVER_CE = New SqlServerCe.SqlCeConnection(createArgsCE(sSrvIpV4,sUsr,sPwd,sDtb))
 		nType = 1
 		Return True
 	End Function
@@ -131,12 +125,10 @@ Public Class Quatevik_DTB_Connexion
 	''' nTyp is stored as given, so getDTBType keeps the requested OLE DB type.
 	''' </summary>
 	Protected Function configureOleDb(sSrvIpV4 As String,sUsr As String,sPwd As String,sDtb As String,nTyp As Integer) As Boolean
-		Dim sParams As String = ""
 		oConnection_SQL_SERVER = Nothing
 		oConnection_SQL_SERVER_CE = Nothing
 		oConnection_OLE_DB = Nothing
-		sParams = createArgsOLEDB(sSrvIpV4,sUsr,sPwd,sDtb)
-		oConnection_OLE_DB = New OleDb.OleDbConnection(sParams)
+		oConnection_OLE_DB = New OleDb.OleDbConnection(createArgsOLEDB(sSrvIpV4,sUsr,sPwd,sDtb))
 		nType = nTyp
 		Return True
 	End Function
@@ -224,8 +216,7 @@ Public Class Quatevik_DTB_Connexion
 			If Not bCEOpen Then 
 				oConnection_SQL_SERVER_CE.Open() : bCEOpen = True
 			End If
-			nResult = ExecuteModifyQuery(oConnection_SQL_SERVER_CE,sQuery)
-			Return nResult
+			Return ExecuteModifyQuery(oConnection_SQL_SERVER_CE,sQuery)
 		End If
 		Return ExecuteModifyQuery(oConnection_OLE_DB,sQuery)
 	End Function

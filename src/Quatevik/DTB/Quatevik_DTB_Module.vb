@@ -90,8 +90,7 @@ Public Class Quatevik_DTB_Module
 
         lstPaths.Add(getPath())
         While (nIndex < nEndIndex)
-            Dim lstTablePaths As List(Of String) = lst_oTable(nIndex).getAllPossiblePaths()
-            addLst(lstPaths, lstTablePaths)
+            addLst(lstPaths, lst_oTable(nIndex).getAllPossiblePaths())
             nIndex += 1
         End While
 
