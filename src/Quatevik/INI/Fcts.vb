@@ -66,14 +66,10 @@ Public Module Fcts
     ''' </summary>
     Public Function IniWrite(ByVal sFileName As String, ByVal sSection As String, ByVal sKey As String, ByVal sValue As String, Optional ByRef PG_Ini As System.Windows.Forms.ProgressBar = Nothing) As Boolean
 
-        Dim bRes As Boolean = True
-
         With New Quatevik_Ini(sFileName)
             .iniWrite(sSection, sKey, sValue)
-            bRes = .Save(sFileName)
+            Return .Save(sFileName)
         End With
-
-        Return bRes
 
     End Function
 
