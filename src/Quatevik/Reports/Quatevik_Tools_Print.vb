@@ -76,7 +76,7 @@ Public Class Element_Array
 
         ' This is integer division. Lines are always added whole, so the count is a multiple of
         ' nSize; 12 cells with 3 columns give 4 lines.
-        Return lst_oCells.Count \ CInt(nSize)
+        Return lst_oCells.Count \ nSize
 
     End Function
 
@@ -246,7 +246,7 @@ Public Class Element_Array
             REM //but I dont care of if all tag have been found. Returning true one time
             REM //is allready a good indication of if the change have found and done a modification.
             REM //but for the moment, i dont need a more percise controle
-            oCell = CType(lst_oCells(i), Element_Pr)
+            oCell = lst_oCells(i)
             ' replaceTag is the function's own return variable and starts as False. Or does not
             ' short-circuit, so every cell's replaceTag runs even after an earlier hit; with
             ' OrElse the remaining cells would keep their tag.
