@@ -421,12 +421,9 @@ Namespace Quatevik.SEPA
         ''' </summary>
         Public Function getTheControlSum() As Double
             Dim nIndex As Integer
-            Dim nNumber As Integer
             Dim xSum As Double = 0.0
 
-            nNumber = lst_Dbt.Count()
-
-            For nIndex = 0 To nNumber - 1 Step 1
+            For nIndex = 0 To lst_Dbt.Count() - 1 Step 1
                 xSum = xSum + lst_Dbt(nIndex).getMoney()
             Next
 
