@@ -123,7 +123,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
         If NoSpace(oRow.getComment) <> "" Then
             ' Carriage returns become the two characters \r, so the COMMENT clause stays on one
             ' line.
-            sComment = sComment & " COMMENT " & Quote(NoSpace(Replace(oRow.getComment(), vbCr, "\r")), 2)
+            sComment = sComment & " COMMENT " & Quote(NoSpace(Replace(oRow.getComment(), vbCr, "\r")), DTB_TYPE_MYSQL)
         End If
 
 
@@ -174,7 +174,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
 
         oStream.WriteLine(")")
         ' The table comment follows the same \r rule as the column COMMENT clause.
-        oStream.WriteLine("COMMENT = " & Quote(NoSpace(Replace(oTable.getComment, vbCr, "\r")), 2))
+        oStream.WriteLine("COMMENT = " & Quote(NoSpace(Replace(oTable.getComment, vbCr, "\r")), DTB_TYPE_MYSQL))
         oStream.WriteLine(";")
         oStream.WriteLine("")
         oStream.Flush()

@@ -157,7 +157,7 @@ Partial Public Class Quatevik_DTB_CODE_MAKER_SQL_POSTGRE
         If IsNothing(oTable) Then Return sRes
         If IsNothing(oRow) Then Return sRes
 
-        sRes = sRes & "COMMENT ON COLUMN " & getPrefixe() & "." & oTable.getName() & "." & oRow.getName() & " IS " & Quote(oRow.getComment(), 5) & ";"
+        sRes = sRes & "COMMENT ON COLUMN " & getPrefixe() & "." & oTable.getName() & "." & oRow.getName() & " IS " & Quote(oRow.getComment(), DTB_TYPE_POSTGRESQL) & ";"
 
         Return sRes
     End Function
@@ -171,7 +171,7 @@ Partial Public Class Quatevik_DTB_CODE_MAKER_SQL_POSTGRE
 
         If IsNothing(oTable) Then Return sRes
 
-        sRes = sRes & "COMMENT ON TABLE " & getPrefixe() & "." & oTable.getName() & " IS " & Quote(oTable.getComment(), 5) & ";"
+        sRes = sRes & "COMMENT ON TABLE " & getPrefixe() & "." & oTable.getName() & " IS " & Quote(oTable.getComment(), DTB_TYPE_POSTGRESQL) & ";"
 
         Return sRes
     End Function

@@ -14,7 +14,7 @@ Namespace Quatevik.DTB
 Public Class Quatevik_DTB_Connexion
 
     'Le type de la base utilisée ...
-	Protected nType As Integer = -1
+	Protected nType As Integer = DTB_TYPE_NONE
     
 	'Drapeau d'ouverture de connexion (générique ...)
 	Protected oConnection_SQL_SERVER As SqlConnection = Nothing
@@ -108,7 +108,7 @@ Public Class Quatevik_DTB_Connexion
 		oConnection_SQL_SERVER_CE = Nothing
 		oConnection_OLE_DB = Nothing
 		oConnection_SQL_SERVER = New SqlClient.SqlConnection(createArgs(sSrvIpV4,sUsr,sPwd,sDtb))
-		nType = 0
+		nType = DTB_TYPE_SQL_SERVER
 		Return True
 	End Function
 	
@@ -117,7 +117,7 @@ Public Class Quatevik_DTB_Connexion
 		oConnection_SQL_SERVER_CE = Nothing
 		oConnection_OLE_DB = Nothing
 		oConnection_SQL_SERVER_CE = New SqlServerCe.SqlCeConnection(createArgsCE(sSrvIpV4,sUsr,sPwd,sDtb))
-		nType = 1
+		nType = DTB_TYPE_SQL_SERVER_CE
 		Return True
 	End Function
 	
@@ -139,18 +139,18 @@ Public Class Quatevik_DTB_Connexion
 	''' name.
 	''' </summary>
 	Public Overridable Function configure(ByVal sSrvIpV4 As String,ByVal sUsr As String, ByVal sPwd As String, ByVal sDtb As String , ByVal sTyp As String ) As Boolean
-		Dim nTypeConnex As Integer = -1
+		Dim nTypeConnex As Integer = DTB_TYPE_NONE
 		nTypeConnex = ConvertStrToDTBType(sTyp)
-		If nTypeConnex = -1 Then Return False
+		If nTypeConnex = DTB_TYPE_NONE Then Return False
 		
 		' close must run before the fields are replaced, since it picks which connection to close
 		' from the fields currently set.
 		close()
-		If nTypeConnex = 0 Then
+		If nTypeConnex = DTB_TYPE_SQL_SERVER Then
 			If configureNative(sSrvIpV4,sUsr,sPwd,sDtb) Then sName = sDtb : Return True
 		End If
 		
-		If nTypeConnex = 1 Then
+		If nTypeConnex = DTB_TYPE_SQL_SERVER_CE Then
 			If configureCE(sSrvIpV4,sUsr,sPwd,sDtb) Then sName = sDtb : Return True
 		End If
 		
@@ -197,11 +197,11 @@ Public Class Quatevik_DTB_Connexion
 	''' </summary>
 	Protected Overridable Function executeNoDataReturn (ByVal sQuery As String) As Integer
 		Dim nResult As Integer = 0
-		If IsNothing(sQuery) 								Then Return -1 
-		If NoSpace(sQuery) = ""                             Then Return -2 
+		If IsNothing(sQuery) 								Then Return DTB_ERROR_STRING_IS_NOTHING 
+		If NoSpace(sQuery) = ""                             Then Return DTB_ERROR_NO_QUERY 
 		If IsNothing(oConnection_SQL_SERVER) And _
 		   IsNothing(oConnection_OLE_DB) And _
-		   IsNothing(oConnection_SQL_SERVER_CE)             Then Return -3 
+		   IsNothing(oConnection_SQL_SERVER_CE)             Then Return DTB_ERROR_NO_CONNECTION 
 		If isNative() Then 
 			If Not bNativeOpen Then 
 				oConnection_SQL_SERVER.Open() :  bNativeOpen = True
@@ -238,11 +238,11 @@ Public Class Quatevik_DTB_Connexion
 	''' otherwise. The OLE DB connection is not opened here, so open must have run first.
 	''' </summary>
 	Public Overridable Function ExecuteToDataGrid(ByVal sQuery As String,ByRef cTab As DataGridView,Optional ByRef PG_Progress_Bar As  ProgressBar = Nothing) As Integer
-		If IsNothing(sQuery) 								Then Return -1 
-		If NoSpace(sQuery) = ""                             Then Return -2 
+		If IsNothing(sQuery) 								Then Return DTB_ERROR_STRING_IS_NOTHING 
+		If NoSpace(sQuery) = ""                             Then Return DTB_ERROR_NO_QUERY 
 		If IsNothing(oConnection_SQL_SERVER) And _
 		   IsNothing(oConnection_SQL_SERVER_CE) And _
-		   IsNothing(oConnection_OLE_DB) Then Return -3 
+		   IsNothing(oConnection_OLE_DB) Then Return DTB_ERROR_NO_CONNECTION 
 		If isNative() Then 
 			If Not bNativeOpen Then
 				oConnection_SQL_SERVER.Open() : bNativeOpen = True
