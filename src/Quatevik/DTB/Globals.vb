@@ -153,22 +153,22 @@ Namespace Quatevik.DTB
 
 #End Region
 
-        Public Function createComment(ByVal sTxt As String, Optional ByVal nLanguage As Integer = 0) As String
+        Public Function createComment(ByVal sTxt As String, Optional ByVal nLanguage As Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT) As String
             Dim sResult As String = New String("")
             Dim sPrefix As String = New String("")
             If IsNothing(sTxt) Then Return sResult
             Select Case nLanguage
-                Case 0 : sResult = "/*" + Replace(sTxt, "*/", "* /") + "*/"
+                Case QUATEVIK_DTB_LANGUAGE_C : sResult = "/*" + Replace(sTxt, "*/", "* /") + "*/"
                 ' Languages 1 to 8 only pick a line prefix. For example, language 6 with "a" vbCr
                 ' "b" gives "-- a" vbCr "-- b".
-                Case 1 : sPrefix = "//"
-                Case 2 : sPrefix = ";"
-                Case 3 : sPrefix = "'"
-                Case 4 : sPrefix = "//"
-                Case 5 : sPrefix = "//"
-                Case 6 : sPrefix = "--"
-                Case 7 : sPrefix = "#"
-                Case 8 : sPrefix = "//"
+                Case QUATEVIK_DTB_LANGUAGE_CPP : sPrefix = "//"
+                Case QUATEVIK_DTB_LANGUAGE_ASM : sPrefix = ";"
+                Case QUATEVIK_DTB_LANGUAGE_VB : sPrefix = "'"
+                Case QUATEVIK_DTB_LANGUAGE_C_SHARP : sPrefix = "//"
+                Case QUATEVIK_DTB_LANGUAGE_JS : sPrefix = "//"
+                Case QUATEVIK_DTB_LANGUAGE_SQL : sPrefix = "--"
+                Case QUATEVIK_DTB_LANGUAGE_PERL : sPrefix = "#"
+                Case QUATEVIK_DTB_LANGUAGE_PHP : sPrefix = "//"
             End Select
             ' sPrefix stays "" for language 0 and for unknown numbers. Language 0 returns the block
             ' form and unknown numbers return "".

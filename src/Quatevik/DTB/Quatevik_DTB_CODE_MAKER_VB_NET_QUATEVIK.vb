@@ -29,7 +29,7 @@ Namespace Quatevik.DTB
 		''' <param name="sInherit">[OPTIONAL]String, Our inherit table foreignpath</param>
 		''' <returns>Boolean, True if succeed</returns>
 		''' <remarks></remarks>
-		Public overridable Function writeMember( ByRef oRow as Quatevik_DTB_Row, ByRef oStream as System.IO.StreamWriter, Optional ByVal nLanguage as Integer = 0 , Optional ByVal sInherit as String = "" ) as Boolean
+		Public overridable Function writeMember( ByRef oRow as Quatevik_DTB_Row, ByRef oStream as System.IO.StreamWriter, Optional ByVal nLanguage as Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT , Optional ByVal sInherit as String = "" ) as Boolean
 			Dim sMember As String = ""
 			If(IsNothing(oRow)) Then
 				Return False
@@ -89,7 +89,7 @@ Namespace Quatevik.DTB
 		''' <param name="sInherit">[OPTIONAL]String, Our inherit table foreignpath</param>
 		''' <returns>String, The getter in a string buffer</returns>
 		''' <remarks></remarks>
-		Public overridable Function createGet( ByRef oRow as Quatevik_DTB_Row, Optional ByVal nLanguage as Integer = 0 , Optional ByVal sInherit as String = "" ) as String
+		Public overridable Function createGet( ByRef oRow as Quatevik_DTB_Row, Optional ByVal nLanguage as Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT , Optional ByVal sInherit as String = "" ) as String
 			Dim sType As String = ""
 			Dim sMethod As String = ""
 			If(IsNothing(oRow)) Then
@@ -153,7 +153,7 @@ Namespace Quatevik.DTB
 		''' <param name="sInherit">[OPTIONAL]String, Our inherit table foreignpath</param>
 		''' <returns>String, The setter in a string buffer</returns>
 		''' <remarks></remarks>
-		Public overridable Function createSet( ByRef oRow as Quatevik_DTB_Row, Optional ByVal nLanguage as Integer = 0 , Optional ByVal sInherit as String = "" ) as String
+		Public overridable Function createSet( ByRef oRow as Quatevik_DTB_Row, Optional ByVal nLanguage as Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT , Optional ByVal sInherit as String = "" ) as String
 			Dim sType As String = ""
 			Dim sValue As String = ""
 			Dim sMethod As String = ""
@@ -234,17 +234,17 @@ Namespace Quatevik.DTB
 				Return sQuery
 			End If
 
-			sQuery += vbTab+vbTab + createComment( "'' <summary>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' Method to import parameters from CSV" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' </summary>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <param name=""oConnection"">Quatevik.DTB.Quatevik_DTB_Connexion, Our connection to update the DTB</param>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <param name=""oSchem"">Quatevik.DTB.Quatevik_DTB_Schema, Our schem</param>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <param name=""sCSVFilename"">String, Name our csv file</param>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <param name=""PG_"">[OPTIONAL]ProgressBar, to show the progression</param>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <param name=""LAB_"">[OPTIONAL]Label, to write the progression in a Label into a UI</param>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <param name=""sCSVResult"">[OPTIONAL]String, to save the element ID into a CSV File</param>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <returns>Boolean, True if succeed</returns>" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "'' <remarks></remarks>" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <summary>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' Method to import parameters from CSV" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' </summary>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <param name=""oConnection"">Quatevik.DTB.Quatevik_DTB_Connexion, Our connection to update the DTB</param>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <param name=""oSchem"">Quatevik.DTB.Quatevik_DTB_Schema, Our schem</param>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <param name=""sCSVFilename"">String, Name our csv file</param>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <param name=""PG_"">[OPTIONAL]ProgressBar, to show the progression</param>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <param name=""LAB_"">[OPTIONAL]Label, to write the progression in a Label into a UI</param>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <param name=""sCSVResult"">[OPTIONAL]String, to save the element ID into a CSV File</param>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <returns>Boolean, True if succeed</returns>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "'' <remarks></remarks>" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			' bOrigin chooses between Overridable for a root class and Overrides for a derived
 			' one.
 			If(bOrigin) Then
@@ -254,17 +254,17 @@ Namespace Quatevik.DTB
 			End If
 			
 			sQuery += vbTab+vbTab+vbTab+ "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our data to read" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our data to read" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim oData As Quatevik_Data = Nothing" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our iterator" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our iterator" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim nLine As Integer = 0" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our count" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our count" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim nCount As Integer = 0" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our Object" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our Object" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim oRef As " + oTable.getTrueName() + " = Nothing" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security by nothing" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security by nothing" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If IsNothing(oConnection) Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
@@ -275,12 +275,12 @@ Namespace Quatevik.DTB
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security by value" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security by value" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If Not System.IO.File.Exists(sCSVFilename) Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "First Load---------------------------------" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "First Load---------------------------------" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "oData = New Quatevik_Data()" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "LABMsg(LAB_, ""Load CSV File ..."")" + vbCr
@@ -293,7 +293,7 @@ Namespace Quatevik.DTB
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
 
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Second Imports-----------------------------" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Second Imports-----------------------------" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "nCount = oData.getNumberOfLines()" + vbCr
 			' The bar is reset to the line count and advanced once per imported line.
@@ -302,7 +302,7 @@ Namespace Quatevik.DTB
 			sQuery += vbTab+vbTab+vbTab + "nLine = 0" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "While nLine < nCount" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab+vbTab + createComment( "import" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab+vbTab + createComment( "import" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			' A fresh object is created for every CSV line. seto has to run before Save, since the
 			' SQL builders return an empty string while the table definition member is Nothing.
 			sQuery += vbTab+vbTab+vbTab+vbTab + "oRef = New " + oTable.getTrueName() + "()" + vbCr
@@ -310,15 +310,15 @@ Namespace Quatevik.DTB
 			sQuery += vbTab+vbTab+vbTab+vbTab + "oRef.Load(oData, nLine)" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "oRef.Save(oConnection)" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab+vbTab + createComment( "Write your special condition" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab+vbTab + createComment( "Write your special condition" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab+vbTab + createComment( "Next" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab+vbTab + createComment( "Next" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "PGPlus(PG_)" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "nLine += 1" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "LABMsg(LAB_, ""Element "" + nLine.ToString() + ""/"" + nCount.ToString())" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End While" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Third save !!!-----------------------------" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Third save !!!-----------------------------" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 			' The result CSV is written only when a non-blank file name is given.
 			sQuery += vbTab+vbTab+vbTab + "If Not IsNothing(sCSVResult) And NoSpace(sCSVResult) <> """" Then" + vbCr
@@ -353,18 +353,18 @@ Namespace Quatevik.DTB
 				Return sQuery
 			End If
 
-			sQuery += vbTab+vbTab + createComment( "Method to write the sql Insert query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to write the sql Insert query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function InsertSql( Optional ByVal nTypeSGBD As Integer = Quatevik.DTB.Consts.DTB_TYPE_DEFAULT) As String" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function InsertSql( Optional ByVal nTypeSGBD As Integer = Quatevik.DTB.Consts.DTB_TYPE_DEFAULT) As String" + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim sQuery As String = """" " + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If IsNothing(Me.o" + oTable.getTrueName() + ") Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return sQuery" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
@@ -392,15 +392,15 @@ Namespace Quatevik.DTB
 		Public overridable Function writeInsert( Optional ByVal bOrigin As Boolean = True ) as String
 			Dim sQuery As String = ""
 
-			sQuery += vbTab+vbTab + createComment( "Method to execute the sql Insert query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to execute the sql Insert query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function Insert( ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function Insert( ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If IsNothing(oConnection) Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
@@ -434,24 +434,24 @@ Namespace Quatevik.DTB
 			If(IsNothing(lst_s)) Then
 				Return sQuery
 			End If
-			sQuery += vbTab+vbTab + createComment( "Method to write the sql Update query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to write the sql Update query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function UpdateSql( Optional ByVal nTypeSGBD As Integer = Quatevik.DTB.Consts.DTB_TYPE_DEFAULT) As String" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function UpdateSql( Optional ByVal nTypeSGBD As Integer = Quatevik.DTB.Consts.DTB_TYPE_DEFAULT) As String" + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim sQuery As String = """" " + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If IsNothing(Me.o" + oTable.getTrueName() + ") Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return sQuery" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Write the query" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Write the query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "sQuery += ""UPDATE "" + Me.o" + oTable.getTrueName() + ".getName() + vbCr" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "sQuery += ""SET "" " + vbCr
 			' The first assignment is written without a leading comma, and each later one is
@@ -512,15 +512,15 @@ Namespace Quatevik.DTB
 		Public overridable Function writeUpdate( Optional ByVal bOrigin As Boolean = True ) As String
 			Dim sQuery As String = ""
 			
-			sQuery += vbTab+vbTab + createComment( "Method to execute the sql Update query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to execute the sql Update query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function Update( ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function Update( ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If IsNothing(oConnection) Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
@@ -553,15 +553,15 @@ Namespace Quatevik.DTB
 				Return sQuery
 			End If
 
-			sQuery += vbTab+vbTab + createComment( "Method to write the Part SELECT in the Select query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to write the Part SELECT in the Select query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function SelectSql_createSELECT() As String" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function SelectSql_createSELECT() As String" + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim sQuery As String = """" " + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 
@@ -605,15 +605,15 @@ Namespace Quatevik.DTB
 				Return sQuery
 			End If
 
-			sQuery += vbTab+vbTab + createComment( "Method to write the Part FROM in the Select query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to write the Part FROM in the Select query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function SelectSql_createFROM() As String" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function SelectSql_createFROM() As String" + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim sQuery As String = """" " + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 			sQuery += vbTab+vbTab+vbTab + " sQuery += Me.o" + oTable.getTrueName() + ".getName() " + vbCr
@@ -640,15 +640,15 @@ Namespace Quatevik.DTB
 		Public overridable Function writeSelectSQL( Optional ByVal bOrigin As Boolean = True ) As String
 			Dim sQuery As String = ""
 
-			sQuery += vbTab+vbTab + createComment( "Method to write the sql Select query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to write the sql Select query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function SelectSql() As String" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function SelectSql() As String" + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Our query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim sQuery As String = """" " + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 			' SelectSql is assembled from SelectSql_createSELECT and SelectSql_createFROM. A
@@ -683,19 +683,19 @@ Namespace Quatevik.DTB
 				Return sCode
 			End If
 
-			sCode += vbTab+vbTab + createComment( "Method to write the function to Load from a Quatevik Data" , 3 ) + vbCr
-			sCode += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sCode += vbTab+vbTab + createComment( "Method to write the function to Load from a Quatevik Data" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sCode += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 
 			If(bOrigin) Then
 				sCode += vbTab+vbTab + "Public Overridable Function Load(ByRef oData As Quatevik_Data, ByVal nLine As Integer) As Boolean" + vbCr
 			Else
 				sCode += vbTab+vbTab + "Public Overrides Function Load(ByRef oData As Quatevik_Data, ByVal nLine As Integer) As Boolean" + vbCr
 			End If
-			sCode += vbTab+vbTab+vbTab + createComment( "Data security" , 3 ) + vbCr
+			sCode += vbTab+vbTab+vbTab + createComment( "Data security" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sCode += vbTab+vbTab+vbTab + "If IsNothing(oData) Then" + vbCr
 			sCode += vbTab+vbTab+vbTab+vbTab + "Return false" + vbCr
 			sCode += vbTab+vbTab+vbTab + "End If" + vbCr
-			sCode += vbTab+vbTab+vbTab + createComment( "Number of Line Security" , 3 ) + vbCr
+			sCode += vbTab+vbTab+vbTab + createComment( "Number of Line Security" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sCode += vbTab+vbTab+vbTab + "If IsNothing(nLine) Then" + vbCr
 			sCode += vbTab+vbTab+vbTab+vbTab + "Return false" + vbCr
 			sCode += vbTab+vbTab+vbTab + "End If" + vbCr
@@ -764,21 +764,21 @@ Namespace Quatevik.DTB
 		Public overridable Function writeSelect( Optional ByVal bOrigin As Boolean = True ) As String
 			Dim sQuery As String = ""
 		
-			sQuery += vbTab+vbTab + createComment( "Method to write the Part SELECT in the Select query" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to write the Part SELECT in the Select query" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 
 			If(bOrigin ) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function SelectData(ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function SelectData(ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
-				sQuery += vbTab+vbTab + createComment( "!!! Already define in parent class" , 3 ) + vbCr
+				sQuery += vbTab+vbTab + createComment( "!!! Already define in parent class" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			End If
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Data to load" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Data to load" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Dim oData As Quatevik_Data"  + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If IsNothing(oConnection) Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
@@ -794,7 +794,7 @@ Namespace Quatevik.DTB
 			' For a derived table, the whole SelectData block is passed through createComment, so
 			' the parent's version is the one inherited.
 			If(Not(bOrigin)) Then
-				sQuery = createComment(sQuery, 3) + vbCr
+				sQuery = createComment(sQuery, QUATEVIK_DTB_LANGUAGE_VB) + vbCr
 			End If
 			Return sQuery
 		End Function 
@@ -807,14 +807,14 @@ Namespace Quatevik.DTB
 
 			Dim sQuery As String = ""
 
-			sQuery += vbTab+vbTab + createComment( "Method to save" , 3 ) + vbCr
-			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , 3 ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "Method to save" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
+			sQuery += vbTab+vbTab + createComment( "!!! Think to modify the method to your wish" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			If(bOrigin) Then
 				sQuery += vbTab+vbTab + "Public Overridable Function Save( ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
 			Else
 				sQuery += vbTab+vbTab + "Public Overrides Function Save( ByRef oConnection As Quatevik.DTB.Quatevik_DTB_Connexion) As Boolean" + vbCr
 			End If
-			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Security First !" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "If IsNothing(oConnection) Then" + vbCr
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
@@ -822,7 +822,7 @@ Namespace Quatevik.DTB
 			sQuery += vbTab+vbTab+vbTab+vbTab + "Return False" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "End If" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
-			sQuery += vbTab+vbTab+vbTab + createComment( "Write Your code !!!" , 3 ) + vbCr
+			sQuery += vbTab+vbTab+vbTab + createComment( "Write Your code !!!" , QUATEVIK_DTB_LANGUAGE_VB ) + vbCr
 			sQuery += vbTab+vbTab+vbTab + "" + vbCr
 			sQuery += vbTab+vbTab+vbTab + "Return True" + vbCr
 			sQuery += vbTab+vbTab + "End Function" + vbCr
@@ -879,7 +879,7 @@ Namespace Quatevik.DTB
 		''' <param name="nLanguage">[OPTIONAL]Integer, Our Language ID for comment</param>
 		''' <returns>Boolean, True if succeed</returns>
 		''' <remarks></remarks>
-		Public Overridable Function writeClassDeclaration(ByRef oTable As Quatevik_DTB_Table,ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage as Integer = 0, Optional Byval sInherit as String = "") as Boolean
+		Public Overridable Function writeClassDeclaration(ByRef oTable As Quatevik_DTB_Table,ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage as Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT, Optional Byval sInherit as String = "") as Boolean
 			If(IsNothing(oTable)) Then
 				Return (False)
 			End If
@@ -911,7 +911,7 @@ Namespace Quatevik.DTB
 		''' <param name="nLanguage">[OPTIONAL]Integer, Our Language ID for comment</param>
 		''' <returns>Boolean, True if succeed</returns>
 		''' <remarks></remarks>
-		Public Overridable Function writeIncludes(ByRef oTable As Quatevik_DTB_Table,ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage as Integer = 0) as Boolean
+		Public Overridable Function writeIncludes(ByRef oTable As Quatevik_DTB_Table,ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage as Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT) as Boolean
 			If(IsNothing(oTable)) Then
 				Return(False)
 			End If
@@ -941,7 +941,7 @@ Namespace Quatevik.DTB
 		''' <param name="sFilename">[OPTIONAL]String, The name of the generate file</param>
 		''' <returns>Boolean, True if succeed</returns>
 		''' <remarks></remarks>
-		Public Overridable Function writeCodeIntroduction(ByRef oTable As Quatevik_DTB_Table, ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage As Integer = 0, Optional ByVal sFilename As String = " ") as Boolean
+		Public Overridable Function writeCodeIntroduction(ByRef oTable As Quatevik_DTB_Table, ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage As Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT, Optional ByVal sFilename As String = " ") as Boolean
 			If(IsNothing(oTable)) Then
 				Return(False)
 			End If
@@ -965,7 +965,7 @@ Namespace Quatevik.DTB
 		''' <param name="nLanguage">[OPTIONAL]Integer, Our Language ID for comment</param>
 		''' <returns>Boolean, True if succeed</returns>
 		''' <remarks></remarks>
-		Public Overridable Function writeLogHeader(ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage As Integer = 0) as Boolean
+		Public Overridable Function writeLogHeader(ByRef oStream As System.IO.StreamWriter, Optional ByVal nLanguage As Integer = QUATEVIK_DTB_LANGUAGE_DEFAULT) as Boolean
 			Dim sIntro As String = ""
 			If(IsNothing(oStream)) Then
 				Return(False)
@@ -1034,14 +1034,14 @@ Namespace Quatevik.DTB
 		
 			' A failed introduction is only logged and generation continues. The later steps close
 			' the file and return False instead.
-			If( writeCodeIntroduction(oTable, oFile, 3, sPathFile) = True) Then
+			If( writeCodeIntroduction(oTable, oFile, QUATEVIK_DTB_LANGUAGE_VB, sPathFile) = True) Then
 				logWriteLine( oLog, "[" + oTable.getModuleName() + "]." + oTable.getTrueName() + " CodeIntroduction done ..."   )
 				oFile.WriteLine( vbCr )
 			Else
 				logWriteLine( oLog, "O_o : CodeIntroduction failed !!!"  )
 			End If
 
-			If( writeIncludes(oTable, oFile, 3) = True) Then
+			If( writeIncludes(oTable, oFile, QUATEVIK_DTB_LANGUAGE_VB) = True) Then
 				logWriteLine( oLog, "[" + oTable.getModuleName() + "]." + oTable.getTrueName() + " Includes done ..." )
 				oFile.WriteLine( vbCr )
 			Else
@@ -1060,7 +1060,7 @@ Namespace Quatevik.DTB
 				oFile.WriteLine( "Namespace " + getPrefixe() + "." + oTable.getModuleName() + vbCr )
 			End If
 		
-			If( writeClassDeclaration(oTable, oFile, 3, oTable.getForeignPath()) = True) Then
+			If( writeClassDeclaration(oTable, oFile, QUATEVIK_DTB_LANGUAGE_VB, oTable.getForeignPath()) = True) Then
 				logWriteLine( oLog, "[" + oTable.getModuleName() + "]." + oTable.getTrueName() + " Class Declaration done ..." )
 				oFile.WriteLine( vbCr )
 			Else
@@ -1085,7 +1085,7 @@ Namespace Quatevik.DTB
 			If(lst.Count = 0) Then
 				logWriteLine( oLog, "O_o : No Row ?" )
 			End If
-			oFile.WriteLine( vbTab+vbTab+ createComment("Members#####################################################", 3) )
+			oFile.WriteLine( vbTab+vbTab+ createComment("Members#####################################################", QUATEVIK_DTB_LANGUAGE_VB) )
 
 			' Each field is written to the file at once, while getter and setter text is buffered
 			' and written after all fields. lst_s keeps the row order, which every SQL builder and
@@ -1095,7 +1095,7 @@ Namespace Quatevik.DTB
 
 				' A member that cannot be written stops this table after the file is closed. The
 				' lines already written stay on disk.
-				If( writeMember(oRow, oFile, 3, oRow.getForeignPath()) = True) Then
+				If( writeMember(oRow, oFile, QUATEVIK_DTB_LANGUAGE_VB, oRow.getForeignPath()) = True) Then
 					logWriteLine( oLog, "[" + oTable.getModuleName() + "]." + oTable.getTrueName() + "@" + oRow.getTrueName() + " Rows added to members ..." )
 				Else
 					logWriteLine( oLog, "X_x : The generation of " + oRow.getPath() + " Failed !!!"  )
@@ -1106,15 +1106,15 @@ Namespace Quatevik.DTB
 
 				' The getter and setter text follows the same row order as the fields written
 				' above.
-				sGet += vbCr + createGet(oRow, 3, oRow.getForeignPath())
-				sSet += vbCr + createSet(oRow, 3, oRow.getForeignPath())
+				sGet += vbCr + createGet(oRow, QUATEVIK_DTB_LANGUAGE_VB, oRow.getForeignPath())
+				sSet += vbCr + createSet(oRow, QUATEVIK_DTB_LANGUAGE_VB, oRow.getForeignPath())
 				lst_s.Add(oRow.getTrueName())
 
 			Next nRow
 
 			logWriteLine( oLog, "[" + oTable.getModuleName() + "]." + oTable.getTrueName() + " members done ..." )
 			oFile.WriteLine( "" )
-			oFile.WriteLine( vbTab+vbTab+ createComment("Member to have the Table definition", 3))
+			oFile.WriteLine( vbTab+vbTab+ createComment("Member to have the Table definition", QUATEVIK_DTB_LANGUAGE_VB))
 			' Holds the table definition at run time. It stays Nothing until seto succeeds.
 			oFile.WriteLine( vbTab+vbTab+ "Private o" + oTable.getTrueName() + " As Quatevik.DTB.Quatevik_DTB_Table =  Nothing" )
 
@@ -1125,19 +1125,19 @@ Namespace Quatevik.DTB
 			'Getting Methods (Getters Setter Other functions) #############################################################
 			'------------------------------------------------------------------------------------------------------------------
 			oFile.WriteLine( "" )
-			oFile.WriteLine( vbTab+vbTab+ createComment("Getters#####################################################", 3) )
+			oFile.WriteLine( vbTab+vbTab+ createComment("Getters#####################################################", QUATEVIK_DTB_LANGUAGE_VB) )
 			oFile.WriteLine( sGet )
 			oFile.WriteLine( "" )
-			oFile.WriteLine( vbTab+vbTab+ createComment("Method to obtain the member to have the Table definition", 3) )
+			oFile.WriteLine( vbTab+vbTab+ createComment("Method to obtain the member to have the Table definition", QUATEVIK_DTB_LANGUAGE_VB) )
 			oFile.WriteLine( vbTab+vbTab+ "Public Function geto" + oTable.getTrueName() + "() As Quatevik.DTB.Quatevik_DTB_Table" )
 			oFile.WriteLine( vbTab+vbTab+ vbtab + "Return Me.o" + oTable.getTrueName() )
 			oFile.WriteLine( vbTab+vbTab+ "End Function" )
 
 			oFile.WriteLine( "" )
-			oFile.WriteLine( vbTab+vbTab+ createComment("Setters#####################################################", 3) )
+			oFile.WriteLine( vbTab+vbTab+ createComment("Setters#####################################################", QUATEVIK_DTB_LANGUAGE_VB) )
 			oFile.WriteLine( sSet )
 			oFile.WriteLine( "" )
-			oFile.WriteLine( vbTab+vbTab+ createComment("Method to set the member to have the Table definition", 3) )
+			oFile.WriteLine( vbTab+vbTab+ createComment("Method to set the member to have the Table definition", QUATEVIK_DTB_LANGUAGE_VB) )
 			oFile.WriteLine( vbTab+vbTab+ "Public Function seto" + oTable.getTrueName() + "( ByRef oSchema as Quatevik.DTB.Quatevik_DTB_Schema ) As Boolean" )
 			oFile.WriteLine( vbTab+vbTab+ vbTab + "If IsNothing(oSchema) Then" )
 			oFile.WriteLine( vbTab+vbTab+ vbTab + vbTab + "Return False" )
@@ -1145,7 +1145,7 @@ Namespace Quatevik.DTB
 			' The table definition is looked up by this table's path in the schema passed at run
 			' time. Every generated SQL builder returns an empty string while Me.o<Table> is still
 			' Nothing.
-			oFile.WriteLine( CHR(9) + vbTab+vbTab + "Me.o" + oTable.getTrueName() + " = oSchema.getTable(" + CHR(34) + oTable.getPath() + CHR(34) + ")" )
+			oFile.WriteLine( vbTab + vbTab+vbTab + "Me.o" + oTable.getTrueName() + " = oSchema.getTable(" + CHR(34) + oTable.getPath() + CHR(34) + ")" )
 			oFile.WriteLine( vbTab+vbTab+ vbTab + "If IsNothing(Me.o" + oTable.getTrueName() + ") Then" )
 			oFile.WriteLine( vbTab+vbTab+ vbTab + vbTab + "Return False" )
 			oFile.WriteLine( vbTab+vbTab+ vbTab + "End If" )
@@ -1160,7 +1160,7 @@ Namespace Quatevik.DTB
 
 			oFile.WriteLine( vbTab+vbTab+ "")
 
-			oFile.WriteLine( vbTab+vbTab+ createComment("Amazings#####################################################", 3) )
+			oFile.WriteLine( vbTab+vbTab+ createComment("Amazings#####################################################", QUATEVIK_DTB_LANGUAGE_VB) )
 			oFile.WriteLine( vbTab+vbTab+ "")
 
 			' A foreign path that is empty or only spaces marks a root class.
@@ -1171,7 +1171,7 @@ Namespace Quatevik.DTB
 			End If
 			oFile.WriteLine( sAmazing )
 
-			oFile.WriteLine( vbTab+vbTab+ createComment("Builders#####################################################", 3) )
+			oFile.WriteLine( vbTab+vbTab+ createComment("Builders#####################################################", QUATEVIK_DTB_LANGUAGE_VB) )
 			oFile.WriteLine( vbTab+ "End Class" + vbCr )
 			oFile.WriteLine( "End Namespace" + vbCr )
 
@@ -1284,7 +1284,7 @@ Namespace Quatevik.DTB
 			' point.
 			oLog = New System.IO.StreamWriter(sLFile, False)
 
-			If( writeLogHeader(oLog, 0) =  False ) Then
+			If( writeLogHeader(oLog, QUATEVIK_DTB_LANGUAGE_DEFAULT) =  False ) Then
 				oLog.WriteLine( "O_o : Header Generation failed !!!"  )
 			End If
 
