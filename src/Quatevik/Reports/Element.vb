@@ -40,7 +40,7 @@ MustInherit	Public Class Element
 	''' </summary>
 	Public Function AddTag(ByVal sTag As String) As Integer
 		Dim nResult As Integer = -1
-		If IsNothing(sTag) 								Then Return -2
+		If IsNothing(sTag) 								Then Return ERROR_NOTHING
 		If NoSpace(sTag) = ""                             Then Return -1 
 		nResult = -1
 		

@@ -72,7 +72,7 @@ Public Class Element_Array
     REM //getNumberOfLine
     Public Function getNumberOfLine() As Integer
         ' -3 is the same sentinel addLine returns when there are no columns.
-        If nSize <= 0 Then Return -3
+        If nSize <= 0 Then Return ERROR_NO_COLUMN
 
         ' This is integer division. Lines are always added whole, so the count is a multiple of
         ' nSize; 12 cells with 3 columns give 4 lines.
@@ -186,7 +186,7 @@ Public Class Element_Array
         Dim bPair As Boolean = False
         Dim oFont As Style = Nothing
 
-        If nSize <= 0 Then Return -3
+        If nSize <= 0 Then Return ERROR_NO_COLUMN
 
         nAllLines = getNumberOfLine()
         ' nAllLines is the count before adding, so it is also the index of the new line. With 3
@@ -490,7 +490,7 @@ Public Class Element_Section_s_end
     REM ////////////////////////////////////////////////////////////
     REM // Properties
     REM ////////////////////////////////////////////////////////////
-    Protected nType As Integer = 0
+    Protected nType As Integer = SECTION_S_END_TYPE_DEFAULT
 
     REM ////////////////////////////////////////////////////////////
     REM // Methods
@@ -501,7 +501,7 @@ Public Class Element_Section_s_end
     Public Function setSectionType(ByVal nSectionType As Integer) As Boolean
         Select Case nSectionType
             ' Only types 0 and 1 are accepted. Any other value keeps the current type.
-            Case 0, 1
+            Case SECTION_S_END_TYPE_DEFAULT, SECTION_S_END_TYPE_COL2
                 nType = nSectionType
             Case Else
                 Return False
@@ -554,10 +554,10 @@ Public Class Element_Section_s_end
         Select Case nType
             ' With no w:type, WordprocessingML starts the next section on a new page, and with no
             ' w:cols it uses one column.
-            Case 0
+            Case SECTION_S_END_TYPE_DEFAULT
                 REM //Nothing for one column
 
-            Case 1
+            Case SECTION_S_END_TYPE_COL2
                 REM //<w:type w:val="continuous"/>
                 oElementTy = oDoc.CreateElement("w:type", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
 
@@ -609,7 +609,7 @@ Public Class Element_Section_Header_And_Footer
     REM ////////////////////////////////////////////////////////////
     REM // Properties
     REM ////////////////////////////////////////////////////////////
-    Protected nTypeFooter As Integer = 0
+    Protected nTypeFooter As Integer = SECTION_S_FOOTER_DEFAULT
 
     REM ////////////////////////////////////////////////////////////
     REM // Methods
@@ -659,7 +659,7 @@ Public Class Element_Section_Header_And_Footer
         oParentNode.AppendChild(oFooter)
 
         Select Case nTypeFooter
-            Case 0
+            Case SECTION_S_FOOTER_DEFAULT
                 REM //do nothing
             Case Else
 

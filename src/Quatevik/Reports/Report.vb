@@ -19,7 +19,7 @@ Public Class Report
 #Region " Create Elements "
     Public Function AddElement(ByRef oElement As Element) As Integer
         ' -2 for Nothing; otherwise the index of the added element.
-        If IsNothing(oElement) Then Return -2
+        If IsNothing(oElement) Then Return ERROR_NOTHING
 
         lst_oElements.Add(oElement)
         Return lst_oElements.Count - 1

@@ -100,10 +100,10 @@ Public Class Style
         ' Cases 0 to 3 have empty bodies on purpose: they fall out of the Select to the
         ' assignment. Any other value is rejected.
         Select Case nTxtAlign
-            Case 0
-            Case 1
-            Case 2
-            Case 3
+            Case TXT_ALIGN_LEFT
+            Case TXT_ALIGN_MIDDLE
+            Case TXT_ALIGN_RIGHT
+            Case TXT_ALIGN_BOTH
             Case Else
                 Return False
         End Select
@@ -249,19 +249,19 @@ Public Class Style
         Else 'Par-exclusive tags
             ' "both" is the OpenXML value for justify. -1 matches no case, so no w:jc is written.
             Select Case nAlign
-                Case 0 'Left
+                Case TXT_ALIGN_LEFT 'Left
                     oAlign = oDoc.CreateElement("w:jc", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr.Value = "left" : oAlign.SetAttributeNode(oAttr)
-                Case 1 'Center
+                Case TXT_ALIGN_MIDDLE 'Center
                     oAlign = oDoc.CreateElement("w:jc", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr.Value = "center" : oAlign.SetAttributeNode(oAttr)
-                Case 2 'Right
+                Case TXT_ALIGN_RIGHT 'Right
                     oAlign = oDoc.CreateElement("w:jc", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr.Value = "right" : oAlign.SetAttributeNode(oAttr)
-                Case 3 'Justify (or fill)
+                Case TXT_ALIGN_BOTH 'Justify (or fill)
                     oAlign = oDoc.CreateElement("w:jc", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr.Value = "both" : oAlign.SetAttributeNode(oAttr)
@@ -314,13 +314,13 @@ Public Class Style
         ' Only 0 to 3 select a preset face. Any other value leaves sFont empty, so no w:rFonts is
         ' written.
         Select Case nReference
-            Case 0
+            Case STYLE_COURIER
                 sFont = "Courier"
-            Case 2
+            Case STYLE_ARIAL_BLACK
                 sFont = "Arial Black"
-            Case 1
+            Case STYLE_TIME_NEW_ROMAN
                 sFont = "Time New Roman"
-            Case 3
+            Case STYLE_COMIC_SANS_MS
                 sFont = "Comic Sans Ms"
         End Select
     End Sub
