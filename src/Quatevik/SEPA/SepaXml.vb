@@ -67,7 +67,7 @@ Namespace Quatevik.SEPA
         Protected sName As String = ""
         Protected sId As String = ""
         Protected xMoney As Double = 0.0
-        Protected nCurrency As Integer = 0
+        Protected nCurrency As Integer = SEPA_Currency_Default
         Protected sKey As String = ""
         Protected sDateOfSign As String = ""
         Protected sIBAN As String = ""
