@@ -56,11 +56,11 @@ Public Class Quatevik_Div
         End If
         Dim Lines As String()
         Dim nCounter As Integer
-        Dim yy As Boolean = True
-        Dim SS As String = ""
+        Dim bOk As Boolean = True
+        Dim sMessages As String = ""
         Dim rec As RectangleF = oRect
-        Dim OB2 As Brush = New SolidBrush(oBKGDColor)
-        Dim OB As Brush = New SolidBrush(oTextColor)
+        Dim oBackBrush As Brush = New SolidBrush(oBKGDColor)
+        Dim oTextBrush As Brush = New SolidBrush(oTextColor)
 
         Dim xYpos As Single
         Dim xDH As Single
@@ -77,47 +77,47 @@ Public Class Quatevik_Div
 
         'Under The Left !!!!
         If oRect.Left < nX Then
-            yy = False
-            SS = SS & "Left Position too Left !!!" & vbCrLf
+            bOk = False
+            sMessages = sMessages & "Left Position too Left !!!" & vbCrLf
         End If
 
         'Over the Left
         If oRect.Left > nX + nWidth Then
-            yy = False
-            SS = SS & "Left Position too Right !!!" & vbCrLf
+            bOk = False
+            sMessages = sMessages & "Left Position too Right !!!" & vbCrLf
         End If
         'Under the top
         If oRect.Top < nY Then
-            yy = False
-            SS = SS & "Top Position too Height !!!" & vbCrLf
+            bOk = False
+            sMessages = sMessages & "Top Position too Height !!!" & vbCrLf
         End If
         ' Over the top
         If oRect.Top > nY + nHeight Then
-            yy = False
-            SS = SS & "Top Position too Down !!!" & vbCrLf
+            bOk = False
+            sMessages = sMessages & "Top Position too Down !!!" & vbCrLf
         End If
         ' Overflow past the right or bottom margin clips the area to the margin. It fails only
         ' when neither page continuation nor auto-extension is allowed.
         If oRect.Right > nX + nWidth Then
-            If Not bPageNext And Not bAutoExtensible Then yy = False
+            If Not bPageNext And Not bAutoExtensible Then bOk = False
             rec.Width = nX + nWidth - oRect.Left
-            SS = SS & "Area Is Too width !!!" & vbCrLf
+            sMessages = sMessages & "Area Is Too width !!!" & vbCrLf
         End If
         If oRect.Bottom > nY + nHeight Then
-            If Not bPageNext And Not bAutoExtensible Then yy = False
+            If Not bPageNext And Not bAutoExtensible Then bOk = False
             rec.Height = nY + nHeight - oRect.Top
-            SS = SS & "Area Is Too Height !!!" & vbCrLf
+            sMessages = sMessages & "Area Is Too Height !!!" & vbCrLf
         End If
-        If Not yy Then
+        If Not bOk Then
             ' Messages are appended only when the caller passed a string. The default Nothing
             ' discards them.
-            If Not sDebug Is Nothing Then sDebug = sDebug & SS
+            If Not sDebug Is Nothing Then sDebug = sDebug & sMessages
             Return False
         End If
         xYpos = rec.Top
         xDH = oFont.GetHeight(e.Graphics)
         If bShowBKGD Then
-            e.Graphics.FillRectangle(OB2, Rectangle.Ceiling(rec))
+            e.Graphics.FillRectangle(oBackBrush, Rectangle.Ceiling(rec))
         End If
         If bShowBorder Then
             e.Graphics.DrawRectangle(oBorderPen, Rectangle.Ceiling(rec))
@@ -125,14 +125,14 @@ Public Class Quatevik_Div
         End If
         While nCounter < Lines.Length
             ' Measuring at the area width gives wrapped lines their full multi-line height.
-            Dim ss2 As SizeF = e.Graphics.MeasureString(Lines(nCounter), oFont, CInt(rec.Width), strFormat)
+            Dim oLineSize As SizeF = e.Graphics.MeasureString(Lines(nCounter), oFont, CInt(rec.Width), strFormat)
             If Lines(nCounter) = "" Then
                 xYpos += xDH
                 xLastYpos = xYpos
             Else
                 ' This limit is the page margin, not the area. With bPageNext, the current line
-                ' and everything after it move to the next page undrawn, and yy stays True.
-                If ss2.Height + xYpos > nHeight + nY Then
+                ' and everything after it move to the next page undrawn, and bOk stays True.
+                If oLineSize.Height + xYpos > nHeight + nY Then
                     If bPageNext Then
                         e.HasMorePages = True
                         sContinu = ""
@@ -141,22 +141,22 @@ Public Class Quatevik_Div
                             nCounter += 1
                         End While
                     Else
-                        SS = SS & "Text Is Too big !!!" & vbCrLf
-                        yy = False
+                        sMessages = sMessages & "Text Is Too big !!!" & vbCrLf
+                        bOk = False
                     End If
                     xLastYpos = xYpos
                     Exit While
                 Else
                     ' Passing the area bottom only logs a message; the line is still drawn below
                     ' the area.
-                    If ss2.Height + xYpos > rec.Top + rec.Height Then
+                    If oLineSize.Height + xYpos > rec.Top + rec.Height Then
                         If Not bAutoExtensible Then
-                            SS = SS & "Text Is Too big !!!" & vbCrLf
+                            sMessages = sMessages & "Text Is Too big !!!" & vbCrLf
 
                         End If
                     End If
-                    e.Graphics.DrawString(Lines(nCounter), oFont, OB, New RectangleF(rec.Left, xYpos, rec.Width, ss2.Height))
-                    xYpos += ss2.Height
+                    e.Graphics.DrawString(Lines(nCounter), oFont, oTextBrush, New RectangleF(rec.Left, xYpos, rec.Width, oLineSize.Height))
+                    xYpos += oLineSize.Height
 
                     xLastYpos = xYpos
 
@@ -167,9 +167,9 @@ Public Class Quatevik_Div
             nCounter += 1
         End While
 
-        If Not sDebug Is Nothing Then sDebug = sDebug & SS
+        If Not sDebug Is Nothing Then sDebug = sDebug & sMessages
 
-        Return yy
+        Return bOk
 
 
     End Function
