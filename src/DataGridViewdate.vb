@@ -28,26 +28,26 @@ Public Class DataGridViewDateCell
     ''' stored as an empty string.
     ''' </summary>
     Protected Overrides Function SetValue(ByVal rowIndex As Integer, ByVal value As Object) As Boolean
-        Dim aa As String
-        aa = ""
+        Dim sValue As String
+        sValue = ""
         If bChangeFormat = False Then
             Return MyBase.SetValue(rowIndex, value)
         End If
-        aa = value
-        If aa.Length >= 8 Then
+        sValue = value
+        If sValue.Length >= 8 Then
             ' A value that already contains "/" counts as formatted and is kept unchanged.
-            If aa.Contains("/") = False Then
+            If sValue.Contains("/") = False Then
                 ' Right takes the last two characters, while Mid and Left count from the start. So
                 ' only an 8-character value maps cleanly to day, month and year.
-                aa = Microsoft.VisualBasic.Strings.Right(aa, 2) & "/" & _
-                Microsoft.VisualBasic.Strings.Mid(aa, 5, 2) & "/" & _
-                Microsoft.VisualBasic.Strings.Left(aa, 4)
+                sValue = Microsoft.VisualBasic.Strings.Right(sValue, 2) & "/" & _
+                Microsoft.VisualBasic.Strings.Mid(sValue, 5, 2) & "/" & _
+                Microsoft.VisualBasic.Strings.Left(sValue, 4)
             End If
         Else
-            aa = ""
+            sValue = ""
         End If
 
-        Return MyBase.SetValue(rowIndex, aa)
+        Return MyBase.SetValue(rowIndex, sValue)
     End Function
     ''' <summary>
     ''' This function is called to get a value which depends
