@@ -212,7 +212,7 @@ Public Class Quatevik_Data
         Dim nNumberOfValue As Integer = 0
         Dim nLine As Integer = 0
         Dim nNumberOfLine As Integer = 0
-        Dim lst_nColumnDontFound As List(Of Long)
+        Dim lst_nColumnFound As List(Of Long)
         Dim i As Long = 0
 
         If IsNothing(lst_nIndex) Then
@@ -227,26 +227,26 @@ Public Class Quatevik_Data
         End While
 
         '---on recupère la liste des index
-        lst_nColumnDontFound = Quatevik_Tools.DontFindLst(-1, lst_nIndex)
+        lst_nColumnFound = Quatevik_Tools.DontFindLst(-1, lst_nIndex)
 
         '---on remplie la liste et on parcourant les lignes des colonnes disponible
-        nLine = getNumberOfLines()
-        nNumberOfLine = 0
-        nNumberOfValue = lst_nColumnDontFound.Count
+        nNumberOfLine = getNumberOfLines()
+        nLine = 0
+        nNumberOfValue = lst_nColumnFound.Count
         nValue = 0
 
-        While nNumberOfLine < nLine
+        While nLine < nNumberOfLine
             nValue = 0
             While nValue < nNumberOfValue
-                i = lst_nColumnDontFound.Item(nValue)
-                ' The position taken from lst_nColumnDontFound selects both the output list and
+                i = lst_nColumnFound.Item(nValue)
+                ' The position taken from lst_nColumnFound selects both the output list and
                 ' the requested column index. Output lists at other positions stay empty. A
                 ' requested index of -1 would read "" through getCellValueString rather than
                 ' throw.
-                lst_lst_sValues.Item(CInt(i)).Add(getCellValueString(lst_nIndex.Item(Integer.Parse(CStr(i))), nNumberOfLine))
+                lst_lst_sValues.Item(CInt(i)).Add(getCellValueString(lst_nIndex.Item(Integer.Parse(CStr(i))), nLine))
                 nValue += 1
             End While
-            nNumberOfLine += 1
+            nLine += 1
         End While
 
         Return lst_lst_sValues
@@ -553,7 +553,7 @@ Public Class Quatevik_Data
                              ) As Boolean
         Dim sw As StreamWriter
         Dim sHeader As String = ""
-        Dim lst_nColumnText As New List(Of Integer)
+        Dim lst_nColumnDate As New List(Of Integer)
         Dim nIndexColumn As Integer = 0
         Dim nIndexLine As Integer = 0
 
@@ -608,7 +608,7 @@ Public Class Quatevik_Data
             ' written with ss:Type DateTime and the s57 short-date style, and every other column
             ' as String. The s57 style is declared even when no column uses it.
             If clColumn.ary_clCell.Item(nIndexColumn).getMyType() = 7 Then
-                lst_nColumnText.Add(nIndexColumn)
+                lst_nColumnDate.Add(nIndexColumn)
             End If
             nIndexColumn += 1
         End While
@@ -645,7 +645,7 @@ Public Class Quatevik_Data
             While nIndexColumn < clColumn.ary_clCell.Count
 
                 ' test for type datetime
-                If lst_nColumnText.Contains(nIndexColumn) = True Then
+                If lst_nColumnDate.Contains(nIndexColumn) = True Then
                     sHeader = sHeader & vbTab & vbTab & vbTab & vbTab & "<Cell ss:StyleID=""s57""><Data ss:Type=""DateTime"">" & Quatevik_Tools.NoSpace(lst_Lines.Item(nIndexLine).ary_clCell.Item(nIndexColumn).getString()) & "</Data></Cell>" & vbCr
                 Else
                     sHeader = sHeader & vbTab & vbTab & vbTab & vbTab & "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(Quatevik_Tools.NoSpace(lst_Lines.Item(nIndexLine).ary_clCell.Item(nIndexColumn).getString())) & "</Data></Cell>" & vbCr
