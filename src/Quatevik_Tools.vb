@@ -300,18 +300,18 @@ Module Quatevik_Tools
     ''' </summary>
     Public Function CompleteDirectory(ByVal sPath As String) As String
         CompleteDirectory = New String("")
-        Dim sSpaceChar As String = ""
+        Dim sSeparatorChar As String = ""
         If IsNothing(sPath) Then Return CompleteDirectory
         If Not (System.IO.Directory.Exists(sPath)) Then Return CompleteDirectory
         If sPath.EndsWith("/") Or sPath.EndsWith("\") Then
             CompleteDirectory = sPath
         Else
             If sPath.Contains("/") = True Then
-                sSpaceChar = "/"
+                sSeparatorChar = "/"
             Else
-                sSpaceChar = "\"
+                sSeparatorChar = "\"
             End If
-            CompleteDirectory = sPath & sSpaceChar
+            CompleteDirectory = sPath & sSeparatorChar
         End If
         Return CompleteDirectory
     End Function
@@ -525,7 +525,7 @@ Module Quatevik_Tools
         Dim xSup As Long = 0
         Dim yMax As Long = 0
         Dim xMax As Long = 0
-        Dim sValue As Long = 0
+        Dim lValue As Long = 0
 
         FindLst = New List(Of Long)
         If IsNothing(lst_lValue) Then Return FindLst
@@ -534,10 +534,10 @@ Module Quatevik_Tools
         xMax = Long.Parse(lst_lRef.Count)
         yMax = Long.Parse(lst_lValue.Count)
         Do While ySup < yMax
-            sValue = lst_lValue(ySup)
+            lValue = lst_lValue(ySup)
             xSup = 0
             Do While xSup < xMax
-                If lst_lRef(xSup) = sValue Then
+                If lst_lRef(xSup) = lValue Then
                     FindLst.Add(xSup)
                 End If
                 xSup = xSup + 1
@@ -627,7 +627,7 @@ Module Quatevik_Tools
         Dim xSup As Long = 0
         Dim yMax As Long = 0
         Dim xMax As Long = 0
-        Dim sValue As Long = 0
+        Dim lValue As Long = 0
 
         DontFindLst = New List(Of Long)
         If IsNothing(lst_lValue) Then Return DontFindLst
@@ -636,10 +636,10 @@ Module Quatevik_Tools
         xMax = Long.Parse(lst_lRef.Count)
         yMax = Long.Parse(lst_lValue.Count)
         Do While ySup < yMax
-            sValue = lst_lValue(ySup)
+            lValue = lst_lValue(ySup)
             xSup = 0
             Do While xSup < xMax
-                If Not (lst_lRef(xSup) = sValue) Then
+                If Not (lst_lRef(xSup) = lValue) Then
                     DontFindLst.Add(xSup)
                 End If
                 xSup = xSup + 1
@@ -2137,7 +2137,7 @@ Module Quatevik_Tools
         Dim xmlElemParent, xmlElem As XmlElement
         Dim nMax As Integer = 0, nSup As Integer = 0
         Dim sTemp As String = "", sTag As String = ""
-        Dim bNewree As Boolean = False
+        Dim bRootCreated As Boolean = False
 
         XML_CreatePath = Nothing
         If IsNothing(oXml) Then Return XML_CreatePath
@@ -2157,12 +2157,12 @@ Module Quatevik_Tools
             If IsNothing(xmlElem) And nSup = 0 Then
                 '2.2: On crée le chemin jusqu'à la fin
                 '2.2.2 : On verifie que le chemin n existe pas
-                If bNewree Then Return XML_CreatePath
+                If bRootCreated Then Return XML_CreatePath
                 '2.2.3 : On crée le dossier
                 sTag = Split(lst_sInLineXML(nSup), "[")(0)
                 xmlElem = oXml.CreateElement(sTag)
                 oXml.AppendChild(xmlElem)
-                bNewree = True
+                bRootCreated = True
             Else
                 If IsNothing(xmlElem) Then
                     If IsSomething(xmlElemParent) Then
