@@ -59,29 +59,29 @@ Public Class WIN_QUATEVIK_FTP_Connexion
     Protected Function connectionChanged() As Boolean
 
         ' Variables
-        Dim oRowIndex As KeyValue
-        Dim sColName As String = ""
+        Dim koSelected As KeyValue
+        Dim sName As String = ""
         Dim sDescription As String = ""
         Dim sImage As String = ""
 
-        oRowIndex = COMBO_FTP.SelectedItem
+        koSelected = COMBO_FTP.SelectedItem
 
-        If True = IsNothing(oRowIndex) Then
+        If True = IsNothing(koSelected) Then
             Return False
         End If
 
         ' The section name is the tag followed by the item value, e.g. "ftp_connection" + "2"
         ' gives "ftp_connection2".
-        sColName = Quatevik.INI.Fcts.IniRead(sIni, sConnectionTag + oRowIndex.getValue.ToString(), "name", "")
+        sName = Quatevik.INI.Fcts.IniRead(sIni, sConnectionTag + koSelected.getValue.ToString(), "name", "")
 
         ' A section without a name counts as missing, so the description and logo shown before are
         ' kept.
-        If sColName = "" Then
+        If sName = "" Then
             Return False
         End If
 
-        sDescription = Quatevik.INI.Fcts.IniRead(sIni, sConnectionTag + oRowIndex.getValue.ToString(), "msg", "")
-        sImage = Quatevik.INI.Fcts.IniRead(sIni, sConnectionTag + oRowIndex.getValue.ToString(), "img", "")
+        sDescription = Quatevik.INI.Fcts.IniRead(sIni, sConnectionTag + koSelected.getValue.ToString(), "msg", "")
+        sImage = Quatevik.INI.Fcts.IniRead(sIni, sConnectionTag + koSelected.getValue.ToString(), "img", "")
 
         ' Set the value of the textbox DESC
         TXT_Desc_DTB.Text = sDescription
