@@ -30,7 +30,7 @@ Public Class LAY_QUATEVIK_DTB_Query
         ' Variables
         Dim INT_LoopCounter As Integer
         Dim INT_LoopMax As Integer
-        Dim sFirstWord As String = ""
+        Dim sQuery As String = ""
         Dim lst_lines As New List(Of String)
 
         ' Initialisation
@@ -40,14 +40,14 @@ Public Class LAY_QUATEVIK_DTB_Query
         ' get Everything without space.
 
         ' get words.
-        sFirstWord = NoSpace(TXT_Query.Text)
+        sQuery = NoSpace(TXT_Query.Text)
 
-        If (sFirstWord = "") Then
+        If (sQuery = "") Then
             Return False
         End If
 
         ' Get List word.
-        lst_lines = StrToLines(sFirstWord, True)
+        lst_lines = StrToLines(sQuery, True)
         INT_LoopMax = lst_lines.Count()
 
         ' Browse list.
