@@ -2,7 +2,7 @@ Imports Quatevik
 Partial Public Class WIN_QUATEVIK_DTB_Code_Maker
     Protected lst_oCodeMaker As List(Of Quatevik.DTB.Quatevik_DTB_CODE_MAKER)
     Public Function getDesc() As Boolean
-        Dim x As Quatevik.DTB.Quatevik_DTB_CODE_MAKER
+        Dim oCodeMaker As Quatevik.DTB.Quatevik_DTB_CODE_MAKER
 
         ' With nothing selected the description is cleared, so SelectedIndex (-1) is never used as
         ' an index.
@@ -12,8 +12,8 @@ Partial Public Class WIN_QUATEVIK_DTB_Code_Maker
         End If
         ' The list is the ListBox data source, so the selected index maps directly to the same
         ' generator.
-        x = lst_oCodeMaker(LIST_Generators.SelectedIndex)
-        TXT_Description.Text = x.getDescription()
+        oCodeMaker = lst_oCodeMaker(LIST_Generators.SelectedIndex)
+        TXT_Description.Text = oCodeMaker.getDescription()
         Return True
     End Function
     Public Function init() As Boolean
