@@ -97,12 +97,12 @@ Public Class WIN_QUATEVIK_DTB_Connexion
 
         'get the infos and show them
         'init keyvalue
-        sName = INI.Fcts.IniRead(sIni, sSuffixe & CType(koSelected.getValue, Integer).ToString, "name", "")
+        sName = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "name", "")
 
         If Me.Name = "" Then Return False
         ' Missing keys read as "", so a section without "msg" empties the description box.
-        sTitle = INI.Fcts.IniRead(sIni, sSuffixe & CType(koSelected.getValue, Integer).ToString, "msg", "")
-        sImgUrl = INI.Fcts.IniRead(sIni, sSuffixe & CType(koSelected.getValue, Integer).ToString, "img", "")
+        sTitle = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "msg", "")
+        sImgUrl = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "img", "")
 
         Me.TXT_Desc_DTB.Text = sTitle
         ' An empty "img" leaves the previous logo on screen; Load reads the path or URL before
