@@ -122,7 +122,7 @@ Public Class WIN_QUATEVIK_UP_Licence
     Private Sub New()
         InitializeComponent()
 
-        Me.sLanguage = CType("", Char())
+        Me.sLanguage = ""
         Me.bCancel = True
         Me.bNext = False
         Me.LAY_Msg = New LAY_QUATEVIK_MSG("Titre", "Msg", "")
@@ -132,7 +132,7 @@ Public Class WIN_QUATEVIK_UP_Licence
     Public Sub New(ByRef oQuatevik_Msg As Quatevik_Msg, ByVal sLang As String)
         InitializeComponent()
 
-        Me.sLanguage = CType("", Char())
+        Me.sLanguage = ""
         ' The form starts out as cancelled, so closing it by any route other than the three
         ' buttons, such as the title bar, reads as a cancel.
         Me.bCancel = True
