@@ -243,7 +243,7 @@ Public Class Quatevik_Data
                 ' the requested column index. Output lists at other positions stay empty. A
                 ' requested index of -1 would read "" through getCellValueString rather than
                 ' throw.
-                lst_lst_sValues.Item(CInt(i)).Add(getCellValueString(lst_nIndex.Item(Integer.Parse(CStr(i))), nLine))
+                lst_lst_sValues.Item(CInt(i)).Add(getCellValueString(lst_nIndex.Item(CInt(i)), nLine))
                 nValue += 1
             End While
             nLine += 1
