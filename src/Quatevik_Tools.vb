@@ -499,8 +499,8 @@ Module Quatevik_Tools
         If IsNothing(lst_sValue) Then Return FindLst
         If IsNothing(lst_sRef) Then Return FindLst
 
-        xMax = Long.Parse(lst_sRef.Count)
-        yMax = Long.Parse(lst_sValue.Count)
+        xMax = lst_sRef.Count
+        yMax = lst_sValue.Count
         Do While ySup < yMax
             sValue = lst_sValue(ySup)
             xSup = 0
@@ -531,8 +531,8 @@ Module Quatevik_Tools
         If IsNothing(lst_lValue) Then Return FindLst
         If IsNothing(lst_lRef) Then Return FindLst
 
-        xMax = Long.Parse(lst_lRef.Count)
-        yMax = Long.Parse(lst_lValue.Count)
+        xMax = lst_lRef.Count
+        yMax = lst_lValue.Count
         Do While ySup < yMax
             lValue = lst_lValue(ySup)
             xSup = 0
@@ -563,8 +563,8 @@ Module Quatevik_Tools
         If IsNothing(lst_nValue) Then Return FindLst
         If IsNothing(lst_nRef) Then Return FindLst
 
-        xMax = Long.Parse(lst_nRef.Count)
-        yMax = Long.Parse(lst_nValue.Count)
+        xMax = lst_nRef.Count
+        yMax = lst_nValue.Count
         Do While ySup < yMax
             nValue = lst_nValue(ySup)
             xSup = 0
@@ -601,8 +601,8 @@ Module Quatevik_Tools
         If IsNothing(lst_sValue) Then Return DontFindLst
         If IsNothing(lst_sRef) Then Return DontFindLst
 
-        xMax = Long.Parse(lst_sRef.Count)
-        yMax = Long.Parse(lst_sValue.Count)
+        xMax = lst_sRef.Count
+        yMax = lst_sValue.Count
         Do While ySup < yMax
             sValue = lst_sValue(ySup)
             xSup = 0
@@ -633,8 +633,8 @@ Module Quatevik_Tools
         If IsNothing(lst_lValue) Then Return DontFindLst
         If IsNothing(lst_lRef) Then Return DontFindLst
 
-        xMax = Long.Parse(lst_lRef.Count)
-        yMax = Long.Parse(lst_lValue.Count)
+        xMax = lst_lRef.Count
+        yMax = lst_lValue.Count
         Do While ySup < yMax
             lValue = lst_lValue(ySup)
             xSup = 0
@@ -665,8 +665,8 @@ Module Quatevik_Tools
         If IsNothing(lst_nValue) Then Return DontFindLst
         If IsNothing(lst_nRef) Then Return DontFindLst
 
-        xMax = Long.Parse(lst_nRef.Count)
-        yMax = Long.Parse(lst_nValue.Count)
+        xMax = lst_nRef.Count
+        yMax = lst_nValue.Count
         Do While ySup < yMax
             nValue = lst_nValue(ySup)
             xSup = 0
