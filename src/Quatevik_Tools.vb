@@ -107,8 +107,7 @@ Module Quatevik_Tools
         If IsNothing(byMD5) Then Return ""
         n = byMD5.Length
         Do While i < n
-            ' A Byte's hash code is its own value, so this writes the byte itself in hex.
-            reponse += byMD5(i).GetHashCode().ToString("X")
+            reponse += byMD5(i).ToString("X")
             i = i + 1
         Loop
         Return reponse
