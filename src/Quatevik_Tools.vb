@@ -2106,15 +2106,7 @@ Module Quatevik_Tools
     End Function
 
     Public Function XML_StructInText(ByRef xmlDocument As XmlDocument, Optional ByVal nLimit As Integer = 0) As String
-        Dim oNodeList As XmlNodeList = Nothing
-        Dim nMax As Integer = 0, nSup As Integer = 0
-        Dim sStr As String = ""
-        Dim xmlElem As XmlElement = Nothing
-
-        xmlElem = xmlDocument.DocumentElement
-        sStr = XML_StructInText(xmlElem, nLimit, 0, "")
-
-        Return sStr
+        Return XML_StructInText(xmlDocument.DocumentElement, nLimit, 0, "")
     End Function
 
     Public Function XML_StructInLines(ByRef xmlElement As XmlElement, Optional ByVal nLimit As Integer = 0) As List(Of String)
