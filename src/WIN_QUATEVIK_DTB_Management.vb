@@ -15,8 +15,6 @@ Public Class WIN_QUATEVIK_DTB_Management
     ''' Fill the treeview with options filled in the menu 
     ''' </summary>
     Public Function plots() As Boolean
-        Dim bReturn As Boolean = False
-
         ' Emptying the node
         TREE_Databases.Nodes.Clear()
 
@@ -24,9 +22,7 @@ Public Class WIN_QUATEVIK_DTB_Management
         TREE_Databases.Nodes.Add("-1", "Databases")
 
         ' Add DTB
-        bReturn = plotsDTB()
-
-        Return bReturn
+        Return plotsDTB()
     End Function
 
 
