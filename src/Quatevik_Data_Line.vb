@@ -3,15 +3,13 @@ Public Class Quatevik_Data_Line
 
 
     Public Function lineClear() As Boolean
-        Dim clTemp As Quatevik_Data_Cell
         Dim i As Integer
 
 
         ' Each cell is replaced by a new one, so cells taken earlier keep their old values. The
         ' count stays the same.
         For i = 0 To ary_clCell.Count - 1
-            clTemp = New Quatevik_Data_Cell()
-            ary_clCell(i) = clTemp
+            ary_clCell(i) = New Quatevik_Data_Cell()
         Next
 
         lineClear = True
