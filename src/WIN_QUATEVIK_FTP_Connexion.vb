@@ -127,7 +127,7 @@ Public Class WIN_QUATEVIK_FTP_Connexion
 
     ' ENTER
     Private Sub COMBO_FTP_Enter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles COMBO_FTP.KeyUp
-        If e.KeyCode = 13 Then ' Entr key
+        If e.KeyCode = Keys.Enter Then ' Entr key
             selectCurrent()
             Me.Close()
         End If

@@ -35,15 +35,15 @@ Public Class WIN_QUATEVIK_UP_Progression
         If (Me.nPlotsCount Mod 2) = 0 Then
             RTXT_Control.Update()
             If Me.LAB_UI.Text.StartsWith("[DONE]") Then
-                Me.RTXT_Control.Text = Me.RTXT_Control.Text + Me.LAB_UI.Text + " \line" + Chr(13)
+                Me.RTXT_Control.Text = Me.RTXT_Control.Text + Me.LAB_UI.Text + " \line" + vbCr
                 Return True
             End If
 
             If Me.LAB_UI.Text.StartsWith("[FAILED]") Then
-                Me.RTXT_Control.Text = Me.RTXT_Control.Text + Me.LAB_UI.Text + " \line" + Chr(13)
+                Me.RTXT_Control.Text = Me.RTXT_Control.Text + Me.LAB_UI.Text + " \line" + vbCr
                 Return True
             End If
-            Me.RTXT_Control.Text = Me.RTXT_Control.Text + Me.LAB_UI.Text + " \line" + Chr(13)
+            Me.RTXT_Control.Text = Me.RTXT_Control.Text + Me.LAB_UI.Text + " \line" + vbCr
             Return True
         End If
         Return False
