@@ -151,7 +151,7 @@ Public Class DatabaseTests
         Assert.Equal(DTB_ERROR_STRING_IS_NOTHING, cnx.insert(Nothing))
         Assert.Equal(DTB_ERROR_NO_QUERY, cnx.update(" " & vbCrLf))
         Assert.Equal(DTB_ERROR_NO_CONNECTION, cnx.delete("DELETE FROM t"))
-        Assert.Equal(-3, cnx.ExecuteToDataGrid("SELECT a FROM t", Nothing))
+        Assert.Equal(DTB_ERROR_NO_CONNECTION, cnx.ExecuteToDataGrid("SELECT a FROM t", Nothing))
         Assert.False(cnx.configure("", "", "", "x.sdf", "Unkowned"))
         Assert.Equal(DTB_TYPE_NONE, cnx.getDTBType())
         Assert.Null(cnx.DataFromQuery("SELECT a FROM t"))
