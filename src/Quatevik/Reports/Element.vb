@@ -41,7 +41,7 @@ MustInherit	Public Class Element
 	Public Function AddTag(ByVal sTag As String) As Integer
 		Dim nResult As Integer = -1
 		If IsNothing(sTag) 								Then Return ERROR_NOTHING
-		If NoSpace(sTag) = ""                             Then Return -1 
+		If NoSpace(sTag) = ""                             Then Return ERROR_DEFAULT 
 		nResult = -1
 		
 		nResult = Find(sTag,lst_sTags)
