@@ -24,7 +24,6 @@ Partial Public Class Quatevik
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
 
             Dim HndlPawn As PictureBox
-            Dim HndPawnNaam As Integer
             Dim Pawninx As Integer
 
             Const newline = vbCrLf
@@ -32,34 +31,32 @@ Partial Public Class Quatevik
 
             'bepaal welke pawn er wordt aangeklikt
             HndlPawn = CType(sender, PictureBox)
-            ' The pawn's Tag must hold a value PawnIndex maps to an index into Pawns. HndPawnNaam
-            ' below is the same index under a second name.
+            ' The pawn's Tag must hold a value PawnIndex maps to an index into Pawns.
             Pawninx = PawnIndex(HndlPawn.Tag)
-            HndPawnNaam = Pawninx
 
             info = "Pawn:" & newline
             Dim Matrixpawnlocation As Integer
 
             ' -1 means the current location has no matrix entry. In that case the field details at
             ' the end of the message are left out.
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
-            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
+            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
             info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
+            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
             ' These totals are looked up by this pawn's colour, not by the pawn itself.
-            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
+            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
             ' Whether the pawn can move this turn is reported only for pawns of the player whose
             ' turn it is. Other pawns show just their distance.
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
-                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
+                If Pawns(Pawninx).CanMoveThisGo = True Then
                     info = info & "Can move this turn = Yes" & newline & newline
                 Else
                     info = info & "Can move this turn = No" & newline & newline
@@ -68,7 +65,7 @@ Partial Public Class Quatevik
             Else
                 ' The double newline ends the pawn block in both branches, leaving a blank line
                 ' before the field details.
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
             End If
             If Not Matrixpawnlocation = -1 Then
                 info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
@@ -127,7 +124,6 @@ Partial Public Class Quatevik
     Private Sub Red1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red1.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
             Dim HndlPawn As PictureBox
-            Dim HndPawnNaam As Integer
             Dim Pawninx As Integer
 
             Const newline = vbCrLf
@@ -138,33 +134,32 @@ Partial Public Class Quatevik
             ' The Tag of Red1 must map through PawnIndex to Red1's own entry in Pawns, or the
             ' details shown belong to another pawn.
             Pawninx = PawnIndex(HndlPawn.Tag)
-            HndPawnNaam = Pawninx
 
             info = "Pawn:" & newline
             Dim Matrixpawnlocation As Integer
 
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
-            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
+            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
             info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
-            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
-                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
+            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
+                If Pawns(Pawninx).CanMoveThisGo = True Then
                     info = info & "Can move this turn = Yes" & newline & newline
                 Else
                     info = info & "Can move this turn = No" & newline & newline
                 End If
 
             Else
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
             End If
             If Not Matrixpawnlocation = -1 Then
                 info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
@@ -217,7 +212,6 @@ Partial Public Class Quatevik
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
 
             Dim HndlPawn As PictureBox
-            Dim HndPawnNaam As Integer
             Dim Pawninx As Integer
 
             Const newline = vbCrLf
@@ -227,33 +221,32 @@ Partial Public Class Quatevik
             HndlPawn = CType(sender, PictureBox)
             ' The Tag of Red2 must map to Red2's own entry in Pawns.
             Pawninx = PawnIndex(HndlPawn.Tag)
-            HndPawnNaam = Pawninx
 
             info = "Pawn:" & newline
             Dim Matrixpawnlocation As Integer
 
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
-            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
+            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
             info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
-            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
-                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
+            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
+                If Pawns(Pawninx).CanMoveThisGo = True Then
                     info = info & "Can move this turn = Yes" & newline & newline
                 Else
                     info = info & "Can move this turn = No" & newline & newline
                 End If
 
             Else
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
             End If
             If Not Matrixpawnlocation = -1 Then
                 info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
@@ -304,7 +297,6 @@ Partial Public Class Quatevik
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
 
             Dim HndlPawn As PictureBox
-            Dim HndPawnNaam As Integer
             Dim Pawninx As Integer
 
             Const newline = vbCrLf
@@ -314,33 +306,32 @@ Partial Public Class Quatevik
             HndlPawn = CType(sender, PictureBox)
             ' The Tag of Red3 must map to Red3's own entry in Pawns.
             Pawninx = PawnIndex(HndlPawn.Tag)
-            HndPawnNaam = Pawninx
 
             info = "Pawn:" & newline
             Dim Matrixpawnlocation As Integer
 
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(HndPawnNaam).MyCurrentLocation)
+            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(HndPawnNaam).MyColor & newline
-            info = info & "Alias: " & Pawns(HndPawnNaam).MyAlias & newline
+            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
+            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
             info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(HndPawnNaam).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(HndPawnNaam).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(HndPawnNaam).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(HndPawnNaam).MyCurrentLocation & newline
-            info = info & "Total in Base: " & AantalInBase(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(HndPawnNaam).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(HndPawnNaam).MyColor) & newline
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(HndPawnNaam).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline
-                If Pawns(HndPawnNaam).CanMoveThisGo = True Then
+            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
+            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
+            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
+            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
+            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
+            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
+                If Pawns(Pawninx).CanMoveThisGo = True Then
                     info = info & "Can move this turn = Yes" & newline & newline
                 Else
                     info = info & "Can move this turn = No" & newline & newline
                 End If
 
             Else
-                info = info & "Current Distance from Home: " & Pawns(HndPawnNaam).CurrentDistanceFromHome & newline & newline
+                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
             End If
             If Not Matrixpawnlocation = -1 Then
                 info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
