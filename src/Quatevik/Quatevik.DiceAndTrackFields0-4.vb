@@ -258,47 +258,47 @@ Partial Public Class Quatevik
             With DirectCast(sender, PictureBox)
                 ' The field's Tag is its board key. It selects the Matrixpos entry and, for entry
                 ' and start fields, the owner lookup below.
-                Dim Kwadrantid As Long = MatrixPos4KwadrantMember(CStr(.Tag))
-                Dim FieldInfo As String = ""
+                Dim iMatrix As Long = MatrixPos4KwadrantMember(CStr(.Tag))
+                Dim infoBox As String = ""
 
-                FieldInfo = "Field info: " & .Tag & Chr(10)
+                infoBox = "Field info: " & .Tag & Chr(10)
 
-                If Matrixpos(Kwadrantid).VeldType = "HomeEntryPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
-                ElseIf Matrixpos(Kwadrantid).VeldType = "StartingPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
 
                 Else
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & Chr(10)
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
 
                 End If
-                FieldInfo = FieldInfo & "In use by: " & Matrixpos(Kwadrantid).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
 
                 'toon pawn info
-                If Not Matrixpos(Kwadrantid).InUseBy = "None" Then
+                If Not Matrixpos(iMatrix).InUseBy = "None" Then
 
                     ' The loop does not stop at the first match, so every pawn whose tag matches
                     ' is appended.
-                    For Each item As PawnRecord In Pawns
+                    For Each pawn As PawnRecord In Pawns
 
-                        If item.MyTag = Matrixpos(Kwadrantid).InUseBy Then
+                        If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
 
-                            FieldInfo = FieldInfo & "PawnInfo:" & Chr(10)
+                            infoBox = infoBox & "PawnInfo:" & Chr(10)
 
-                            FieldInfo = FieldInfo & "My Alias: " & item.MyAlias & Chr(10)
-                            FieldInfo = FieldInfo & "My Color: " & item.MyColor & Chr(10)
-                            FieldInfo = FieldInfo & "My Home Location: " & item.MyBaseLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My PictureName: " & item.MyPicBoxName & Chr(10)
-                            FieldInfo = FieldInfo & "My Type of Player: " & item.MyTypeOfPlayer
+                            infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                            infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                            infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                            infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                            infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                            infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
 
                         End If
 
                     Next
                 End If
 
-                MsgBox(FieldInfo, MsgBoxStyle.OkOnly, "Field Information")
+                MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
             End With
 
         End If
@@ -315,45 +315,45 @@ Partial Public Class Quatevik
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun Then  'toon info bij een rechter muis actie
 
             With DirectCast(sender, PictureBox)
-                Dim Kwadrantid As Long = MatrixPos4KwadrantMember(CStr(.Tag))
-                Dim FieldInfo As String = ""
+                Dim iMatrix As Long = MatrixPos4KwadrantMember(CStr(.Tag))
+                Dim infoBox As String = ""
 
-                FieldInfo = "Field info: " & .Tag & Chr(10)
+                infoBox = "Field info: " & .Tag & Chr(10)
 
-                If Matrixpos(Kwadrantid).VeldType = "HomeEntryPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
-                ElseIf Matrixpos(Kwadrantid).VeldType = "StartingPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
 
                 Else
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & Chr(10)
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
 
                 End If
-                FieldInfo = FieldInfo & "In use by: " & Matrixpos(Kwadrantid).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
 
                 'toon pawn info
-                If Not Matrixpos(Kwadrantid).InUseBy = "None" Then
+                If Not Matrixpos(iMatrix).InUseBy = "None" Then
 
-                    For Each item As PawnRecord In Pawns
+                    For Each pawn As PawnRecord In Pawns
 
-                        If item.MyTag = Matrixpos(Kwadrantid).InUseBy Then
+                        If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
 
-                            FieldInfo = FieldInfo & "PawnInfo:" & Chr(10)
+                            infoBox = infoBox & "PawnInfo:" & Chr(10)
 
-                            FieldInfo = FieldInfo & "My Alias: " & item.MyAlias & Chr(10)
-                            FieldInfo = FieldInfo & "My Color: " & item.MyColor & Chr(10)
-                            FieldInfo = FieldInfo & "My Home Location: " & item.MyBaseLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My PictureName: " & item.MyPicBoxName & Chr(10)
-                            FieldInfo = FieldInfo & "My Type of Player: " & item.MyTypeOfPlayer
+                            infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                            infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                            infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                            infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                            infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                            infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
 
                         End If
 
                     Next
                 End If
 
-                MsgBox(FieldInfo, MsgBoxStyle.OkOnly, "Field Information")
+                MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
             End With
 
         End If
@@ -370,45 +370,45 @@ Partial Public Class Quatevik
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun Then  'toon info bij een rechter muis actie
 
             With DirectCast(sender, PictureBox)
-                Dim Kwadrantid As Long = MatrixPos4KwadrantMember(CStr(.Tag))
-                Dim FieldInfo As String = ""
+                Dim iMatrix As Long = MatrixPos4KwadrantMember(CStr(.Tag))
+                Dim infoBox As String = ""
 
-                FieldInfo = "Field info: " & .Tag & Chr(10)
+                infoBox = "Field info: " & .Tag & Chr(10)
 
-                If Matrixpos(Kwadrantid).VeldType = "HomeEntryPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
-                ElseIf Matrixpos(Kwadrantid).VeldType = "StartingPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
 
                 Else
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & Chr(10)
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
 
                 End If
-                FieldInfo = FieldInfo & "In use by: " & Matrixpos(Kwadrantid).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
 
                 'toon pawn info
-                If Not Matrixpos(Kwadrantid).InUseBy = "None" Then
+                If Not Matrixpos(iMatrix).InUseBy = "None" Then
 
-                    For Each item As PawnRecord In Pawns
+                    For Each pawn As PawnRecord In Pawns
 
-                        If item.MyTag = Matrixpos(Kwadrantid).InUseBy Then
+                        If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
 
-                            FieldInfo = FieldInfo & "PawnInfo:" & Chr(10)
+                            infoBox = infoBox & "PawnInfo:" & Chr(10)
 
-                            FieldInfo = FieldInfo & "My Alias: " & item.MyAlias & Chr(10)
-                            FieldInfo = FieldInfo & "My Color: " & item.MyColor & Chr(10)
-                            FieldInfo = FieldInfo & "My Home Location: " & item.MyBaseLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My PictureName: " & item.MyPicBoxName & Chr(10)
-                            FieldInfo = FieldInfo & "My Type of Player: " & item.MyTypeOfPlayer
+                            infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                            infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                            infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                            infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                            infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                            infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
 
                         End If
 
                     Next
                 End If
 
-                MsgBox(FieldInfo, MsgBoxStyle.OkOnly, "Field Information")
+                MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
             End With
 
         End If
@@ -424,45 +424,45 @@ Partial Public Class Quatevik
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun Then  'toon info bij een rechter muis actie
 
             With DirectCast(sender, PictureBox)
-                Dim Kwadrantid As Long = MatrixPos4KwadrantMember(CStr(.Tag))
-                Dim FieldInfo As String = ""
+                Dim iMatrix As Long = MatrixPos4KwadrantMember(CStr(.Tag))
+                Dim infoBox As String = ""
 
-                FieldInfo = "Field info: " & .Tag & Chr(10)
+                infoBox = "Field info: " & .Tag & Chr(10)
 
-                If Matrixpos(Kwadrantid).VeldType = "HomeEntryPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
-                ElseIf Matrixpos(Kwadrantid).VeldType = "StartingPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
 
                 Else
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & Chr(10)
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
 
                 End If
-                FieldInfo = FieldInfo & "In use by: " & Matrixpos(Kwadrantid).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
 
                 'toon pawn info
-                If Not Matrixpos(Kwadrantid).InUseBy = "None" Then
+                If Not Matrixpos(iMatrix).InUseBy = "None" Then
 
-                    For Each item As PawnRecord In Pawns
+                    For Each pawn As PawnRecord In Pawns
 
-                        If item.MyTag = Matrixpos(Kwadrantid).InUseBy Then
+                        If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
 
-                            FieldInfo = FieldInfo & "PawnInfo:" & Chr(10)
+                            infoBox = infoBox & "PawnInfo:" & Chr(10)
 
-                            FieldInfo = FieldInfo & "My Alias: " & item.MyAlias & Chr(10)
-                            FieldInfo = FieldInfo & "My Color: " & item.MyColor & Chr(10)
-                            FieldInfo = FieldInfo & "My Home Location: " & item.MyBaseLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My PictureName: " & item.MyPicBoxName & Chr(10)
-                            FieldInfo = FieldInfo & "My Type of Player: " & item.MyTypeOfPlayer
+                            infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                            infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                            infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                            infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                            infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                            infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
 
                         End If
 
                     Next
                 End If
 
-                MsgBox(FieldInfo, MsgBoxStyle.OkOnly, "Field Information")
+                MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
             End With
 
         End If
@@ -477,45 +477,45 @@ Partial Public Class Quatevik
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun Then  'toon info bij een rechter muis actie
 
             With DirectCast(sender, PictureBox)
-                Dim Kwadrantid As Long = MatrixPos4KwadrantMember(CStr(.Tag))
-                Dim FieldInfo As String = ""
+                Dim iMatrix As Long = MatrixPos4KwadrantMember(CStr(.Tag))
+                Dim infoBox As String = ""
 
-                FieldInfo = "Field info: " & .Tag & Chr(10)
+                infoBox = "Field info: " & .Tag & Chr(10)
 
-                If Matrixpos(Kwadrantid).VeldType = "HomeEntryPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
-                ElseIf Matrixpos(Kwadrantid).VeldType = "StartingPoint" Then
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(.Tag) & Chr(10)
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(.Tag) & Chr(10)
 
                 Else
-                    FieldInfo = FieldInfo & "Veldtype: " & Matrixpos(Kwadrantid).VeldType & Chr(10)
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
 
                 End If
-                FieldInfo = FieldInfo & "In use by: " & Matrixpos(Kwadrantid).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
 
                 'toon pawn info
-                If Not Matrixpos(Kwadrantid).InUseBy = "None" Then
+                If Not Matrixpos(iMatrix).InUseBy = "None" Then
 
-                    For Each item As PawnRecord In Pawns
+                    For Each pawn As PawnRecord In Pawns
 
-                        If item.MyTag = Matrixpos(Kwadrantid).InUseBy Then
+                        If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
 
-                            FieldInfo = FieldInfo & "PawnInfo:" & Chr(10)
+                            infoBox = infoBox & "PawnInfo:" & Chr(10)
 
-                            FieldInfo = FieldInfo & "My Alias: " & item.MyAlias & Chr(10)
-                            FieldInfo = FieldInfo & "My Color: " & item.MyColor & Chr(10)
-                            FieldInfo = FieldInfo & "My Home Location: " & item.MyBaseLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                            FieldInfo = FieldInfo & "My PictureName: " & item.MyPicBoxName & Chr(10)
-                            FieldInfo = FieldInfo & "My Type of Player: " & item.MyTypeOfPlayer
+                            infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                            infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                            infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                            infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                            infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                            infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
 
                         End If
 
                     Next
                 End If
 
-                MsgBox(FieldInfo, MsgBoxStyle.OkOnly, "Field Information")
+                MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
             End With
 
         End If

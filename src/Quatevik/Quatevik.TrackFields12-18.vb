@@ -16,43 +16,43 @@ Partial Public Class Quatevik
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun = True Then
             ' The Handles clause ties this method to c12 alone, so the sender is always that
             ' control; the assignment needs it to be a PictureBox.
-            Dim OrangePict As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' The square is identified by its Tag, so each square's Tag must be a key known to
             ' MatrixPos4KwadrantMember and, for home-entry and starting squares, to the matching
             ' map below as well.
-            Dim Pos As Int64 = MatrixPos4KwadrantMember(OrangePict.Tag)
-            Dim MyInfo As String = ""
+            Dim iMatrix As Int64 = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
             ' Chr(10) is the line break between entries in the message box text.
-            MyInfo = "Field info: " & OrangePict.Tag & Chr(10)
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
             ' Only home-entry and starting squares show an owner, looked up by the same Tag in a
             ' separate map; every other square type shows just its type.
-            If Matrixpos(Pos).VeldType = "HomeEntryPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2HomePoints.Item(OrangePict.Tag) & Chr(10)
-            ElseIf Matrixpos(Pos).VeldType = "StartingPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2StartingPoints.Item(OrangePict.Tag) & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(SenderObject.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(SenderObject.Tag) & Chr(10)
             Else
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & Chr(10)
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
-            MyInfo &= "In use by: " & Matrixpos(Pos).InUseBy
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
             ' "None" marks an empty square, so the pawn lookup is skipped and the box shows only
             ' the square type and the "In use by" line.
-            If Matrixpos(Pos).InUseBy <> "None" Then
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
                 ' The loop does not stop at the first match: every pawn whose MyTag equals the
                 ' occupant is appended, and if none matches no pawn lines are added.
-                For Each item In Pawns
-                    If item.MyTag = Matrixpos(Pos).InUseBy Then
-                        MyInfo &= "PawnInfo:" & Chr(10)
-                        MyInfo &= "My Alias: " & item.MyAlias & Chr(10)
-                        MyInfo &= "My Color: " & item.MyColor & Chr(10)
-                        MyInfo &= "My Home Location: " & item.MyBaseLocation & Chr(10)
-                        MyInfo &= "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                        MyInfo &= "My PictureName: " & item.MyPicBoxName & Chr(10)
-                        MyInfo &= "My Type of Player: " & item.MyTypeOfPlayer
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & Chr(10)
+                        infoBox &= "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox &= "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
             ' MsgBox is modal, so the game waits until the box is closed.
-            MsgBox(MyInfo, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -62,32 +62,32 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c13_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles c13.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun = True Then
-            Dim OrangePict As PictureBox = sender
-            Dim Pos As Int64 = MatrixPos4KwadrantMember(OrangePict.Tag)
-            Dim MyInfo As String = ""
-            MyInfo = "Field info: " & OrangePict.Tag & Chr(10)
-            If Matrixpos(Pos).VeldType = "HomeEntryPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2HomePoints.Item(OrangePict.Tag) & Chr(10)
-            ElseIf Matrixpos(Pos).VeldType = "StartingPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2StartingPoints.Item(OrangePict.Tag) & Chr(10)
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Int64 = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(SenderObject.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(SenderObject.Tag) & Chr(10)
             Else
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & Chr(10)
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
-            MyInfo &= "In use by: " & Matrixpos(Pos).InUseBy
-            If Matrixpos(Pos).InUseBy <> "None" Then
-                For Each item In Pawns
-                    If item.MyTag = Matrixpos(Pos).InUseBy Then
-                        MyInfo &= "PawnInfo:" & Chr(10)
-                        MyInfo &= "My Alias: " & item.MyAlias & Chr(10)
-                        MyInfo &= "My Color: " & item.MyColor & Chr(10)
-                        MyInfo &= "My Home Location: " & item.MyBaseLocation & Chr(10)
-                        MyInfo &= "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                        MyInfo &= "My PictureName: " & item.MyPicBoxName & Chr(10)
-                        MyInfo &= "My Type of Player: " & item.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & Chr(10)
+                        infoBox &= "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox &= "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(MyInfo, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -97,32 +97,32 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c14_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles c14.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun = True Then
-            Dim OrangePict As PictureBox = sender
-            Dim Pos As Int64 = MatrixPos4KwadrantMember(OrangePict.Tag)
-            Dim MyInfo As String = ""
-            MyInfo = "Field info: " & OrangePict.Tag & Chr(10)
-            If Matrixpos(Pos).VeldType = "HomeEntryPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2HomePoints.Item(OrangePict.Tag) & Chr(10)
-            ElseIf Matrixpos(Pos).VeldType = "StartingPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2StartingPoints.Item(OrangePict.Tag) & Chr(10)
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Int64 = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(SenderObject.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(SenderObject.Tag) & Chr(10)
             Else
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & Chr(10)
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
-            MyInfo &= "In use by: " & Matrixpos(Pos).InUseBy
-            If Matrixpos(Pos).InUseBy <> "None" Then
-                For Each item In Pawns
-                    If item.MyTag = Matrixpos(Pos).InUseBy Then
-                        MyInfo &= "PawnInfo:" & Chr(10)
-                        MyInfo &= "My Alias: " & item.MyAlias & Chr(10)
-                        MyInfo &= "My Color: " & item.MyColor & Chr(10)
-                        MyInfo &= "My Home Location: " & item.MyBaseLocation & Chr(10)
-                        MyInfo &= "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                        MyInfo &= "My PictureName: " & item.MyPicBoxName & Chr(10)
-                        MyInfo &= "My Type of Player: " & item.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & Chr(10)
+                        infoBox &= "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox &= "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(MyInfo, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -132,32 +132,32 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c15_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles c15.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun = True Then
-            Dim OrangePict As PictureBox = sender
-            Dim Pos As Int64 = MatrixPos4KwadrantMember(OrangePict.Tag)
-            Dim MyInfo As String = ""
-            MyInfo = "Field info: " & OrangePict.Tag & Chr(10)
-            If Matrixpos(Pos).VeldType = "HomeEntryPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2HomePoints.Item(OrangePict.Tag) & Chr(10)
-            ElseIf Matrixpos(Pos).VeldType = "StartingPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2StartingPoints.Item(OrangePict.Tag) & Chr(10)
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Int64 = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(SenderObject.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(SenderObject.Tag) & Chr(10)
             Else
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & Chr(10)
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
-            MyInfo &= "In use by: " & Matrixpos(Pos).InUseBy
-            If Matrixpos(Pos).InUseBy <> "None" Then
-                For Each item In Pawns
-                    If item.MyTag = Matrixpos(Pos).InUseBy Then
-                        MyInfo &= "PawnInfo:" & Chr(10)
-                        MyInfo &= "My Alias: " & item.MyAlias & Chr(10)
-                        MyInfo &= "My Color: " & item.MyColor & Chr(10)
-                        MyInfo &= "My Home Location: " & item.MyBaseLocation & Chr(10)
-                        MyInfo &= "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                        MyInfo &= "My PictureName: " & item.MyPicBoxName & Chr(10)
-                        MyInfo &= "My Type of Player: " & item.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & Chr(10)
+                        infoBox &= "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox &= "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(MyInfo, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -167,32 +167,32 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c16_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles c16.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun = True Then
-            Dim OrangePict As PictureBox = sender
-            Dim Pos As Int64 = MatrixPos4KwadrantMember(OrangePict.Tag)
-            Dim MyInfo As String = ""
-            MyInfo = "Field info: " & OrangePict.Tag & Chr(10)
-            If Matrixpos(Pos).VeldType = "HomeEntryPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2HomePoints.Item(OrangePict.Tag) & Chr(10)
-            ElseIf Matrixpos(Pos).VeldType = "StartingPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2StartingPoints.Item(OrangePict.Tag) & Chr(10)
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Int64 = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(SenderObject.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(SenderObject.Tag) & Chr(10)
             Else
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & Chr(10)
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
-            MyInfo &= "In use by: " & Matrixpos(Pos).InUseBy
-            If Matrixpos(Pos).InUseBy <> "None" Then
-                For Each item In Pawns
-                    If item.MyTag = Matrixpos(Pos).InUseBy Then
-                        MyInfo &= "PawnInfo:" & Chr(10)
-                        MyInfo &= "My Alias: " & item.MyAlias & Chr(10)
-                        MyInfo &= "My Color: " & item.MyColor & Chr(10)
-                        MyInfo &= "My Home Location: " & item.MyBaseLocation & Chr(10)
-                        MyInfo &= "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                        MyInfo &= "My PictureName: " & item.MyPicBoxName & Chr(10)
-                        MyInfo &= "My Type of Player: " & item.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & Chr(10)
+                        infoBox &= "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox &= "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(MyInfo, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -202,32 +202,32 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c17_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles c17.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun = True Then
-            Dim OrangePict As PictureBox = sender
-            Dim Pos As Int64 = MatrixPos4KwadrantMember(OrangePict.Tag)
-            Dim MyInfo As String = ""
-            MyInfo = "Field info: " & OrangePict.Tag & Chr(10)
-            If Matrixpos(Pos).VeldType = "HomeEntryPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2HomePoints.Item(OrangePict.Tag) & Chr(10)
-            ElseIf Matrixpos(Pos).VeldType = "StartingPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2StartingPoints.Item(OrangePict.Tag) & Chr(10)
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Int64 = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(SenderObject.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(SenderObject.Tag) & Chr(10)
             Else
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & Chr(10)
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
-            MyInfo &= "In use by: " & Matrixpos(Pos).InUseBy
-            If Matrixpos(Pos).InUseBy <> "None" Then
-                For Each item In Pawns
-                    If item.MyTag = Matrixpos(Pos).InUseBy Then
-                        MyInfo &= "PawnInfo:" & Chr(10)
-                        MyInfo &= "My Alias: " & item.MyAlias & Chr(10)
-                        MyInfo &= "My Color: " & item.MyColor & Chr(10)
-                        MyInfo &= "My Home Location: " & item.MyBaseLocation & Chr(10)
-                        MyInfo &= "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                        MyInfo &= "My PictureName: " & item.MyPicBoxName & Chr(10)
-                        MyInfo &= "My Type of Player: " & item.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & Chr(10)
+                        infoBox &= "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox &= "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(MyInfo, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -237,32 +237,32 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c18_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles c18.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun = True Then
-            Dim OrangePict As PictureBox = sender
-            Dim Pos As Int64 = MatrixPos4KwadrantMember(OrangePict.Tag)
-            Dim MyInfo As String = ""
-            MyInfo = "Field info: " & OrangePict.Tag & Chr(10)
-            If Matrixpos(Pos).VeldType = "HomeEntryPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2HomePoints.Item(OrangePict.Tag) & Chr(10)
-            ElseIf Matrixpos(Pos).VeldType = "StartingPoint" Then
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & " for " & MatrixPos2StartingPoints.Item(OrangePict.Tag) & Chr(10)
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Int64 = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.Item(SenderObject.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.Item(SenderObject.Tag) & Chr(10)
             Else
-                MyInfo &= "Veldtype: " & Matrixpos(Pos).VeldType & Chr(10)
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
-            MyInfo &= "In use by: " & Matrixpos(Pos).InUseBy
-            If Matrixpos(Pos).InUseBy <> "None" Then
-                For Each item In Pawns
-                    If item.MyTag = Matrixpos(Pos).InUseBy Then
-                        MyInfo &= "PawnInfo:" & Chr(10)
-                        MyInfo &= "My Alias: " & item.MyAlias & Chr(10)
-                        MyInfo &= "My Color: " & item.MyColor & Chr(10)
-                        MyInfo &= "My Home Location: " & item.MyBaseLocation & Chr(10)
-                        MyInfo &= "My Current Location: " & item.MyCurrentLocation & Chr(10)
-                        MyInfo &= "My PictureName: " & item.MyPicBoxName & Chr(10)
-                        MyInfo &= "My Type of Player: " & item.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & Chr(10)
+                        infoBox &= "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox &= "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(MyInfo, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 

@@ -20,61 +20,61 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             ' Van de Picturebox ophalen in de Tag staat de Coordinat
-            Dim W As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' tag omzetten naar matrixpos om het veld te benaderen
-            Dim MatrixConvertedPos As Long = MatrixPos4KwadrantMember(W.Tag)
-            Dim Msg As String = ""
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
 
-            ' W.Tag is the square's coordinate. It is printed as is and is also the key for the
-            ' owner lookups below, so the sender must be a PictureBox whose Tag is set.
-            Msg = "Field info: " & W.Tag & Chr(10)
+            ' SenderObject.Tag is the square's coordinate. It is printed as is and is also the key
+            ' for the owner lookups below, so the sender must be a PictureBox whose Tag is set.
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
 
             ' Kijken is het een veld met oriÙntatie erven field
 
-            If Matrixpos(MatrixConvertedPos).VeldType = "HomeEntryPoint" Then
-                ' The owner colour is looked up by the raw Tag, not by MatrixConvertedPos.
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                ' The owner colour is looked up by the raw Tag, not by iMatrix.
                 ' MatrixPos2HomePoints therefore needs an entry for every tag whose square is a
                 ' HomeEntryPoint.
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2HomePoints.item(W.Tag) & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & Chr(10)
 
-            ElseIf Matrixpos(MatrixConvertedPos).VeldType = "StartingPoint" Then
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
                 ' Same rule for start squares: MatrixPos2StartingPoints is keyed by Tag and needs
                 ' an entry for each StartingPoint square.
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2StartingPoints.item(W.Tag) & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & Chr(10)
 
             Else
                 ' Any other field type is printed without an owner, since only entry and start
                 ' squares are tied to a colour here.
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
 
 
-            ' InUseBy is compared with PWN.MyTag below, so it holds a pawn tag, or the literal
+            ' InUseBy is compared with pawn.MyTag below, so it holds a pawn tag, or the literal
             ' "None" when the square is empty.
-            Msg = Msg & "In use by: " & Matrixpos(MatrixConvertedPos).InUseBy & Chr(10)
+            infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy & Chr(10)
 
             ' For an empty square the message ends after the "In use by" line and the pawn search
             ' is skipped.
-            If Matrixpos(MatrixConvertedPos).InUseBy <> "None" Then
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
                 ' Linear scan over all pawns. The loop does not stop at the first match, so every
                 ' pawn whose MyTag equals InUseBy adds its own block. If none matches, the message
                 ' has no pawn section.
-                For Each PWN In Pawns
-                    If PWN.MyTag = Matrixpos(MatrixConvertedPos).InUseBy Then
-                        Msg = Msg & "PawnInfo:" & Chr(10)
-                        Msg = Msg & "My Alias: " & PWN.MyAlias & Chr(10)
-                        Msg = Msg & "My Color: " & PWN.MyColor & Chr(10)
-                        Msg = Msg & "My Home Location: " & PWN.MyBaseLocation & Chr(10)
-                        Msg = Msg & "My Current Location: " & PWN.MyCurrentLocation & Chr(10)
-                        Msg = Msg & "My PictureName: " & PWN.MyPicBoxName & Chr(10)
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox = infoBox & "PawnInfo:" & Chr(10)
+                        infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
                         ' This is the last line of a pawn block, so no Chr(10) follows it.
-                        Msg = Msg & "My Type of Player: " & PWN.MyTypeOfPlayer
+                        infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
             ' The Chr(10) line feeds split the text into lines in the box. The box has only the
             ' default OK button and is modal, so this handler waits until it is closed.
-            MsgBox(Msg, , "Field Information")
+            MsgBox(infoBox, , "Field Information")
         End If
     End Sub
 
@@ -86,42 +86,42 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             ' Van de Picturebox ophalen in de Tag staat de Coordinat
-            Dim W As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' tag omzetten naar matrixpos om het veld te benaderen
-            Dim MatrixConvertedPos As Long = MatrixPos4KwadrantMember(W.Tag)
-            Dim Msg As String = ""
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
 
-            Msg = "Field info: " & W.Tag & Chr(10)
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
 
             ' Kijken is het een veld met oriÙntatie erven field
 
-            If Matrixpos(MatrixConvertedPos).VeldType = "HomeEntryPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2HomePoints.item(W.Tag) & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & Chr(10)
 
-            ElseIf Matrixpos(MatrixConvertedPos).VeldType = "StartingPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2StartingPoints.item(W.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & Chr(10)
 
             Else
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
 
 
-            Msg = Msg & "In use by: " & Matrixpos(MatrixConvertedPos).InUseBy & Chr(10)
+            infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy & Chr(10)
 
-            If Matrixpos(MatrixConvertedPos).InUseBy <> "None" Then
-                For Each PWN In Pawns
-                    If PWN.MyTag = Matrixpos(MatrixConvertedPos).InUseBy Then
-                        Msg = Msg & "PawnInfo:" & Chr(10)
-                        Msg = Msg & "My Alias: " & PWN.MyAlias & Chr(10)
-                        Msg = Msg & "My Color: " & PWN.MyColor & Chr(10)
-                        Msg = Msg & "My Home Location: " & PWN.MyBaseLocation & Chr(10)
-                        Msg = Msg & "My Current Location: " & PWN.MyCurrentLocation & Chr(10)
-                        Msg = Msg & "My PictureName: " & PWN.MyPicBoxName & Chr(10)
-                        Msg = Msg & "My Type of Player: " & PWN.MyTypeOfPlayer
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox = infoBox & "PawnInfo:" & Chr(10)
+                        infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Msg, , "Field Information")
+            MsgBox(infoBox, , "Field Information")
         End If
     End Sub
 
@@ -132,42 +132,42 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             ' Van de Picturebox ophalen in de Tag staat de Coordinat
-            Dim W As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' tag omzetten naar matrixpos om het veld te benaderen
-            Dim MatrixConvertedPos As Long = MatrixPos4KwadrantMember(W.Tag)
-            Dim Msg As String = ""
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
 
-            Msg = "Field info: " & W.Tag & Chr(10)
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
 
             ' Kijken is het een veld met oriÙntatie erven field
 
-            If Matrixpos(MatrixConvertedPos).VeldType = "HomeEntryPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2HomePoints.item(W.Tag) & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & Chr(10)
 
-            ElseIf Matrixpos(MatrixConvertedPos).VeldType = "StartingPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2StartingPoints.item(W.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & Chr(10)
 
             Else
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
 
 
-            Msg = Msg & "In use by: " & Matrixpos(MatrixConvertedPos).InUseBy & Chr(10)
+            infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy & Chr(10)
 
-            If Matrixpos(MatrixConvertedPos).InUseBy <> "None" Then
-                For Each PWN In Pawns
-                    If PWN.MyTag = Matrixpos(MatrixConvertedPos).InUseBy Then
-                        Msg = Msg & "PawnInfo:" & Chr(10)
-                        Msg = Msg & "My Alias: " & PWN.MyAlias & Chr(10)
-                        Msg = Msg & "My Color: " & PWN.MyColor & Chr(10)
-                        Msg = Msg & "My Home Location: " & PWN.MyBaseLocation & Chr(10)
-                        Msg = Msg & "My Current Location: " & PWN.MyCurrentLocation & Chr(10)
-                        Msg = Msg & "My PictureName: " & PWN.MyPicBoxName & Chr(10)
-                        Msg = Msg & "My Type of Player: " & PWN.MyTypeOfPlayer
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox = infoBox & "PawnInfo:" & Chr(10)
+                        infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Msg, , "Field Information")
+            MsgBox(infoBox, , "Field Information")
         End If
     End Sub
 
@@ -178,42 +178,42 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             ' Van de Picturebox ophalen in de Tag staat de Coordinat
-            Dim W As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' tag omzetten naar matrixpos om het veld te benaderen
-            Dim MatrixConvertedPos As Long = MatrixPos4KwadrantMember(W.Tag)
-            Dim Msg As String = ""
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
 
-            Msg = "Field info: " & W.Tag & Chr(10)
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
 
             ' Kijken is het een veld met oriÙntatie erven field
 
-            If Matrixpos(MatrixConvertedPos).VeldType = "HomeEntryPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2HomePoints.item(W.Tag) & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & Chr(10)
 
-            ElseIf Matrixpos(MatrixConvertedPos).VeldType = "StartingPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2StartingPoints.item(W.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & Chr(10)
 
             Else
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
 
 
-            Msg = Msg & "In use by: " & Matrixpos(MatrixConvertedPos).InUseBy & Chr(10)
+            infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy & Chr(10)
 
-            If Matrixpos(MatrixConvertedPos).InUseBy <> "None" Then
-                For Each PWN In Pawns
-                    If PWN.MyTag = Matrixpos(MatrixConvertedPos).InUseBy Then
-                        Msg = Msg & "PawnInfo:" & Chr(10)
-                        Msg = Msg & "My Alias: " & PWN.MyAlias & Chr(10)
-                        Msg = Msg & "My Color: " & PWN.MyColor & Chr(10)
-                        Msg = Msg & "My Home Location: " & PWN.MyBaseLocation & Chr(10)
-                        Msg = Msg & "My Current Location: " & PWN.MyCurrentLocation & Chr(10)
-                        Msg = Msg & "My PictureName: " & PWN.MyPicBoxName & Chr(10)
-                        Msg = Msg & "My Type of Player: " & PWN.MyTypeOfPlayer
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox = infoBox & "PawnInfo:" & Chr(10)
+                        infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Msg, , "Field Information")
+            MsgBox(infoBox, , "Field Information")
         End If
     End Sub
 
@@ -224,42 +224,42 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             ' Van de Picturebox ophalen in de Tag staat de Coordinat
-            Dim W As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' tag omzetten naar matrixpos om het veld te benaderen
-            Dim MatrixConvertedPos As Long = MatrixPos4KwadrantMember(W.Tag)
-            Dim Msg As String = ""
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
 
-            Msg = "Field info: " & W.Tag & Chr(10)
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
 
             ' Kijken is het een veld met oriÙntatie erven field
 
-            If Matrixpos(MatrixConvertedPos).VeldType = "HomeEntryPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2HomePoints.item(W.Tag) & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & Chr(10)
 
-            ElseIf Matrixpos(MatrixConvertedPos).VeldType = "StartingPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2StartingPoints.item(W.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & Chr(10)
 
             Else
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
 
 
-            Msg = Msg & "In use by: " & Matrixpos(MatrixConvertedPos).InUseBy & Chr(10)
+            infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy & Chr(10)
 
-            If Matrixpos(MatrixConvertedPos).InUseBy <> "None" Then
-                For Each PWN In Pawns
-                    If PWN.MyTag = Matrixpos(MatrixConvertedPos).InUseBy Then
-                        Msg = Msg & "PawnInfo:" & Chr(10)
-                        Msg = Msg & "My Alias: " & PWN.MyAlias & Chr(10)
-                        Msg = Msg & "My Color: " & PWN.MyColor & Chr(10)
-                        Msg = Msg & "My Home Location: " & PWN.MyBaseLocation & Chr(10)
-                        Msg = Msg & "My Current Location: " & PWN.MyCurrentLocation & Chr(10)
-                        Msg = Msg & "My PictureName: " & PWN.MyPicBoxName & Chr(10)
-                        Msg = Msg & "My Type of Player: " & PWN.MyTypeOfPlayer
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox = infoBox & "PawnInfo:" & Chr(10)
+                        infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Msg, , "Field Information")
+            MsgBox(infoBox, , "Field Information")
         End If
     End Sub
 
@@ -270,42 +270,42 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             ' Van de Picturebox ophalen in de Tag staat de Coordinat
-            Dim W As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' tag omzetten naar matrixpos om het veld te benaderen
-            Dim MatrixConvertedPos As Long = MatrixPos4KwadrantMember(W.Tag)
-            Dim Msg As String = ""
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
 
-            Msg = "Field info: " & W.Tag & Chr(10)
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
 
             ' Kijken is het een veld met oriÙntatie erven field
 
-            If Matrixpos(MatrixConvertedPos).VeldType = "HomeEntryPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2HomePoints.item(W.Tag) & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & Chr(10)
 
-            ElseIf Matrixpos(MatrixConvertedPos).VeldType = "StartingPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2StartingPoints.item(W.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & Chr(10)
 
             Else
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
 
 
-            Msg = Msg & "In use by: " & Matrixpos(MatrixConvertedPos).InUseBy & Chr(10)
+            infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy & Chr(10)
 
-            If Matrixpos(MatrixConvertedPos).InUseBy <> "None" Then
-                For Each PWN In Pawns
-                    If PWN.MyTag = Matrixpos(MatrixConvertedPos).InUseBy Then
-                        Msg = Msg & "PawnInfo:" & Chr(10)
-                        Msg = Msg & "My Alias: " & PWN.MyAlias & Chr(10)
-                        Msg = Msg & "My Color: " & PWN.MyColor & Chr(10)
-                        Msg = Msg & "My Home Location: " & PWN.MyBaseLocation & Chr(10)
-                        Msg = Msg & "My Current Location: " & PWN.MyCurrentLocation & Chr(10)
-                        Msg = Msg & "My PictureName: " & PWN.MyPicBoxName & Chr(10)
-                        Msg = Msg & "My Type of Player: " & PWN.MyTypeOfPlayer
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox = infoBox & "PawnInfo:" & Chr(10)
+                        infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Msg, , "Field Information")
+            MsgBox(infoBox, , "Field Information")
         End If
     End Sub
 
@@ -316,42 +316,42 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             ' Van de Picturebox ophalen in de Tag staat de Coordinat
-            Dim W As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' tag omzetten naar matrixpos om het veld te benaderen
-            Dim MatrixConvertedPos As Long = MatrixPos4KwadrantMember(W.Tag)
-            Dim Msg As String = ""
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
 
-            Msg = "Field info: " & W.Tag & Chr(10)
+            infoBox = "Field info: " & SenderObject.Tag & Chr(10)
 
             ' Kijken is het een veld met oriÙntatie erven field
 
-            If Matrixpos(MatrixConvertedPos).VeldType = "HomeEntryPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2HomePoints.item(W.Tag) & Chr(10)
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & Chr(10)
 
-            ElseIf Matrixpos(MatrixConvertedPos).VeldType = "StartingPoint" Then
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & " for " & MatrixPos2StartingPoints.item(W.Tag) & Chr(10)
+            ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & Chr(10)
 
             Else
-                Msg = Msg & "Veldtype: " & Matrixpos(MatrixConvertedPos).VeldType & Chr(10)
+                infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & Chr(10)
             End If
 
 
-            Msg = Msg & "In use by: " & Matrixpos(MatrixConvertedPos).InUseBy & Chr(10)
+            infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy & Chr(10)
 
-            If Matrixpos(MatrixConvertedPos).InUseBy <> "None" Then
-                For Each PWN In Pawns
-                    If PWN.MyTag = Matrixpos(MatrixConvertedPos).InUseBy Then
-                        Msg = Msg & "PawnInfo:" & Chr(10)
-                        Msg = Msg & "My Alias: " & PWN.MyAlias & Chr(10)
-                        Msg = Msg & "My Color: " & PWN.MyColor & Chr(10)
-                        Msg = Msg & "My Home Location: " & PWN.MyBaseLocation & Chr(10)
-                        Msg = Msg & "My Current Location: " & PWN.MyCurrentLocation & Chr(10)
-                        Msg = Msg & "My PictureName: " & PWN.MyPicBoxName & Chr(10)
-                        Msg = Msg & "My Type of Player: " & PWN.MyTypeOfPlayer
+            If Matrixpos(iMatrix).InUseBy <> "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox = infoBox & "PawnInfo:" & Chr(10)
+                        infoBox = infoBox & "My Alias: " & pawn.MyAlias & Chr(10)
+                        infoBox = infoBox & "My Color: " & pawn.MyColor & Chr(10)
+                        infoBox = infoBox & "My Home Location: " & pawn.MyBaseLocation & Chr(10)
+                        infoBox = infoBox & "My Current Location: " & pawn.MyCurrentLocation & Chr(10)
+                        infoBox = infoBox & "My PictureName: " & pawn.MyPicBoxName & Chr(10)
+                        infoBox = infoBox & "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Msg, , "Field Information")
+            MsgBox(infoBox, , "Field Information")
         End If
     End Sub
 

@@ -19,43 +19,43 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
             ' Sender is converted to PictureBox without a check, so this handler must only be
             ' wired to PictureBox controls.
-            Dim pD As PictureBox = sender
+            Dim SenderObject As PictureBox = sender
             ' The control's Tag is the square's key. The returned index selects its entry in
             ' Matrixpos, and every later line reads that one entry.
-            Dim Mc As Long = MatrixPos4KwadrantMember(pD.Tag)
-            Dim Mg As String = ""
-            Mg &= "Field info: " & pD.Tag & vbLf
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox &= "Field info: " & SenderObject.Tag & vbLf
             ' Entry and starting squares get a " for ..." suffix looked up by the same Tag, so the
             ' Tag must also be a key in the matching map. Every other square type prints only its
             ' type.
-            If Matrixpos(Mc).VeldType = "HomeEntryPoint" Then
-                Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2HomePoints.item(pD.Tag) & vbLf
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & vbLf
             Else
-                If Matrixpos(Mc).VeldType = "StartingPoint" Then
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2StartingPoints.item(pD.Tag) & vbLf
+                If Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & vbLf
                 Else
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & vbLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbLf
                 End If
             End If
-            Mg &= "In use by: " & Matrixpos(Mc).InUseBy
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
             ' "None" marks an empty square. Any other value is compared against each pawn's MyTag.
-            If Not Matrixpos(Mc).InUseBy = "None" Then
+            If Not Matrixpos(iMatrix).InUseBy = "None" Then
                 ' The loop does not stop at the first match, so every pawn whose MyTag equals the
                 ' value adds its own block of details.
-                For Each itm In Pawns
-                    If itm.MyTag = Matrixpos(Mc).InUseBy Then
-                        Mg &= "PawnInfo:" & vbLf
-                        Mg &= "My Alias: " & itm.MyAlias & vbLf
-                        Mg &= "My Color: " & itm.MyColor & vbLf
-                        Mg &= "My Home Location: " & itm.MyBaseLocation & vbLf
-                        Mg &= "My Current Location: " & itm.MyCurrentLocation & vbLf
-                        Mg &= "My PictureName: " & itm.MyPicBoxName & vbLf
-                        Mg &= "My Type of Player: " & itm.MyTypeOfPlayer
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
             ' MsgBox is modal, so the game window waits until the box is closed.
-            MsgBox(Mg, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -65,35 +65,35 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c34_MouseDown(sender As Object, e As MouseEventArgs) Handles c34.MouseDown
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim pD As PictureBox = sender
-            Dim Mc As Long = MatrixPos4KwadrantMember(pD.Tag)
-            Dim Mg As String = ""
-            Mg &= "Field info: " & pD.Tag & vbLf
-            If Matrixpos(Mc).VeldType = "HomeEntryPoint" Then
-                Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2HomePoints.item(pD.Tag) & vbLf
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox &= "Field info: " & SenderObject.Tag & vbLf
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & vbLf
             Else
-                If Matrixpos(Mc).VeldType = "StartingPoint" Then
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2StartingPoints.item(pD.Tag) & vbLf
+                If Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & vbLf
                 Else
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & vbLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbLf
                 End If
             End If
             ' "None" is the same empty-square marker tested below, so the text shows it as is.
-            Mg &= "In use by: " & Matrixpos(Mc).InUseBy
-            If Not Matrixpos(Mc).InUseBy = "None" Then
-                For Each itm In Pawns
-                    If itm.MyTag = Matrixpos(Mc).InUseBy Then
-                        Mg &= "PawnInfo:" & vbLf
-                        Mg &= "My Alias: " & itm.MyAlias & vbLf
-                        Mg &= "My Color: " & itm.MyColor & vbLf
-                        Mg &= "My Home Location: " & itm.MyBaseLocation & vbLf
-                        Mg &= "My Current Location: " & itm.MyCurrentLocation & vbLf
-                        Mg &= "My PictureName: " & itm.MyPicBoxName & vbLf
-                        Mg &= "My Type of Player: " & itm.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Not Matrixpos(iMatrix).InUseBy = "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Mg, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -103,36 +103,36 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c35_MouseDown(sender As Object, e As MouseEventArgs) Handles c35.MouseDown
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim pD As PictureBox = sender
-            Dim Mc As Long = MatrixPos4KwadrantMember(pD.Tag)
-            Dim Mg As String = ""
-            Mg &= "Field info: " & pD.Tag & vbLf
-            If Matrixpos(Mc).VeldType = "HomeEntryPoint" Then
-                Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2HomePoints.item(pD.Tag) & vbLf
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox &= "Field info: " & SenderObject.Tag & vbLf
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & vbLf
             Else
-                If Matrixpos(Mc).VeldType = "StartingPoint" Then
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2StartingPoints.item(pD.Tag) & vbLf
+                If Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & vbLf
                 Else
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & vbLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbLf
                 End If
             End If
-            Mg &= "In use by: " & Matrixpos(Mc).InUseBy
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
             ' A non-matching value adds no pawn block, and the message then ends after "In use
             ' by".
-            If Not Matrixpos(Mc).InUseBy = "None" Then
-                For Each itm In Pawns
-                    If itm.MyTag = Matrixpos(Mc).InUseBy Then
-                        Mg &= "PawnInfo:" & vbLf
-                        Mg &= "My Alias: " & itm.MyAlias & vbLf
-                        Mg &= "My Color: " & itm.MyColor & vbLf
-                        Mg &= "My Home Location: " & itm.MyBaseLocation & vbLf
-                        Mg &= "My Current Location: " & itm.MyCurrentLocation & vbLf
-                        Mg &= "My PictureName: " & itm.MyPicBoxName & vbLf
-                        Mg &= "My Type of Player: " & itm.MyTypeOfPlayer
+            If Not Matrixpos(iMatrix).InUseBy = "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Mg, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -142,34 +142,34 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c36_MouseDown(sender As Object, e As MouseEventArgs) Handles c36.MouseDown
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim pD As PictureBox = sender
-            Dim Mc As Long = MatrixPos4KwadrantMember(pD.Tag)
-            Dim Mg As String = ""
-            Mg &= "Field info: " & pD.Tag & vbLf
-            If Matrixpos(Mc).VeldType = "HomeEntryPoint" Then
-                Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2HomePoints.item(pD.Tag) & vbLf
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox &= "Field info: " & SenderObject.Tag & vbLf
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & vbLf
             Else
-                If Matrixpos(Mc).VeldType = "StartingPoint" Then
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2StartingPoints.item(pD.Tag) & vbLf
+                If Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & vbLf
                 Else
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & vbLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbLf
                 End If
             End If
-            Mg &= "In use by: " & Matrixpos(Mc).InUseBy
-            If Not Matrixpos(Mc).InUseBy = "None" Then
-                For Each itm In Pawns
-                    If itm.MyTag = Matrixpos(Mc).InUseBy Then
-                        Mg &= "PawnInfo:" & vbLf
-                        Mg &= "My Alias: " & itm.MyAlias & vbLf
-                        Mg &= "My Color: " & itm.MyColor & vbLf
-                        Mg &= "My Home Location: " & itm.MyBaseLocation & vbLf
-                        Mg &= "My Current Location: " & itm.MyCurrentLocation & vbLf
-                        Mg &= "My PictureName: " & itm.MyPicBoxName & vbLf
-                        Mg &= "My Type of Player: " & itm.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Not Matrixpos(iMatrix).InUseBy = "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Mg, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -179,34 +179,34 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c37_MouseDown(sender As Object, e As MouseEventArgs) Handles c37.MouseDown
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim pD As PictureBox = sender
-            Dim Mc As Long = MatrixPos4KwadrantMember(pD.Tag)
-            Dim Mg As String = ""
-            Mg &= "Field info: " & pD.Tag & vbLf
-            If Matrixpos(Mc).VeldType = "HomeEntryPoint" Then
-                Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2HomePoints.item(pD.Tag) & vbLf
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox &= "Field info: " & SenderObject.Tag & vbLf
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & vbLf
             Else
-                If Matrixpos(Mc).VeldType = "StartingPoint" Then
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2StartingPoints.item(pD.Tag) & vbLf
+                If Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & vbLf
                 Else
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & vbLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbLf
                 End If
             End If
-            Mg &= "In use by: " & Matrixpos(Mc).InUseBy
-            If Not Matrixpos(Mc).InUseBy = "None" Then
-                For Each itm In Pawns
-                    If itm.MyTag = Matrixpos(Mc).InUseBy Then
-                        Mg &= "PawnInfo:" & vbLf
-                        Mg &= "My Alias: " & itm.MyAlias & vbLf
-                        Mg &= "My Color: " & itm.MyColor & vbLf
-                        Mg &= "My Home Location: " & itm.MyBaseLocation & vbLf
-                        Mg &= "My Current Location: " & itm.MyCurrentLocation & vbLf
-                        Mg &= "My PictureName: " & itm.MyPicBoxName & vbLf
-                        Mg &= "My Type of Player: " & itm.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Not Matrixpos(iMatrix).InUseBy = "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Mg, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -216,34 +216,34 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c38_MouseDown(sender As Object, e As MouseEventArgs) Handles c38.MouseDown
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim pD As PictureBox = sender
-            Dim Mc As Long = MatrixPos4KwadrantMember(pD.Tag)
-            Dim Mg As String = ""
-            Mg &= "Field info: " & pD.Tag & vbLf
-            If Matrixpos(Mc).VeldType = "HomeEntryPoint" Then
-                Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2HomePoints.item(pD.Tag) & vbLf
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox &= "Field info: " & SenderObject.Tag & vbLf
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & vbLf
             Else
-                If Matrixpos(Mc).VeldType = "StartingPoint" Then
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2StartingPoints.item(pD.Tag) & vbLf
+                If Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & vbLf
                 Else
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & vbLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbLf
                 End If
             End If
-            Mg &= "In use by: " & Matrixpos(Mc).InUseBy
-            If Not Matrixpos(Mc).InUseBy = "None" Then
-                For Each itm In Pawns
-                    If itm.MyTag = Matrixpos(Mc).InUseBy Then
-                        Mg &= "PawnInfo:" & vbLf
-                        Mg &= "My Alias: " & itm.MyAlias & vbLf
-                        Mg &= "My Color: " & itm.MyColor & vbLf
-                        Mg &= "My Home Location: " & itm.MyBaseLocation & vbLf
-                        Mg &= "My Current Location: " & itm.MyCurrentLocation & vbLf
-                        Mg &= "My PictureName: " & itm.MyPicBoxName & vbLf
-                        Mg &= "My Type of Player: " & itm.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Not Matrixpos(iMatrix).InUseBy = "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Mg, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
@@ -253,35 +253,35 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub c39_MouseDown(sender As Object, e As MouseEventArgs) Handles c39.MouseDown
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim pD As PictureBox = sender
-            Dim Mc As Long = MatrixPos4KwadrantMember(pD.Tag)
-            Dim Mg As String = ""
-            Mg &= "Field info: " & pD.Tag & vbLf
+            Dim SenderObject As PictureBox = sender
+            Dim iMatrix As Long = MatrixPos4KwadrantMember(SenderObject.Tag)
+            Dim infoBox As String = ""
+            infoBox &= "Field info: " & SenderObject.Tag & vbLf
             ' Lookups here and on the branch below use the control's Tag, not the index, as key.
-            If Matrixpos(Mc).VeldType = "HomeEntryPoint" Then
-                Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2HomePoints.item(pD.Tag) & vbLf
+            If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(SenderObject.Tag) & vbLf
             Else
-                If Matrixpos(Mc).VeldType = "StartingPoint" Then
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & " for " & MatrixPos2StartingPoints.item(pD.Tag) & vbLf
+                If Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(SenderObject.Tag) & vbLf
                 Else
-                    Mg &= "Veldtype: " & Matrixpos(Mc).VeldType & vbLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbLf
                 End If
             End If
-            Mg &= "In use by: " & Matrixpos(Mc).InUseBy
-            If Not Matrixpos(Mc).InUseBy = "None" Then
-                For Each itm In Pawns
-                    If itm.MyTag = Matrixpos(Mc).InUseBy Then
-                        Mg &= "PawnInfo:" & vbLf
-                        Mg &= "My Alias: " & itm.MyAlias & vbLf
-                        Mg &= "My Color: " & itm.MyColor & vbLf
-                        Mg &= "My Home Location: " & itm.MyBaseLocation & vbLf
-                        Mg &= "My Current Location: " & itm.MyCurrentLocation & vbLf
-                        Mg &= "My PictureName: " & itm.MyPicBoxName & vbLf
-                        Mg &= "My Type of Player: " & itm.MyTypeOfPlayer
+            infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
+            If Not Matrixpos(iMatrix).InUseBy = "None" Then
+                For Each pawn In Pawns
+                    If pawn.MyTag = Matrixpos(iMatrix).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(Mg, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
