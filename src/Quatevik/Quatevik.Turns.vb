@@ -5,103 +5,103 @@ Partial Public Class Quatevik
     Private Sub black_home_1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles black_home_1.MouseDown
         ' Field details appear only on a right click and only in debug mode.
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun Then
-            Dim myPictureBox As PictureBox = DirectCast(sender, PictureBox)
-            ' idx counts the entries visited, so after a match it is the index of the matching
-            ' record.
-            Dim idx As Integer = -1
-            Dim s As String = ""
+            Dim SenderObject As PictureBox = DirectCast(sender, PictureBox)
+            ' counter counts the entries visited, so after a match it is the index of the
+            ' matching record.
+            Dim counter As Integer = -1
+            Dim infoBox As String = ""
 
-            For Each obj As HomeRecord In BlackHome
-                idx += 1
-                If obj.MyPicBoxName = myPictureBox.Name Then
+            For Each i As HomeRecord In BlackHome
+                counter += 1
+                If i.MyPicBoxName = SenderObject.Name Then
                     Exit For
                 End If
             Next
-            s = "Home Field info: " & myPictureBox.Tag & vbCrLf
-            s &= "Name:" & myPictureBox.Name & vbCrLf
-            s &= "Position:" & CStr(BlackHome(idx).Position) & vbCrLf
-            s &= "In use by: " & BlackHome(idx).InUseBy & vbCrLf & vbCrLf
+            infoBox = "Home Field info: " & SenderObject.Tag & vbCrLf
+            infoBox &= "Name:" & SenderObject.Name & vbCrLf
+            infoBox &= "Position:" & CStr(BlackHome(counter).Position) & vbCrLf
+            infoBox &= "In use by: " & BlackHome(counter).InUseBy & vbCrLf & vbCrLf
             ' "None" marks a free field; any other value is the tag of the pawn on it.
-            If BlackHome(idx).InUseBy <> "None" Then
-                For Each p As PawnRecord In Pawns
-                    If p.MyTag = BlackHome(idx).InUseBy Then
-                        s &= "PawnInfo:" & vbLf
-                        s &= "My Alias: " & p.MyAlias & vbLf
-                        s &= "My Color: " & p.MyColor & vbLf
-                        s &= "My Home Location: " & p.MyBaseLocation & vbLf
-                        s &= "My Current Location: " & p.MyCurrentLocation & vbLf
-                        s &= "My PictureName: " & p.MyPicBoxName & vbLf
-                        s &= "My Type of Player: " & p.MyTypeOfPlayer
+            If BlackHome(counter).InUseBy <> "None" Then
+                For Each pawn As PawnRecord In Pawns
+                    If pawn.MyTag = BlackHome(counter).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(s, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
     Private Sub black_home_2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles black_home_2.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun Then
-            Dim myPictureBox As PictureBox = DirectCast(sender, PictureBox)
-            Dim idx As Integer = -1
-            Dim s As String = ""
+            Dim SenderObject As PictureBox = DirectCast(sender, PictureBox)
+            Dim counter As Integer = -1
+            Dim infoBox As String = ""
 
-            For Each obj As HomeRecord In BlackHome
-                idx += 1
-                If obj.MyPicBoxName = myPictureBox.Name Then
+            For Each i As HomeRecord In BlackHome
+                counter += 1
+                If i.MyPicBoxName = SenderObject.Name Then
                     Exit For
                 End If
             Next
-            s = "Home Field info: " & myPictureBox.Tag & vbCrLf
-            s &= "Name:" & myPictureBox.Name & vbCrLf
-            s &= "Position:" & CStr(BlackHome(idx).Position) & vbCrLf
-            s &= "In use by: " & BlackHome(idx).InUseBy & vbCrLf & vbCrLf
-            If BlackHome(idx).InUseBy <> "None" Then
-                For Each p As PawnRecord In Pawns
-                    If p.MyTag = BlackHome(idx).InUseBy Then
-                        s &= "PawnInfo:" & vbLf
-                        s &= "My Alias: " & p.MyAlias & vbLf
-                        s &= "My Color: " & p.MyColor & vbLf
-                        s &= "My Home Location: " & p.MyBaseLocation & vbLf
-                        s &= "My Current Location: " & p.MyCurrentLocation & vbLf
-                        s &= "My PictureName: " & p.MyPicBoxName & vbLf
-                        s &= "My Type of Player: " & p.MyTypeOfPlayer
+            infoBox = "Home Field info: " & SenderObject.Tag & vbCrLf
+            infoBox &= "Name:" & SenderObject.Name & vbCrLf
+            infoBox &= "Position:" & CStr(BlackHome(counter).Position) & vbCrLf
+            infoBox &= "In use by: " & BlackHome(counter).InUseBy & vbCrLf & vbCrLf
+            If BlackHome(counter).InUseBy <> "None" Then
+                For Each pawn As PawnRecord In Pawns
+                    If pawn.MyTag = BlackHome(counter).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(s, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
     Private Sub black_home_3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles black_home_3.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right And DebugRun Then
-            Dim myPictureBox As PictureBox = DirectCast(sender, PictureBox)
-            Dim idx As Integer = -1
-            Dim s As String = ""
+            Dim SenderObject As PictureBox = DirectCast(sender, PictureBox)
+            Dim counter As Integer = -1
+            Dim infoBox As String = ""
 
-            For Each obj As HomeRecord In BlackHome
-                idx += 1
-                If obj.MyPicBoxName = myPictureBox.Name Then
+            For Each i As HomeRecord In BlackHome
+                counter += 1
+                If i.MyPicBoxName = SenderObject.Name Then
                     Exit For
                 End If
             Next
-            s = "Home Field info: " & myPictureBox.Tag & vbCrLf
-            s &= "Name:" & myPictureBox.Name & vbCrLf
-            s &= "Position:" & CStr(BlackHome(idx).Position) & vbCrLf
-            s &= "In use by: " & BlackHome(idx).InUseBy & vbCrLf & vbCrLf
-            If BlackHome(idx).InUseBy <> "None" Then
-                For Each p As PawnRecord In Pawns
-                    If p.MyTag = BlackHome(idx).InUseBy Then
-                        s &= "PawnInfo:" & vbLf
-                        s &= "My Alias: " & p.MyAlias & vbLf
-                        s &= "My Color: " & p.MyColor & vbLf
-                        s &= "My Home Location: " & p.MyBaseLocation & vbLf
-                        s &= "My Current Location: " & p.MyCurrentLocation & vbLf
-                        s &= "My PictureName: " & p.MyPicBoxName & vbLf
-                        s &= "My Type of Player: " & p.MyTypeOfPlayer
+            infoBox = "Home Field info: " & SenderObject.Tag & vbCrLf
+            infoBox &= "Name:" & SenderObject.Name & vbCrLf
+            infoBox &= "Position:" & CStr(BlackHome(counter).Position) & vbCrLf
+            infoBox &= "In use by: " & BlackHome(counter).InUseBy & vbCrLf & vbCrLf
+            If BlackHome(counter).InUseBy <> "None" Then
+                For Each pawn As PawnRecord In Pawns
+                    If pawn.MyTag = BlackHome(counter).InUseBy Then
+                        infoBox &= "PawnInfo:" & vbLf
+                        infoBox &= "My Alias: " & pawn.MyAlias & vbLf
+                        infoBox &= "My Color: " & pawn.MyColor & vbLf
+                        infoBox &= "My Home Location: " & pawn.MyBaseLocation & vbLf
+                        infoBox &= "My Current Location: " & pawn.MyCurrentLocation & vbLf
+                        infoBox &= "My PictureName: " & pawn.MyPicBoxName & vbLf
+                        infoBox &= "My Type of Player: " & pawn.MyTypeOfPlayer
                     End If
                 Next
             End If
-            MsgBox(s, MsgBoxStyle.OkOnly, "Field Information")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Field Information")
         End If
     End Sub
 
