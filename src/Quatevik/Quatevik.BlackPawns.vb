@@ -7,58 +7,58 @@ Partial Public Class Quatevik
         ' left-click test, which fails, so nothing happens.
         If e.Button = MouseButtons.Right And DebugRun Then
             Dim newLine As String = vbNewLine
-            Dim boxenInx As Integer
+            Dim PawnInx As Integer
             ' CType throws InvalidCastException if this handler is ever wired to a control that is
             ' not a PictureBox.
-            Dim boxen = CType(sender, PictureBox)
-            boxenInx = PawnIndex(boxen.Tag)
-            Dim msg As String = "Pawn:" + newLine
-            Dim ii As Integer = MatrixPos4KwadrantMember(Pawns(boxenInx).MyCurrentLocation)
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String = "Pawn:" + newLine
+            Dim iMatrix As Integer = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            msg += ("Color: " + Pawns(boxenInx).MyColor + newLine)
-            msg += ("Alias: " + Pawns(boxenInx).MyAlias + newLine)
-            msg += ("Pawn Name: " + boxen.Name + newLine)
-            msg += ("Type of Player: " + Pawns(boxenInx).MyTypeOfPlayer + newLine)
-            msg += ("Base Location: " + Pawns(boxenInx).MyBaseLocation + newLine)
-            msg += ("Home Entry Location: " + Pawns(boxenInx).MyHomeEntryLocation + newLine)
-            msg += ("Current Location: " + Pawns(boxenInx).MyCurrentLocation + newLine)
+            infoBox += ("Color: " + Pawns(PawnInx).MyColor + newLine)
+            infoBox += ("Alias: " + Pawns(PawnInx).MyAlias + newLine)
+            infoBox += ("Pawn Name: " + SenderObject.Name + newLine)
+            infoBox += ("Type of Player: " + Pawns(PawnInx).MyTypeOfPlayer + newLine)
+            infoBox += ("Base Location: " + Pawns(PawnInx).MyBaseLocation + newLine)
+            infoBox += ("Home Entry Location: " + Pawns(PawnInx).MyHomeEntryLocation + newLine)
+            infoBox += ("Current Location: " + Pawns(PawnInx).MyCurrentLocation + newLine)
 
-            msg += ("Total in Base: " + CStr(AantalInBase(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total in Field: " + CStr(AantalInVeld(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total at Home: " + CStr(AantalInHome(Pawns(boxenInx).MyColor)) + newLine)
+            infoBox += ("Total in Base: " + CStr(AantalInBase(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total in Field: " + CStr(AantalInVeld(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total at Home: " + CStr(AantalInHome(Pawns(PawnInx).MyColor)) + newLine)
 
             ' Move eligibility is shown only for pawns of the player whose turn it is. Both
             ' branches end in a blank line so the field section stays visually separated.
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(boxenInx).MyColor Then
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine)
-                If Pawns(boxenInx).CanMoveThisGo Then
-                    msg += ("Can move this turn = Yes" + newLine + newLine)
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine)
+                If Pawns(PawnInx).CanMoveThisGo Then
+                    infoBox += ("Can move this turn = Yes" + newLine + newLine)
                 Else
-                    msg += ("Can move this turn = No" + newLine + newLine)
+                    infoBox += ("Can move this turn = No" + newLine + newLine)
                 End If
             Else
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine + newLine)
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine + newLine)
             End If
             ' -1 means the current location matched no matrix field. The field section is then
             ' skipped and the message ends with the blank line written after the distance.
-            If Not ii = -1 Then
-                msg += ("Field: " + CStr(Matrixpos(ii).MyTag) + newLine)
+            If Not iMatrix = -1 Then
+                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
 
-                If Matrixpos(ii).VeldType = "HomeEntryPoint" Then
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
                     ' & is used here because the lookup result is not passed through CStr. &
                     ' converts any operand to text, while + relies on both sides already being
                     ' strings.
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(ii).MyTag) & newLine
-                ElseIf Matrixpos(ii).VeldType = "StartingPoint" Then
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(ii).MyTag) & newLine
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    msg += ("Veldtype: " + Matrixpos(ii).VeldType + newLine)
+                    infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                msg += ("In use by: " + CStr(Matrixpos(ii).InUseBy))
+                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
             End If
             ' MsgBox is modal, so this handler does not return until OK is pressed.
-            MsgBox(msg, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
             ' Ends the handler so a debug click never also selects the pawn.
             Exit Sub
         End If
@@ -66,8 +66,8 @@ Partial Public Class Quatevik
         ' Only records which pawn was clicked and raises PawnSelected; no move is made in this
         ' handler. The control's Tag is the key passed to PawnIndex.
         If e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
-            Dim boxen = CType(sender, PictureBox)
-            PawnInxClicked = PawnIndex(boxen.Tag)
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
             Exit Sub
         End If
@@ -78,8 +78,8 @@ Partial Public Class Quatevik
         ' Runs only when no highlight is showing, so a pointer resting on a pawn does not redo a
         ' highlight that is already visible.
         If focuskader.Visible = False Then
-            Dim boxen = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(boxen)
+            Dim SenderObject = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -89,8 +89,8 @@ Partial Public Class Quatevik
     ''' from pawn to pawn.
     ''' </summary>
     Private Sub Black1_MouseEnter(sender As Object, e As EventArgs) Handles Black1.MouseEnter
-        Dim boxen = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(boxen)
+        Dim SenderObject = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     Private Sub Black1_MouseLeave(sender As Object, e As EventArgs) Handles Black1.MouseLeave
@@ -106,55 +106,55 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             Dim newLine As String = vbNewLine
-            Dim boxenInx As Integer
-            Dim boxen = CType(sender, PictureBox)
-            boxenInx = PawnIndex(boxen.Tag)
-            Dim msg As String = "Pawn:" + newLine
-            Dim ii As Integer = MatrixPos4KwadrantMember(Pawns(boxenInx).MyCurrentLocation)
+            Dim PawnInx As Integer
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String = "Pawn:" + newLine
+            Dim iMatrix As Integer = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            msg += ("Color: " + Pawns(boxenInx).MyColor + newLine)
-            msg += ("Alias: " + Pawns(boxenInx).MyAlias + newLine)
-            msg += ("Pawn Name: " + boxen.Name + newLine)
-            msg += ("Type of Player: " + Pawns(boxenInx).MyTypeOfPlayer + newLine)
-            msg += ("Base Location: " + Pawns(boxenInx).MyBaseLocation + newLine)
-            msg += ("Home Entry Location: " + Pawns(boxenInx).MyHomeEntryLocation + newLine)
-            msg += ("Current Location: " + Pawns(boxenInx).MyCurrentLocation + newLine)
+            infoBox += ("Color: " + Pawns(PawnInx).MyColor + newLine)
+            infoBox += ("Alias: " + Pawns(PawnInx).MyAlias + newLine)
+            infoBox += ("Pawn Name: " + SenderObject.Name + newLine)
+            infoBox += ("Type of Player: " + Pawns(PawnInx).MyTypeOfPlayer + newLine)
+            infoBox += ("Base Location: " + Pawns(PawnInx).MyBaseLocation + newLine)
+            infoBox += ("Home Entry Location: " + Pawns(PawnInx).MyHomeEntryLocation + newLine)
+            infoBox += ("Current Location: " + Pawns(PawnInx).MyCurrentLocation + newLine)
 
-            msg += ("Total in Base: " + CStr(AantalInBase(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total in Field: " + CStr(AantalInVeld(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total at Home: " + CStr(AantalInHome(Pawns(boxenInx).MyColor)) + newLine)
+            infoBox += ("Total in Base: " + CStr(AantalInBase(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total in Field: " + CStr(AantalInVeld(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total at Home: " + CStr(AantalInHome(Pawns(PawnInx).MyColor)) + newLine)
 
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(boxenInx).MyColor Then
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine)
-                If Pawns(boxenInx).CanMoveThisGo Then
-                    msg += ("Can move this turn = Yes" + newLine + newLine)
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine)
+                If Pawns(PawnInx).CanMoveThisGo Then
+                    infoBox += ("Can move this turn = Yes" + newLine + newLine)
                 Else
-                    msg += ("Can move this turn = No" + newLine + newLine)
+                    infoBox += ("Can move this turn = No" + newLine + newLine)
                 End If
             Else
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine + newLine)
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine + newLine)
             End If
-            If Not ii = -1 Then
-                msg += ("Field: " + CStr(Matrixpos(ii).MyTag) + newLine)
+            If Not iMatrix = -1 Then
+                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
 
-                If Matrixpos(ii).VeldType = "HomeEntryPoint" Then
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(ii).MyTag) & newLine
-                ElseIf Matrixpos(ii).VeldType = "StartingPoint" Then
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(ii).MyTag) & newLine
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    msg += ("Veldtype: " + Matrixpos(ii).VeldType + newLine)
+                    infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                msg += ("In use by: " + CStr(Matrixpos(ii).InUseBy))
+                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
             End If
-            MsgBox(msg, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
             Exit Sub
 
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
 
             ' Same selection as Black0: the index is stored and the flag raised, nothing more.
-            Dim boxen = CType(sender, PictureBox)
-            PawnInxClicked = PawnIndex(boxen.Tag)
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
 
         End If
@@ -164,15 +164,15 @@ Partial Public Class Quatevik
     Private Sub Black1_MouseHover(sender As Object, e As EventArgs) Handles Black1.MouseHover
         ' Re-highlights only if the frame was hidden while the pointer stayed over this pawn.
         If focuskader.Visible = False Then
-            Dim boxen = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(boxen)
+            Dim SenderObject = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
 
     Private Sub Black2_MouseEnter(sender As Object, e As EventArgs) Handles Black2.MouseEnter
-        Dim boxen = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(boxen)
+        Dim SenderObject = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     Private Sub Black2_MouseLeave(sender As Object, e As EventArgs) Handles Black2.MouseLeave
@@ -185,53 +185,53 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             Dim newLine As String = vbNewLine
-            Dim boxenInx As Integer
-            Dim boxen = CType(sender, PictureBox)
-            boxenInx = PawnIndex(boxen.Tag)
-            Dim msg As String = "Pawn:" + newLine
-            Dim ii As Integer = MatrixPos4KwadrantMember(Pawns(boxenInx).MyCurrentLocation)
+            Dim PawnInx As Integer
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String = "Pawn:" + newLine
+            Dim iMatrix As Integer = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            msg += ("Color: " + Pawns(boxenInx).MyColor + newLine)
-            msg += ("Alias: " + Pawns(boxenInx).MyAlias + newLine)
-            msg += ("Pawn Name: " + boxen.Name + newLine)
-            msg += ("Type of Player: " + Pawns(boxenInx).MyTypeOfPlayer + newLine)
-            msg += ("Base Location: " + Pawns(boxenInx).MyBaseLocation + newLine)
-            msg += ("Home Entry Location: " + Pawns(boxenInx).MyHomeEntryLocation + newLine)
-            msg += ("Current Location: " + Pawns(boxenInx).MyCurrentLocation + newLine)
+            infoBox += ("Color: " + Pawns(PawnInx).MyColor + newLine)
+            infoBox += ("Alias: " + Pawns(PawnInx).MyAlias + newLine)
+            infoBox += ("Pawn Name: " + SenderObject.Name + newLine)
+            infoBox += ("Type of Player: " + Pawns(PawnInx).MyTypeOfPlayer + newLine)
+            infoBox += ("Base Location: " + Pawns(PawnInx).MyBaseLocation + newLine)
+            infoBox += ("Home Entry Location: " + Pawns(PawnInx).MyHomeEntryLocation + newLine)
+            infoBox += ("Current Location: " + Pawns(PawnInx).MyCurrentLocation + newLine)
 
-            msg += ("Total in Base: " + CStr(AantalInBase(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total in Field: " + CStr(AantalInVeld(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total at Home: " + CStr(AantalInHome(Pawns(boxenInx).MyColor)) + newLine)
+            infoBox += ("Total in Base: " + CStr(AantalInBase(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total in Field: " + CStr(AantalInVeld(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total at Home: " + CStr(AantalInHome(Pawns(PawnInx).MyColor)) + newLine)
 
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(boxenInx).MyColor Then
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine)
-                If Pawns(boxenInx).CanMoveThisGo Then
-                    msg += ("Can move this turn = Yes" + newLine + newLine)
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine)
+                If Pawns(PawnInx).CanMoveThisGo Then
+                    infoBox += ("Can move this turn = Yes" + newLine + newLine)
                 Else
-                    msg += ("Can move this turn = No" + newLine + newLine)
+                    infoBox += ("Can move this turn = No" + newLine + newLine)
                 End If
             Else
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine + newLine)
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine + newLine)
             End If
-            If Not ii = -1 Then
-                msg += ("Field: " + CStr(Matrixpos(ii).MyTag) + newLine)
+            If Not iMatrix = -1 Then
+                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
 
-                If Matrixpos(ii).VeldType = "HomeEntryPoint" Then
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(ii).MyTag) & newLine
-                ElseIf Matrixpos(ii).VeldType = "StartingPoint" Then
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(ii).MyTag) & newLine
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    msg += ("Veldtype: " + Matrixpos(ii).VeldType + newLine)
+                    infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                msg += ("In use by: " + CStr(Matrixpos(ii).InUseBy))
+                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
             End If
-            MsgBox(msg, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
             Exit Sub
 
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
-            Dim boxen = CType(sender, PictureBox)
-            PawnInxClicked = PawnIndex(boxen.Tag)
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
 
         End If
@@ -239,14 +239,14 @@ Partial Public Class Quatevik
 
     Private Sub Black2_MouseHover(sender As Object, e As EventArgs) Handles Black2.MouseHover
         If focuskader.Visible = False Then
-            Dim boxen = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(boxen)
+            Dim SenderObject = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
     Private Sub Black3_MouseEnter(sender As Object, e As EventArgs) Handles Black3.MouseEnter
-        Dim boxen = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(boxen)
+        Dim SenderObject = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     Private Sub Black3_MouseLeave(sender As Object, e As EventArgs) Handles Black3.MouseLeave
@@ -259,54 +259,54 @@ Partial Public Class Quatevik
         If e.Button = MouseButtons.Right And DebugRun Then
 
             Dim newLine As String = vbNewLine
-            Dim boxenInx As Integer
-            Dim boxen = CType(sender, PictureBox)
-            boxenInx = PawnIndex(boxen.Tag)
-            Dim msg As String = "Pawn:" + newLine
-            Dim ii As Integer = MatrixPos4KwadrantMember(Pawns(boxenInx).MyCurrentLocation)
+            Dim PawnInx As Integer
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String = "Pawn:" + newLine
+            Dim iMatrix As Integer = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            msg += ("Color: " + Pawns(boxenInx).MyColor + newLine)
-            msg += ("Alias: " + Pawns(boxenInx).MyAlias + newLine)
-            msg += ("Pawn Name: " + boxen.Name + newLine)
-            msg += ("Type of Player: " + Pawns(boxenInx).MyTypeOfPlayer + newLine)
-            msg += ("Base Location: " + Pawns(boxenInx).MyBaseLocation + newLine)
-            msg += ("Home Entry Location: " + Pawns(boxenInx).MyHomeEntryLocation + newLine)
-            msg += ("Current Location: " + Pawns(boxenInx).MyCurrentLocation + newLine)
+            infoBox += ("Color: " + Pawns(PawnInx).MyColor + newLine)
+            infoBox += ("Alias: " + Pawns(PawnInx).MyAlias + newLine)
+            infoBox += ("Pawn Name: " + SenderObject.Name + newLine)
+            infoBox += ("Type of Player: " + Pawns(PawnInx).MyTypeOfPlayer + newLine)
+            infoBox += ("Base Location: " + Pawns(PawnInx).MyBaseLocation + newLine)
+            infoBox += ("Home Entry Location: " + Pawns(PawnInx).MyHomeEntryLocation + newLine)
+            infoBox += ("Current Location: " + Pawns(PawnInx).MyCurrentLocation + newLine)
 
-            msg += ("Total in Base: " + CStr(AantalInBase(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total in Field: " + CStr(AantalInVeld(Pawns(boxenInx).MyColor)) + newLine)
-            msg += ("Total at Home: " + CStr(AantalInHome(Pawns(boxenInx).MyColor)) + newLine)
+            infoBox += ("Total in Base: " + CStr(AantalInBase(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total in Field: " + CStr(AantalInVeld(Pawns(PawnInx).MyColor)) + newLine)
+            infoBox += ("Total at Home: " + CStr(AantalInHome(Pawns(PawnInx).MyColor)) + newLine)
 
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(boxenInx).MyColor Then
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine)
-                If Pawns(boxenInx).CanMoveThisGo Then
-                    msg += ("Can move this turn = Yes" + newLine + newLine)
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine)
+                If Pawns(PawnInx).CanMoveThisGo Then
+                    infoBox += ("Can move this turn = Yes" + newLine + newLine)
                 Else
-                    msg += ("Can move this turn = No" + newLine + newLine)
+                    infoBox += ("Can move this turn = No" + newLine + newLine)
                 End If
             Else
-                msg += ("Current Distance from Home: " + CStr(Pawns(boxenInx).CurrentDistanceFromHome) + newLine + newLine)
+                infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine + newLine)
             End If
-            If Not ii = -1 Then
-                msg += ("Field: " + CStr(Matrixpos(ii).MyTag) + newLine)
+            If Not iMatrix = -1 Then
+                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
 
-                If Matrixpos(ii).VeldType = "HomeEntryPoint" Then
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(ii).MyTag) & newLine
-                ElseIf Matrixpos(ii).VeldType = "StartingPoint" Then
-                    msg = msg & "Veldtype: " & Matrixpos(ii).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(ii).MyTag) & newLine
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    msg += ("Veldtype: " + Matrixpos(ii).VeldType + newLine)
+                    infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                msg += ("In use by: " + CStr(Matrixpos(ii).InUseBy))
+                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
             End If
-            MsgBox(msg, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
             Exit Sub
 
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
 
-            Dim boxen = CType(sender, PictureBox)
-            PawnInxClicked = PawnIndex(boxen.Tag)
+            Dim SenderObject = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
 
         End If
@@ -315,8 +315,8 @@ Partial Public Class Quatevik
 
     Private Sub Black3_MouseHover(sender As Object, e As EventArgs) Handles Black3.MouseHover
         If focuskader.Visible = False Then
-            Dim boxen = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(boxen)
+            Dim SenderObject = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 

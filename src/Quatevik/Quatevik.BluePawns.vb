@@ -8,59 +8,59 @@ Partial Public Class Quatevik
         ' A right click shows the report only in debug mode. A left click selects the pawn only
         ' while mouse moves are allowed. Any other button, or a disabled mode, does nothing.
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
             ' Each pawn's PictureBox Tag must hold a key that PawnIndex maps to this pawn's slot
             ' in Pawns. An unmapped Tag breaks both the report and the selection.
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
-            Dim PawnTag As String
-            PawnTag = "Pawn:" & vbCrLf
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String
+            infoBox = "Pawn:" & vbCrLf
             Dim iMatrix As Integer
             ' A result of -1 means the location is not a board square, so the square block below
             ' is skipped.
             iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
-            PawnTag &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
-            PawnTag &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
-            PawnTag &= "Pawn Name: " & SenderObj.Name & vbCrLf
-            PawnTag &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
-            PawnTag &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
-            PawnTag &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
-            PawnTag &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
-            PawnTag &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
+            infoBox &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
+            infoBox &= "Pawn Name: " & SenderObject.Name & vbCrLf
+            infoBox &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
+            infoBox &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
+            infoBox &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
+            infoBox &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
+            infoBox &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
             ' The move flag only means something for the player whose turn it is, so it is shown
             ' only for that colour. Both branches end with a blank line before the square details.
             If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
                 If Pawns(PawnInx).CanMoveThisGo Then
-                    PawnTag &= "Can move this turn = Yes" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = Yes" & vbCrLf & vbCrLf
                 Else
-                    PawnTag &= "Can move this turn = No" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = No" & vbCrLf & vbCrLf
                 End If
             Else
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
             End If
             If iMatrix <> -1 Then
-                PawnTag &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
+                infoBox &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
                 ' Home entry and starting squares belong to a colour. That colour is looked up by
                 ' the square's MyTag, so both maps must hold every such tag.
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 Else
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
                 End If
                 ' This is the last line of the report, so it has no trailing line break.
-                PawnTag &= "In use by: " & Matrixpos(iMatrix).InUseBy
+                infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
 
 
             ' The message box is modal, so the game waits until it is closed.
-            MsgBox(PawnTag, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
             ' Store the index before raising PawnSelected, so code that reacts to the flag finds
             ' the matching pawn. Keep this order.
             PawnInxClicked = PawnInx
@@ -73,9 +73,9 @@ Partial Public Class Quatevik
         ' Check again only while the frame is hidden. When it is already shown, the pawn under the
         ' pointer has already been checked.
         If focuskader.Visible = False Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
             ' The hovered PictureBox itself is passed, so one routine serves every pawn.
-            SetSelectPawnToegestaanJN(SenderObj)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -84,8 +84,8 @@ Partial Public Class Quatevik
     ''' Check the pawn as soon as the pointer enters, without waiting for the hover delay.
     ''' </summary>
     Private Sub Blue1_MouseEnter(sender As Object, e As EventArgs) Handles Blue1.MouseEnter
-        Dim SenderObj As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(SenderObj)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>
@@ -100,49 +100,49 @@ Partial Public Class Quatevik
         ' This is the same debug report and selection as Blue0_MouseDown. Change all pawn copies
         ' together, or the report will differ between pawns.
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
-            Dim PawnTag As String
-            PawnTag = "Pawn:" & vbCrLf
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String
+            infoBox = "Pawn:" & vbCrLf
             Dim iMatrix As Integer
             iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
-            PawnTag &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
-            PawnTag &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
-            PawnTag &= "Pawn Name: " & SenderObj.Name & vbCrLf
-            PawnTag &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
-            PawnTag &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
-            PawnTag &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
-            PawnTag &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
-            PawnTag &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
+            infoBox &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
+            infoBox &= "Pawn Name: " & SenderObject.Name & vbCrLf
+            infoBox &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
+            infoBox &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
+            infoBox &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
+            infoBox &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
+            infoBox &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
             If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
                 If Pawns(PawnInx).CanMoveThisGo Then
-                    PawnTag &= "Can move this turn = Yes" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = Yes" & vbCrLf & vbCrLf
                 Else
-                    PawnTag &= "Can move this turn = No" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = No" & vbCrLf & vbCrLf
                 End If
             Else
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
             End If
             If iMatrix <> -1 Then
-                PawnTag &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
+                infoBox &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 Else
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
                 End If
-                PawnTag &= "In use by: " & Matrixpos(iMatrix).InUseBy
+                infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
-            MsgBox(PawnTag, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
             ' The pawn only becomes the chosen one when mouse moves are allowed. A click at any
             ' other time leaves both the index and the flag as they were.
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
             PawnInxClicked = PawnInx
             PawnSelected = True
         End If
@@ -153,8 +153,8 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub Blue1_MouseHover(sender As Object, e As EventArgs) Handles Blue1.MouseHover
         If focuskader.Visible = False Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(SenderObj)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -163,8 +163,8 @@ Partial Public Class Quatevik
     ''' Same enter check as Blue1.
     ''' </summary>
     Private Sub Blue2_MouseEnter(sender As Object, e As EventArgs) Handles Blue2.MouseEnter
-        Dim SenderObj As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(SenderObj)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>
@@ -178,48 +178,48 @@ Partial Public Class Quatevik
     Private Sub Blue2_MouseDown(sender As Object, e As MouseEventArgs) Handles Blue2.MouseDown
         ' This is the same report and selection as Blue0_MouseDown. Keep all copies in step.
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
-            Dim PawnTag As String
-            PawnTag = "Pawn:" & vbCrLf
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String
+            infoBox = "Pawn:" & vbCrLf
             Dim iMatrix As Integer
             iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
-            PawnTag &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
-            PawnTag &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
-            PawnTag &= "Pawn Name: " & SenderObj.Name & vbCrLf
-            PawnTag &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
-            PawnTag &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
-            PawnTag &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
-            PawnTag &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
-            PawnTag &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
+            infoBox &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
+            infoBox &= "Pawn Name: " & SenderObject.Name & vbCrLf
+            infoBox &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
+            infoBox &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
+            infoBox &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
+            infoBox &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
+            infoBox &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
             If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
                 If Pawns(PawnInx).CanMoveThisGo Then
-                    PawnTag &= "Can move this turn = Yes" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = Yes" & vbCrLf & vbCrLf
                 Else
-                    PawnTag &= "Can move this turn = No" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = No" & vbCrLf & vbCrLf
                 End If
             Else
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
             End If
             If iMatrix <> -1 Then
-                PawnTag &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
+                infoBox &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 Else
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
                 End If
-                PawnTag &= "In use by: " & Matrixpos(iMatrix).InUseBy
+                infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
 
-            MsgBox(PawnTag, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
             PawnInxClicked = PawnInx
             PawnSelected = True
         End If
@@ -230,8 +230,8 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub Blue2_MouseHover(sender As Object, e As EventArgs) Handles Blue2.MouseHover
         If focuskader.Visible = False Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(SenderObj)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -240,8 +240,8 @@ Partial Public Class Quatevik
     ''' Same enter check as Blue1.
     ''' </summary>
     Private Sub Blue3_MouseEnter(sender As Object, e As EventArgs) Handles Blue3.MouseEnter
-        Dim SenderObj As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(SenderObj)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>
@@ -254,48 +254,48 @@ Partial Public Class Quatevik
     Private Sub Blue3_MouseDown(sender As Object, e As MouseEventArgs) Handles Blue3.MouseDown
         ' This is the same report and selection as Blue0_MouseDown. Keep all copies in step.
         If e.Button = MouseButtons.Right And DebugRun Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
-            Dim PawnTag As String
-            PawnTag = "Pawn:" & vbCrLf
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
+            Dim infoBox As String
+            infoBox = "Pawn:" & vbCrLf
             Dim iMatrix As Integer
             iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
-            PawnTag &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
-            PawnTag &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
-            PawnTag &= "Pawn Name: " & SenderObj.Name & vbCrLf
-            PawnTag &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
-            PawnTag &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
-            PawnTag &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
-            PawnTag &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
-            PawnTag &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
-            PawnTag &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Color: " & Pawns(PawnInx).MyColor & vbCrLf
+            infoBox &= "Alias: " & Pawns(PawnInx).MyAlias & vbCrLf
+            infoBox &= "Pawn Name: " & SenderObject.Name & vbCrLf
+            infoBox &= "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & vbCrLf
+            infoBox &= "Base Location: " & Pawns(PawnInx).MyBaseLocation & vbCrLf
+            infoBox &= "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & vbCrLf
+            infoBox &= "Current Location: " & Pawns(PawnInx).MyCurrentLocation & vbCrLf
+            infoBox &= "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & vbCrLf
+            infoBox &= "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & vbCrLf
             If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf
                 If Pawns(PawnInx).CanMoveThisGo Then
-                    PawnTag &= "Can move this turn = Yes" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = Yes" & vbCrLf & vbCrLf
                 Else
-                    PawnTag &= "Can move this turn = No" & vbCrLf & vbCrLf
+                    infoBox &= "Can move this turn = No" & vbCrLf & vbCrLf
                 End If
             Else
-                PawnTag &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
+                infoBox &= "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & vbCrLf & vbCrLf
             End If
             If iMatrix <> -1 Then
-                PawnTag &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
+                infoBox &= "Field: " & Matrixpos(iMatrix).MyTag & vbCrLf
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & vbCrLf
                 Else
-                    PawnTag &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
+                    infoBox &= "Veldtype: " & Matrixpos(iMatrix).VeldType & vbCrLf
                 End If
-                PawnTag &= "In use by: " & Matrixpos(iMatrix).InUseBy
+                infoBox &= "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
 
-            MsgBox(PawnTag, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            Dim PawnInx As Integer = PawnIndex(SenderObj.Tag)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            Dim PawnInx As Integer = PawnIndex(SenderObject.Tag)
             PawnInxClicked = PawnInx
             PawnSelected = True
         End If
@@ -306,8 +306,8 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub Blue3_MouseHover(sender As Object, e As EventArgs) Handles Blue3.MouseHover
         If focuskader.Visible = False Then
-            Dim SenderObj As PictureBox = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(SenderObj)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -315,8 +315,8 @@ Partial Public Class Quatevik
     ''' Green pawns use the same enter check as the blue ones.
     ''' </summary>
     Private Sub Green0_MouseEnter(sender As Object, e As EventArgs) Handles Green0.MouseEnter
-        Dim SenderObj As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(SenderObj)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>

@@ -8,72 +8,72 @@ Partial Public Class Quatevik
     ''' change here has to be made in each of them.
     ''' </summary>
     Private Sub Green0_MouseDown(sender As Object, e As MouseEventArgs) Handles Green0.MouseDown
-        Dim MyPawn As Integer
-        Dim PawnPositie As Integer
-        Dim Testboodschap As String
+        Dim PawnInx As Integer
+        Dim iMatrix As Integer
+        Dim infoBox As String
         ' vbNewLine is a carriage return plus line feed, giving one report line per field.
-        Dim enter As String = vbNewLine
+        Dim newLine As String = vbNewLine
         ' A right-click shows this report only in debug mode. Any other button, or a right-click
         ' outside debug mode, falls to the left-click test below and is otherwise ignored.
         If e.Button = MouseButtons.Right And DebugRun = True Then
             ' CType throws if the sender is not a PictureBox. The Tag of this control is the key
             ' PawnIndex resolves into Pawns.
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
-            MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
-            Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
-            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
+            infoBox = "Pawn:" & newLine
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newLine
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newLine
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newLine
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newLine
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newLine
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newLine
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newLine
             ' These three counts are totals for the pawn's colour, not for this single pawn.
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newLine
             ' Only pawns of the current player's colour get the "can move" line. Both branches end
             ' with a blank line, so the field section always starts after one empty line.
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns(MyPawn).CanMoveThisGo = True Then
-                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newLine & newLine
                 Else
-                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                    infoBox = infoBox & "Can move this turn = No" & newLine & newLine
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine & newLine
             End If
             ' A value of -1 means no board field matched the pawn's current location. The field,
             ' type and in-use lines are then left out, and the report ends after the blank line of
             ' the distance block.
-            If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
+            If iMatrix <> -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newLine
                 ' The type names are compared as exact strings. For entry and starting points, the
                 ' owner is found by the field's tag in the matching table. Any other type is shown
                 ' without an owner.
-                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newLine
                 End If
 
                 ' This is the last line of the report, so it gets no trailing newline.
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
             End If
             ' The message box is modal, so this handler does not return until the box is closed.
-            MsgBox(Testboodschap, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
 
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
             ' The index is stored before the flag is raised, so whatever reacts to PawnSelected
             ' finds the pawn that was just clicked. The pawn is looked up by its Tag, not by the
             ' control name.
-            PawnInxClicked = PawnIndex(Kliek.Tag)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
         End If
     End Sub
@@ -83,8 +83,8 @@ Partial Public Class Quatevik
         ' left as it is. Windows Forms raises MouseHover once per entry into the control, not
         ' repeatedly while the pointer rests.
         If focuskader.Visible = False Then
-            Dim kliek As PictureBox = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(kliek)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -93,8 +93,8 @@ Partial Public Class Quatevik
     ''' the hover handler.
     ''' </summary>
     Private Sub Green1_MouseEnter(sender As Object, e As System.EventArgs) Handles Green1.MouseEnter
-        Dim kliek As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(kliek)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>
@@ -109,53 +109,53 @@ Partial Public Class Quatevik
     ''' Same as Green0_MouseDown.
     ''' </summary>
     Private Sub Green1_MouseDown(sender As Object, e As MouseEventArgs) Handles Green1.MouseDown
-        Dim MyPawn As Integer
-        Dim PawnPositie As Integer
-        Dim Testboodschap As String
-        Dim enter As String = vbNewLine
+        Dim PawnInx As Integer
+        Dim iMatrix As Integer
+        Dim infoBox As String
+        Dim newLine As String = vbNewLine
         If e.Button = MouseButtons.Right And DebugRun = True Then
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
-            MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
-            Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
-            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns(MyPawn).CanMoveThisGo = True Then
-                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
+            infoBox = "Pawn:" & newLine
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newLine
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newLine
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newLine
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newLine
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newLine
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newLine
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newLine
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newLine
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newLine & newLine
                 Else
-                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                    infoBox = infoBox & "Can move this turn = No" & newLine & newLine
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine & newLine
             End If
-            If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
-                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
+            If iMatrix <> -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newLine
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newLine
                 End If
 
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
             End If
-            MsgBox(Testboodschap, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
 
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
-            PawnInxClicked = PawnIndex(Kliek.Tag)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
         End If
     End Sub
@@ -165,8 +165,8 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub Green1_MouseHover(sender As Object, e As System.EventArgs) Handles Green1.MouseHover
         If focuskader.Visible = False Then
-            Dim kliek As PictureBox = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(kliek)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -174,8 +174,8 @@ Partial Public Class Quatevik
     ''' Same as Green1_MouseEnter.
     ''' </summary>
     Private Sub Green2_MouseEnter(sender As Object, e As System.EventArgs) Handles Green2.MouseEnter
-        Dim kliek As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(kliek)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>
@@ -189,53 +189,53 @@ Partial Public Class Quatevik
     ''' Same as Green0_MouseDown.
     ''' </summary>
     Private Sub Green2_MouseDown(sender As Object, e As MouseEventArgs) Handles Green2.MouseDown
-        Dim MyPawn As Integer
-        Dim PawnPositie As Integer
-        Dim Testboodschap As String
-        Dim enter As String = vbNewLine
+        Dim PawnInx As Integer
+        Dim iMatrix As Integer
+        Dim infoBox As String
+        Dim newLine As String = vbNewLine
         If e.Button = MouseButtons.Right And DebugRun = True Then
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
-            MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
-            Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
-            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns(MyPawn).CanMoveThisGo = True Then
-                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
+            infoBox = "Pawn:" & newLine
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newLine
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newLine
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newLine
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newLine
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newLine
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newLine
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newLine
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newLine
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newLine & newLine
                 Else
-                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                    infoBox = infoBox & "Can move this turn = No" & newLine & newLine
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine & newLine
             End If
-            If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
-                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
+            If iMatrix <> -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newLine
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newLine
                 End If
 
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
             End If
-            MsgBox(Testboodschap, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
 
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
-            PawnInxClicked = PawnIndex(Kliek.Tag)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
         End If
     End Sub
@@ -245,8 +245,8 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub Green2_MouseHover(sender As Object, e As System.EventArgs) Handles Green2.MouseHover
         If focuskader.Visible = False Then
-            Dim kliek As PictureBox = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(kliek)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -254,8 +254,8 @@ Partial Public Class Quatevik
     ''' Same as Green1_MouseEnter.
     ''' </summary>
     Private Sub Green3_MouseEnter(sender As Object, e As System.EventArgs) Handles Green3.MouseEnter
-        Dim kliek As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(kliek)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>
@@ -269,53 +269,53 @@ Partial Public Class Quatevik
     ''' Same as Green0_MouseDown.
     ''' </summary>
     Private Sub Green3_MouseDown(sender As Object, e As MouseEventArgs) Handles Green3.MouseDown
-        Dim MyPawn As Integer
-        Dim PawnPositie As Integer
-        Dim Testboodschap As String
-        Dim enter As String = vbNewLine
+        Dim PawnInx As Integer
+        Dim iMatrix As Integer
+        Dim infoBox As String
+        Dim newLine As String = vbNewLine
         If e.Button = MouseButtons.Right And DebugRun = True Then
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
-            MyPawn = PawnIndex(Kliek.Tag)
-            PawnPositie = MatrixPos4KwadrantMember(Pawns(MyPawn).MyCurrentLocation)
-            Testboodschap = "Pawn:" & enter
-            Testboodschap = Testboodschap & "Color: " & Pawns(MyPawn).MyColor & enter
-            Testboodschap = Testboodschap & "Alias: " & Pawns(MyPawn).MyAlias & enter
-            Testboodschap = Testboodschap & "Pawn Name: " & Kliek.Name & enter
-            Testboodschap = Testboodschap & "Type of Player: " & Pawns(MyPawn).MyTypeOfPlayer & enter
-            Testboodschap = Testboodschap & "Base Location: " & Pawns(MyPawn).MyBaseLocation & enter
-            Testboodschap = Testboodschap & "Home Entry Location: " & Pawns(MyPawn).MyHomeEntryLocation & enter
-            Testboodschap = Testboodschap & "Current Location: " & Pawns(MyPawn).MyCurrentLocation & enter
-            Testboodschap = Testboodschap & "Total in Base: " & AantalInBase(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total in Field: " & AantalInVeld(Pawns(MyPawn).MyColor) & enter
-            Testboodschap = Testboodschap & "Total at Home: " & AantalInHome(Pawns(MyPawn).MyColor) & enter
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(MyPawn).MyColor Then
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter
-                If Pawns(MyPawn).CanMoveThisGo = True Then
-                    Testboodschap = Testboodschap & "Can move this turn = Yes" & enter & enter
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
+            infoBox = "Pawn:" & newLine
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newLine
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newLine
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newLine
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newLine
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newLine
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newLine
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newLine
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newLine
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newLine
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newLine & newLine
                 Else
-                    Testboodschap = Testboodschap & "Can move this turn = No" & enter & enter
+                    infoBox = infoBox & "Can move this turn = No" & newLine & newLine
                 End If
             Else
-                Testboodschap = Testboodschap & "Current Distance from Home: " & Pawns(MyPawn).CurrentDistanceFromHome & enter & enter
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newLine & newLine
             End If
-            If PawnPositie <> -1 Then
-                Testboodschap = Testboodschap & "Field: " & Matrixpos(PawnPositie).MyTag & enter
-                If Matrixpos(PawnPositie).VeldType = "HomeEntryPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(PawnPositie).MyTag) & enter
-                ElseIf Matrixpos(PawnPositie).VeldType = "StartingPoint" Then
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(PawnPositie).MyTag) & enter
+            If iMatrix <> -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newLine
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newLine
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newLine
                 Else
-                    Testboodschap = Testboodschap & "Veldtype: " & Matrixpos(PawnPositie).VeldType & enter
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newLine
                 End If
 
-                Testboodschap = Testboodschap & "In use by: " & Matrixpos(PawnPositie).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
 
             End If
-            MsgBox(Testboodschap, , "Pawn Information:")
+            MsgBox(infoBox, , "Pawn Information:")
 
         ElseIf e.Button = MouseButtons.Left And ZetMetMuisToegestaan = True Then
-            Dim Kliek As PictureBox = CType(sender, PictureBox)
-            PawnInxClicked = PawnIndex(Kliek.Tag)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            PawnInxClicked = PawnIndex(SenderObject.Tag)
             PawnSelected = True
         End If
     End Sub
@@ -325,8 +325,8 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub Green3_MouseHover(sender As Object, e As System.EventArgs) Handles Green3.MouseHover
         If focuskader.Visible = False Then
-            Dim kliek As PictureBox = CType(sender, PictureBox)
-            SetSelectPawnToegestaanJN(kliek)
+            Dim SenderObject As PictureBox = CType(sender, PictureBox)
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -334,8 +334,8 @@ Partial Public Class Quatevik
     ''' This uses the same selectability check as the green pawns, with the sender as the pawn.
     ''' </summary>
     Private Sub Black0_MouseEnter(sender As Object, e As EventArgs) Handles Black0.MouseEnter
-        Dim kliek As PictureBox = CType(sender, PictureBox)
-        SetSelectPawnToegestaanJN(kliek)
+        Dim SenderObject As PictureBox = CType(sender, PictureBox)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
 
     ''' <summary>

@@ -5,9 +5,9 @@ Partial Public Class Quatevik
     Private Sub Red0_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red0.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
         ' This handler is wired only to Red0, so sender is taken as its PictureBox without a
         ' check.
-        Dim myPawn As PictureBox = sender
+        Dim SenderObject As PictureBox = sender
 
-        SetSelectPawnToegestaanJN(myPawn)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
     Private Sub Red0_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red0.MouseLeave
         ' Leaving the pawn hides the frame, which lets a later hover know the check must be run
@@ -23,80 +23,80 @@ Partial Public Class Quatevik
         ' debug mode, and any other button, falls through both branches and does nothing.
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
 
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             Const newline = vbCrLf
-            Dim info As String
+            Dim infoBox As String
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
+            SenderObject = CType(sender, PictureBox)
             ' The pawn's Tag must hold a value PawnIndex maps to an index into Pawns.
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            PawnInx = PawnIndex(SenderObject.Tag)
 
-            info = "Pawn:" & newline
-            Dim Matrixpawnlocation As Integer
+            infoBox = "Pawn:" & newline
+            Dim iMatrix As Integer
 
             ' -1 means the current location has no matrix entry. In that case the field details at
             ' the end of the message are left out.
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
-            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
-            info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newline
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newline
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newline
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newline
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newline
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newline
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newline
             ' These totals are looked up by this pawn's colour, not by the pawn itself.
-            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newline
             ' Whether the pawn can move this turn is reported only for pawns of the player whose
             ' turn it is. Other pawns show just their distance.
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
-                If Pawns(Pawninx).CanMoveThisGo = True Then
-                    info = info & "Can move this turn = Yes" & newline & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newline & newline
                 Else
-                    info = info & "Can move this turn = No" & newline & newline
+                    infoBox = infoBox & "Can move this turn = No" & newline & newline
                 End If
 
             Else
                 ' The double newline ends the pawn block in both branches, leaving a blank line
                 ' before the field details.
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline & newline
             End If
-            If Not Matrixpawnlocation = -1 Then
-                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
+            If Not iMatrix = -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newline
                 ' Only home entry and starting fields are looked up in their maps, keyed by the
                 ' field tag, so such a tag must be present as a key there.
-                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
-                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newline
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newline
                 Else
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newline
                 End If
 
                 ' This is the last line of the message, so no newline follows it.
-                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
             ' MsgBox is modal, so nothing else on the form reacts until the box is closed.
-            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
 
         ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
             'dan mag gespeeld worden zowel door gebruiker als PC
 
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
             ' The index is stored before PawnSelected is raised. Keep that order so the flag never
             ' goes with the index of an earlier click.
-            PawnInxClicked = Pawninx
+            PawnInxClicked = PawnInx
             PawnSelected = True
         End If
     End Sub
@@ -105,14 +105,14 @@ Partial Public Class Quatevik
         ' the frame is hidden, so a pawn the cursor already sits over gets re-evaluated, and
         ' nothing is repeated while the frame is up.
         If focuskader.Visible = False Then
-            Dim myPawn As PictureBox = sender
-            SetSelectPawnToegestaanJN(myPawn)
+            Dim SenderObject As PictureBox = sender
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
     Private Sub Red1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red1.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
-        Dim myPawn As PictureBox = sender
+        Dim SenderObject As PictureBox = sender
 
-        SetSelectPawnToegestaanJN(myPawn)
+        SetSelectPawnToegestaanJN(SenderObject)
 
     End Sub
     Private Sub Red1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red1.MouseLeave
@@ -123,84 +123,84 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub Red1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red1.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             Const newline = vbCrLf
-            Dim info As String
+            Dim infoBox As String
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
+            SenderObject = CType(sender, PictureBox)
             ' The Tag of Red1 must map through PawnIndex to Red1's own entry in Pawns, or the
             ' details shown belong to another pawn.
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            PawnInx = PawnIndex(SenderObject.Tag)
 
-            info = "Pawn:" & newline
-            Dim Matrixpawnlocation As Integer
+            infoBox = "Pawn:" & newline
+            Dim iMatrix As Integer
 
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
-            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
-            info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
-            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
-                If Pawns(Pawninx).CanMoveThisGo = True Then
-                    info = info & "Can move this turn = Yes" & newline & newline
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newline
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newline
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newline
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newline
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newline
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newline
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newline
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newline & newline
                 Else
-                    info = info & "Can move this turn = No" & newline & newline
+                    infoBox = infoBox & "Can move this turn = No" & newline & newline
                 End If
 
             Else
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline & newline
             End If
-            If Not Matrixpawnlocation = -1 Then
-                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
-                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
-                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+            If Not iMatrix = -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newline
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newline
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newline
                 Else
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newline
                 End If
 
-                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
-            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
 
         ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
             'dan mag gespeeld worden zowel door gebruiker als PC
 
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
             ' Index first, then the flag, as in Red0.
-            PawnInxClicked = Pawninx
+            PawnInxClicked = PawnInx
             PawnSelected = True
         End If
     End Sub
     Private Sub Red1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red1.MouseHover
         ' Re-check only while the frame is hidden, as for Red0.
         If focuskader.Visible = False Then
-            Dim myPawn As PictureBox = sender
-            SetSelectPawnToegestaanJN(myPawn)
+            Dim SenderObject As PictureBox = sender
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
     Private Sub Red2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red2.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
-        Dim myPawn As PictureBox = sender
+        Dim SenderObject As PictureBox = sender
 
-        SetSelectPawnToegestaanJN(myPawn)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
     Private Sub Red2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red2.MouseLeave
         If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
@@ -211,81 +211,81 @@ Partial Public Class Quatevik
     Private Sub Red2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red2.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
 
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             Const newline = vbCrLf
-            Dim info As String
+            Dim infoBox As String
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
+            SenderObject = CType(sender, PictureBox)
             ' The Tag of Red2 must map to Red2's own entry in Pawns.
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            PawnInx = PawnIndex(SenderObject.Tag)
 
-            info = "Pawn:" & newline
-            Dim Matrixpawnlocation As Integer
+            infoBox = "Pawn:" & newline
+            Dim iMatrix As Integer
 
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
-            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
-            info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
-            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
-                If Pawns(Pawninx).CanMoveThisGo = True Then
-                    info = info & "Can move this turn = Yes" & newline & newline
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newline
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newline
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newline
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newline
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newline
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newline
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newline
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newline & newline
                 Else
-                    info = info & "Can move this turn = No" & newline & newline
+                    infoBox = infoBox & "Can move this turn = No" & newline & newline
                 End If
 
             Else
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline & newline
             End If
-            If Not Matrixpawnlocation = -1 Then
-                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
-                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
-                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+            If Not iMatrix = -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newline
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newline
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newline
                 Else
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newline
                 End If
 
-                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
-            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
 
         ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
             'dan mag gespeeld worden zowel door gebruiker als PC
 
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
             ' Index first, then the flag, as in Red0.
-            PawnInxClicked = Pawninx
+            PawnInxClicked = PawnInx
             PawnSelected = True
         End If
     End Sub
     Private Sub Red2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red2.MouseHover
         If focuskader.Visible = False Then
-            Dim myPawn As PictureBox = sender
-            SetSelectPawnToegestaanJN(myPawn)
+            Dim SenderObject As PictureBox = sender
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
     Private Sub Red3_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red3.MouseEnter 'overload handles is attached to windwos forms 'designer ge-maked in Designer.vb file
-        Dim myPawn As PictureBox = sender
+        Dim SenderObject As PictureBox = sender
 
-        SetSelectPawnToegestaanJN(myPawn)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
     Private Sub Red3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red3.MouseLeave
         If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
@@ -296,75 +296,75 @@ Partial Public Class Quatevik
     Private Sub Red3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Red3.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Right And Init.DebugRun = True Then
 
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             Const newline = vbCrLf
-            Dim info As String
+            Dim infoBox As String
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
+            SenderObject = CType(sender, PictureBox)
             ' The Tag of Red3 must map to Red3's own entry in Pawns.
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            PawnInx = PawnIndex(SenderObject.Tag)
 
-            info = "Pawn:" & newline
-            Dim Matrixpawnlocation As Integer
+            infoBox = "Pawn:" & newline
+            Dim iMatrix As Integer
 
-            Matrixpawnlocation = MatrixPos4KwadrantMember(Pawns(Pawninx).MyCurrentLocation)
+            iMatrix = MatrixPos4KwadrantMember(Pawns(PawnInx).MyCurrentLocation)
 
-            info = info & "Color: " & Pawns(Pawninx).MyColor & newline
-            info = info & "Alias: " & Pawns(Pawninx).MyAlias & newline
-            info = info & "Pawn Name: " & HndlPawn.Name & newline
-            info = info & "Type of Player: " & Pawns(Pawninx).MyTypeOfPlayer & newline
-            info = info & "Base Location: " & Pawns(Pawninx).MyBaseLocation & newline
-            info = info & "Home Entry Location: " & Pawns(Pawninx).MyHomeEntryLocation & newline
-            info = info & "Current Location: " & Pawns(Pawninx).MyCurrentLocation & newline
-            info = info & "Total in Base: " & AantalInBase(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total in Field: " & AantalInVeld(Pawns(Pawninx).MyColor) & newline
-            info = info & "Total at Home: " & AantalInHome(Pawns(Pawninx).MyColor) & newline
-            If PlayerSequence(CurrentPlayer).MyColor = Pawns(Pawninx).MyColor Then
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline
-                If Pawns(Pawninx).CanMoveThisGo = True Then
-                    info = info & "Can move this turn = Yes" & newline & newline
+            infoBox = infoBox & "Color: " & Pawns(PawnInx).MyColor & newline
+            infoBox = infoBox & "Alias: " & Pawns(PawnInx).MyAlias & newline
+            infoBox = infoBox & "Pawn Name: " & SenderObject.Name & newline
+            infoBox = infoBox & "Type of Player: " & Pawns(PawnInx).MyTypeOfPlayer & newline
+            infoBox = infoBox & "Base Location: " & Pawns(PawnInx).MyBaseLocation & newline
+            infoBox = infoBox & "Home Entry Location: " & Pawns(PawnInx).MyHomeEntryLocation & newline
+            infoBox = infoBox & "Current Location: " & Pawns(PawnInx).MyCurrentLocation & newline
+            infoBox = infoBox & "Total in Base: " & AantalInBase(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total in Field: " & AantalInVeld(Pawns(PawnInx).MyColor) & newline
+            infoBox = infoBox & "Total at Home: " & AantalInHome(Pawns(PawnInx).MyColor) & newline
+            If PlayerSequence(CurrentPlayer).MyColor = Pawns(PawnInx).MyColor Then
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline
+                If Pawns(PawnInx).CanMoveThisGo = True Then
+                    infoBox = infoBox & "Can move this turn = Yes" & newline & newline
                 Else
-                    info = info & "Can move this turn = No" & newline & newline
+                    infoBox = infoBox & "Can move this turn = No" & newline & newline
                 End If
 
             Else
-                info = info & "Current Distance from Home: " & Pawns(Pawninx).CurrentDistanceFromHome & newline & newline
+                infoBox = infoBox & "Current Distance from Home: " & Pawns(PawnInx).CurrentDistanceFromHome & newline & newline
             End If
-            If Not Matrixpawnlocation = -1 Then
-                info = info & "Field: " & Matrixpos(Matrixpawnlocation).MyTag & newline
-                If Matrixpos(Matrixpawnlocation).VeldType = "HomeEntryPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
-                ElseIf Matrixpos(Matrixpawnlocation).VeldType = "StartingPoint" Then
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(Matrixpawnlocation).MyTag) & newline
+            If Not iMatrix = -1 Then
+                infoBox = infoBox & "Field: " & Matrixpos(iMatrix).MyTag & newline
+                If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2HomePoints.item(Matrixpos(iMatrix).MyTag) & newline
+                ElseIf Matrixpos(iMatrix).VeldType = "StartingPoint" Then
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & MatrixPos2StartingPoints.item(Matrixpos(iMatrix).MyTag) & newline
                 Else
-                    info = info & "Veldtype: " & Matrixpos(Matrixpawnlocation).VeldType & newline
+                    infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & newline
                 End If
 
-                info = info & "In use by: " & Matrixpos(Matrixpawnlocation).InUseBy
+                infoBox = infoBox & "In use by: " & Matrixpos(iMatrix).InUseBy
             End If
-            MsgBox(info, MsgBoxStyle.OkOnly, "Pawn Information:")
+            MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
 
         ElseIf e.Button = System.Windows.Forms.MouseButtons.Left And ZetMetMuisToegestaan = True Then
             'dan mag gespeeld worden zowel door gebruiker als PC
 
-            Dim HndlPawn As PictureBox
-            Dim Pawninx As Integer
+            Dim SenderObject As PictureBox
+            Dim PawnInx As Integer
 
             'bepaal welke pawn er wordt aangeklikt
-            HndlPawn = CType(sender, PictureBox)
-            Pawninx = PawnIndex(HndlPawn.Tag)
+            SenderObject = CType(sender, PictureBox)
+            PawnInx = PawnIndex(SenderObject.Tag)
             ' Index first, then the flag, as in Red0.
-            PawnInxClicked = Pawninx
+            PawnInxClicked = PawnInx
             PawnSelected = True
         End If
     End Sub
     Private Sub Red3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Red3.MouseHover
         If focuskader.Visible = False Then
-            Dim myPawn As PictureBox = sender
-            SetSelectPawnToegestaanJN(myPawn)
+            Dim SenderObject As PictureBox = sender
+            SetSelectPawnToegestaanJN(SenderObject)
         End If
     End Sub
 
@@ -373,9 +373,9 @@ Partial Public Class Quatevik
     ''' PictureBox itself.
     ''' </summary>
     Private Sub Blue0_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Blue0.MouseEnter 'overload handles is attached to windows forms 'designer ge-maked in Designer.vb file
-        Dim myPawn As PictureBox = sender
+        Dim SenderObject As PictureBox = sender
 
-        SetSelectPawnToegestaanJN(myPawn)
+        SetSelectPawnToegestaanJN(SenderObject)
     End Sub
     Private Sub Blue0_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Blue0.MouseLeave
         ' Hiding the frame here lets a later hover on any pawn run the check again.
