@@ -135,15 +135,15 @@ Partial Public Class Quatevik
             Voice = txt_voice.Text
 
             'check that voice exists in system
-            Dim Y As Boolean = False
+            Dim VoiceFound As Boolean = False
             For Each myTaal As TaalRecord In Talen
                 If myTaal.Voice = Voice Then
-                    Y = True
+                    VoiceFound = True
                     Exit For
                 End If
             Next
             ' On an unknown voice nothing is saved and SetSound is not called.
-            If Y = False Then
+            If VoiceFound = False Then
                 MsgBox(Voice & " is not a Voice on this system, cannot switch on Speech.")
                 Exit Sub
             End If
@@ -277,10 +277,10 @@ Partial Public Class Quatevik
         ' the pawn in Pawns.
         Dim mypawn As PictureBox = TryCast(Me.Controls(Matrixpos(iMatrixpos).InUseBy), PictureBox)
         Dim pawnID As Integer = PawnIndex(Matrixpos(iMatrixpos).InUseBy)
-        Dim [mybase] As PictureBox = TryCast(Me.Controls(Pawns(pawnID).MyBaseLocation), PictureBox)
+        Dim BaseField As PictureBox = TryCast(Me.Controls(Pawns(pawnID).MyBaseLocation), PictureBox)
         mypawn.BringToFront()
         Call Shoot(mypawn)
-        Call MovePawnFromA2B(mypawn, [mybase])
+        Call MovePawnFromA2B(mypawn, BaseField)
     End Sub
 
     Private Function PlayerSelectPawn2Move(ByRef Oog As String) As Integer
@@ -317,18 +317,18 @@ Partial Public Class Quatevik
                         txt_dice_instruction.Text = Get_Message("LDO-00016", PlayerSequence(CurrentPlayer).myAlias, "", "", "", "")
                         txt_dice_result.Text = ""
                         If DebugRun Then WriteLog("[PlayerSelectPawn2Move] starting loop to choose a pawn")
-                        Dim t1 As DateTime = DateTime.Now
+                        Dim WaitStart As DateTime = DateTime.Now
                         Dim t2 As DateTime = DateTime.Now
-                        Dim t3 As TimeSpan = DateTime.Parse(DateTime.Now).Subtract(t1)
+                        Dim Waited As TimeSpan = DateTime.Parse(DateTime.Now).Subtract(WaitStart)
                         ' Busy-waits until the pawn click handler sets PawnSelected, pumping
                         ' messages with DoEvents so clicks still arrive. There is no timeout; the
                         ' loop only changes the prompt.
                         Do Until PawnSelected = True
-                            t3 = DateTime.Now.Subtract(t1)
+                            Waited = DateTime.Now.Subtract(WaitStart)
                             ' Minutes is the minute component, not the total. At 2:59 elapsed it
                             ' is 2, so the new prompt first appears at 3:00, and it drops back to
                             ' 0 after a full hour.
-                            If t3.Minutes > 2 Then
+                            If Waited.Minutes > 2 Then
                                 ' no activity, after an idle for two minutes ask for repaint
                                 txt_dice_instruction.Text = Get_Message("LDO-00017", PlayerSequence(CurrentPlayer).myAlias, "", "", "", "")
                             End If
