@@ -17,8 +17,8 @@ Partial Public Class Quatevik
 
         Try
 
-            Dim myPawnID As Integer = -1
-            Dim bronpos As Integer = -1
+            Dim BronPos As Integer = -1
+            Dim BronPawn As Integer = -1
             Dim bronVinden As Boolean = False
             Dim bron As String = ""
             Dim kleur As String = Init.PlayerSequence(Init.CurrentPlayer).MyColor
@@ -34,15 +34,15 @@ Partial Public Class Quatevik
                 ' The pawn's Tag matches the InUseBy name of the board square it stands on.
                 ' Squares 0 to 39 are the shared track.
                 If Init.Matrixpos(i).InUseBy = p.Tag Then
-                    myPawnID = i
+                    BronPos = i
                     Exit For
                 End If
             Next
 
             ' A pawn that is not on the track is looked for only in the current player's own home.
             ' A pawn in another colour's home ends as "None" and is refused.
-            If myPawnID >= 0 Then
-                myPawn = Init.Matrixpos(myPawnID).InUseBy
+            If BronPos >= 0 Then
+                myPawn = Init.Matrixpos(BronPos).InUseBy
 
             Else
                 'During the start of the game, pawns are almost always not on the matrix ...
@@ -85,11 +85,11 @@ Partial Public Class Quatevik
                 Init.ZetMetMuisToegestaan = False
                 Exit Sub
             End If
-            bronpos = PawnIndex(myPawn)
+            BronPawn = PawnIndex(myPawn)
 
             ' Whether the pawn may move comes from the Pawns entry for that name, not from the
             ' colour check above.
-            If Init.Pawns(bronpos).CanMoveThisGo = BrnJaNee Then
+            If Init.Pawns(BronPawn).CanMoveThisGo = BrnJaNee Then
                 Me.Cursor = Init.AanWijzer
                 focuskader.Parent = p
                 focuskader.Top = 0
