@@ -337,7 +337,7 @@ Partial Public Class Quatevik
 
     End Sub
 
-    Private Sub grp_history_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles grp_speech.MouseEnter
+    Private Sub grp_speech_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles grp_speech.MouseEnter
         Me.Cursor = Cursors.Default
 
     End Sub
