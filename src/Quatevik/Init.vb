@@ -231,7 +231,7 @@ Module Init
             Init.Voice = My.Settings.Voice
             Dim VoiceFound As Boolean = False
 
-            Dim CurrentCurrentCultureName As String = System.Globalization.CultureInfo.CurrentCulture.Name
+            Dim CurrentCultureName As String = System.Globalization.CultureInfo.CurrentCulture.Name
 
             ' Nothing = "" is True in Visual Basic, so either test alone also catches a missing
             ' voice.
@@ -240,7 +240,7 @@ Module Init
                 For Each tr As Init.TaalRecord In Init.Talen
                     ' Exact match on the full culture name, for example "en-US". Only the first
                     ' two letters ("en") are stored as Culture.
-                    If tr.Culture = CurrentCurrentCultureName Then
+                    If tr.Culture = CurrentCultureName Then
                         Init.Voice = tr.Voice
                         My.Settings.Voice = Init.Voice
                         My.Settings.Culture = Microsoft.VisualBasic.Left(tr.Culture, 2)
@@ -293,7 +293,7 @@ Module Init
                 ' No voices are listed at all, so speech stays off and only the language is set.
                 If TestCount = 0 Then
                     'voice and culture are not found on system, revert to English and disable speech voice
-                    If My.Settings.Culture = "" Then My.Settings.Culture = Microsoft.VisualBasic.Left(CurrentCurrentCultureName, 2)
+                    If My.Settings.Culture = "" Then My.Settings.Culture = Microsoft.VisualBasic.Left(CurrentCultureName, 2)
                     SetSound("Off")
                     Quatevik.txt_voice.Text = frmTalen.Get_Message("LDO-00038", "", "", "", "", "")
                     Quatevik.setLanguage() 'reverts to English 
@@ -302,7 +302,7 @@ Module Init
                     If My.Settings.Culture = "" Then
                         ' Takes the first two letters of the current culture name, for example
                         ' "de-DE" becomes "de".
-                        My.Settings.Culture = Microsoft.VisualBasic.Left(CurrentCurrentCultureName, 2)
+                        My.Settings.Culture = Microsoft.VisualBasic.Left(CurrentCultureName, 2)
                         Init.Voice = ""
                         ' Clearing and saving the voice means the next start takes the branch with
                         ' an empty voice and a saved culture.
