@@ -149,7 +149,7 @@ Public Class FrmOptions
         ' Becomes True only when the saved culture has a known voice, and it decides whether the
         ' sound controls are usable. A culture outside these six leaves every radio unchecked and
         ' the controls disabled.
-        Dim TempVoice As Boolean = False
+        Dim VoiceFound As Boolean = False
         Select Case My.Settings.Culture
             Case "nl"
                 ' IsValidVoice returns False for the placeholder unless a voice carries that exact
@@ -157,7 +157,7 @@ Public Class FrmOptions
                 If IsValidVoice(cmb_nl.Text) Then rb_nl.Enabled = True
                 If IsValidVoice(Quatevik.txt_voice.Text) Then
                     rb_nl.Checked = True
-                    TempVoice = True
+                    VoiceFound = True
                     rb_msg_nl.Checked = True
                 Else
                     rb_nl.Checked = False
@@ -169,7 +169,7 @@ Public Class FrmOptions
                 If IsValidVoice(cmb_en.Text) Then rb_en.Enabled = True
                 If IsValidVoice(Quatevik.txt_voice.Text) Then
                     rb_en.Checked = True
-                    TempVoice = True
+                    VoiceFound = True
                     rb_msg_en.Checked = True
                 Else
                     rb_en.Checked = False
@@ -179,7 +179,7 @@ Public Class FrmOptions
                 If IsValidVoice(cmb_fr.Text) Then rb_fr.Enabled = True
                 If IsValidVoice(Quatevik.txt_voice.Text) Then
                     rb_fr.Checked = True
-                    TempVoice = True
+                    VoiceFound = True
                     rb_msg_fr.Checked = True
                 Else
                     rb_fr.Checked = False
@@ -189,7 +189,7 @@ Public Class FrmOptions
                 If IsValidVoice(cmb_de.Text) Then rb_de.Enabled = True
                 If IsValidVoice(Quatevik.txt_voice.Text) Then
                     rb_de.Checked = True
-                    TempVoice = True
+                    VoiceFound = True
                     rb_msg_de.Checked = True
                 Else
                     rb_de.Checked = False
@@ -199,7 +199,7 @@ Public Class FrmOptions
                 If IsValidVoice(cmb_es.Text) Then rb_es.Enabled = True
                 If IsValidVoice(Quatevik.txt_voice.Text) Then
                     rb_es.Checked = True
-                    TempVoice = True
+                    VoiceFound = True
                     rb_msg_es.Checked = True
                 Else
                     rb_es.Checked = False
@@ -209,14 +209,14 @@ Public Class FrmOptions
                 If IsValidVoice(cmb_el.Text) Then rb_el.Enabled = True
                 If IsValidVoice(Quatevik.txt_voice.Text) Then
                     rb_el.Checked = True
-                    TempVoice = True
+                    VoiceFound = True
                     rb_msg_el.Checked = True
                 Else
                     rb_el.Checked = False
                     rb_off.Checked = True
                 End If
         End Select
-        If TempVoice Then
+        If VoiceFound Then
             grp_controls.Enabled = True
         Else
             grp_controls.Enabled = False
