@@ -92,41 +92,39 @@ Partial Public Class Quatevik
 
         ' The menu belongs to pb_menu, not to a menu bar.
         pb_menu.ContextMenu = Menu
-        Dim Item1 As New MenuItem
-        Dim Item2 As New MenuItem
-        Dim Item3 As New MenuItem
-        Dim Item4 As New MenuItem
-        Dim Item5 As New MenuItem
-        Dim Item6 As New MenuItem
-        Dim Item7 As New MenuItem
-        Dim Item8 As New MenuItem
+        Dim ItemNewGame As New MenuItem
+        Dim ItemCloseMenu As New MenuItem
+        Dim ItemSeparator1 As New MenuItem
+        Dim ItemSeparator2 As New MenuItem
+        Dim ItemAbout As New MenuItem
+        Dim ItemHelp As New MenuItem
+        Dim ItemOptions As New MenuItem
+        Dim ItemExit As New MenuItem
 
-        Item1.Text = "&Set up New Game..."
-        Item2.Text = "&Close() Menu"
-        Item3.Text = "-"
-        Item4.Text = "-"
-        Item7.Text = "&Options.."
-        Item6.Text = "&Help (F1)"
-        Item5.Text = "&About Quatevik"
-        Item8.Text = "&Exit Game"
+        ItemNewGame.Text = "&Set up New Game..."
+        ItemCloseMenu.Text = "&Close() Menu"
+        ItemSeparator1.Text = "-"
+        ItemSeparator2.Text = "-"
+        ItemOptions.Text = "&Options.."
+        ItemHelp.Text = "&Help (F1)"
+        ItemAbout.Text = "&About Quatevik"
+        ItemExit.Text = "&Exit Game"
 
-        ' The display order differs from the numbering: items 3 and 4 are the separators, and
-        ' Options, Help and About come before Exit.
-        Menu.MenuItems.Add(Item1)
-        Menu.MenuItems.Add(Item2)
-        Menu.MenuItems.Add(Item3)
-        Menu.MenuItems.Add(Item7)
-        Menu.MenuItems.Add(Item6)
-        Menu.MenuItems.Add(Item5)
-        Menu.MenuItems.Add(Item4)
-        Menu.MenuItems.Add(Item8)
-        AddHandler Item1.Click, AddressOf mnuItemNewGame_click
+        Menu.MenuItems.Add(ItemNewGame)
+        Menu.MenuItems.Add(ItemCloseMenu)
+        Menu.MenuItems.Add(ItemSeparator1)
+        Menu.MenuItems.Add(ItemOptions)
+        Menu.MenuItems.Add(ItemHelp)
+        Menu.MenuItems.Add(ItemAbout)
+        Menu.MenuItems.Add(ItemSeparator2)
+        Menu.MenuItems.Add(ItemExit)
+        AddHandler ItemNewGame.Click, AddressOf mnuItemNewGame_click
         ' The handler is empty; the menu closes on any click by itself.
-        AddHandler Item2.Click, AddressOf mnuItemCloseMenu_Click
-        AddHandler Item8.Click, AddressOf mnuItemExit_Click
-        AddHandler Item5.Click, AddressOf mnuAbout_Click
-        AddHandler Item7.Click, AddressOf mnuOptions_Click
-        AddHandler Item6.Click, AddressOf mnuHelp_Click
+        AddHandler ItemCloseMenu.Click, AddressOf mnuItemCloseMenu_Click
+        AddHandler ItemExit.Click, AddressOf mnuItemExit_Click
+        AddHandler ItemAbout.Click, AddressOf mnuAbout_Click
+        AddHandler ItemOptions.Click, AddressOf mnuOptions_Click
+        AddHandler ItemHelp.Click, AddressOf mnuHelp_Click
 
         ' Cleared only at the end, so that later setFlag calls update the speech controls.
         FormisLoading = False
