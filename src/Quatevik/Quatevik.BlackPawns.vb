@@ -42,7 +42,7 @@ Partial Public Class Quatevik
             ' -1 means the current location matched no matrix field. The field section is then
             ' skipped and the message ends with the blank line written after the distance.
             If Not iMatrix = -1 Then
-                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
+                infoBox += ("Field: " + Matrixpos(iMatrix).MyTag + newLine)
 
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
                     ' & is used here because the lookup result is not passed through CStr. &
@@ -55,7 +55,7 @@ Partial Public Class Quatevik
                     infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
+                infoBox += ("In use by: " + Matrixpos(iMatrix).InUseBy)
             End If
             ' MsgBox is modal, so this handler does not return until OK is pressed.
             MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
@@ -135,7 +135,7 @@ Partial Public Class Quatevik
                 infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine + newLine)
             End If
             If Not iMatrix = -1 Then
-                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
+                infoBox += ("Field: " + Matrixpos(iMatrix).MyTag + newLine)
 
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
                     infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(iMatrix).MyTag) & newLine
@@ -145,7 +145,7 @@ Partial Public Class Quatevik
                     infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
+                infoBox += ("In use by: " + Matrixpos(iMatrix).InUseBy)
             End If
             MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
             Exit Sub
@@ -214,7 +214,7 @@ Partial Public Class Quatevik
                 infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine + newLine)
             End If
             If Not iMatrix = -1 Then
-                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
+                infoBox += ("Field: " + Matrixpos(iMatrix).MyTag + newLine)
 
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
                     infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(iMatrix).MyTag) & newLine
@@ -224,7 +224,7 @@ Partial Public Class Quatevik
                     infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
+                infoBox += ("In use by: " + Matrixpos(iMatrix).InUseBy)
             End If
             MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
             Exit Sub
@@ -288,7 +288,7 @@ Partial Public Class Quatevik
                 infoBox += ("Current Distance from Home: " + CStr(Pawns(PawnInx).CurrentDistanceFromHome) + newLine + newLine)
             End If
             If Not iMatrix = -1 Then
-                infoBox += ("Field: " + CStr(Matrixpos(iMatrix).MyTag) + newLine)
+                infoBox += ("Field: " + Matrixpos(iMatrix).MyTag + newLine)
 
                 If Matrixpos(iMatrix).VeldType = "HomeEntryPoint" Then
                     infoBox = infoBox & "Veldtype: " & Matrixpos(iMatrix).VeldType & " for " & Matrixpos2HomePoints.Item(Matrixpos(iMatrix).MyTag) & newLine
@@ -298,7 +298,7 @@ Partial Public Class Quatevik
                     infoBox += ("Veldtype: " + Matrixpos(iMatrix).VeldType + newLine)
                 End If
 
-                infoBox += ("In use by: " + CStr(Matrixpos(iMatrix).InUseBy))
+                infoBox += ("In use by: " + Matrixpos(iMatrix).InUseBy)
             End If
             MsgBox(infoBox, MsgBoxStyle.OkOnly, "Pawn Information:")
             Exit Sub

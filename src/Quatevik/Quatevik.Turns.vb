@@ -160,7 +160,7 @@ Partial Public Class Quatevik
     End Sub
 
     Private Sub BepalenVolgorde(ByRef Oog As String)
-        Show_Message("LDO-00014", PlayerSequence(CurrentPlayer).myAlias, CStr(Oog), "", "", "")
+        Show_Message("LDO-00014", PlayerSequence(CurrentPlayer).myAlias, Oog, "", "", "")
         ' The first throw is read from the last character of the result text, so the message that
         ' fills txt_dice_result must end with the pip digit. For example, "... threw 5" gives "5".
         PlayerSequence(CurrentPlayer).FirstDiceThrow = Microsoft.VisualBasic.Right(txt_dice_result.Text, 1)
