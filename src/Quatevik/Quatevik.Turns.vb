@@ -318,8 +318,7 @@ Partial Public Class Quatevik
                         txt_dice_result.Text = ""
                         If DebugRun Then WriteLog("[PlayerSelectPawn2Move] starting loop to choose a pawn")
                         Dim WaitStart As DateTime = DateTime.Now
-                        Dim t2 As DateTime = DateTime.Now
-                        Dim Waited As TimeSpan = DateTime.Parse(DateTime.Now).Subtract(WaitStart)
+                        Dim Waited As TimeSpan = DateTime.Now.Subtract(WaitStart)
                         ' Busy-waits until the pawn click handler sets PawnSelected, pumping
                         ' messages with DoEvents so clicks still arrive. There is no timeout; the
                         ' loop only changes the prompt.
