@@ -236,8 +236,7 @@ Partial Public Class Quatevik
         '  3. Does this location have a pawn in place
         '      A. if so: kill that pawn
         '      b. if not, move the pawn to that place
-        Dim Ldebug As Boolean = Init.DebugRun
-        If Ldebug Then WriteLog("[doCompulsoryMove] afhandelen Compulsory Move ")
+        If Init.DebugRun Then WriteLog("[doCompulsoryMove] afhandelen Compulsory Move ")
         Try
             Bron = Init.StartingPoints(Init.PlayerSequence(Init.CurrentPlayer).MyColor)
             BronPos = MatrixPos4KwadrantMember(Bron)
@@ -248,12 +247,10 @@ Partial Public Class Quatevik
             bestemmingPicBox = CType(Controls(Bestemming), PictureBox)
             ' BronPos now refers to the destination square.
             BronPos = MatrixPos4KwadrantMember(Bestemming)
-            Dim Ldebug2 As Boolean = Init.DebugRun
-            If Ldebug2 Then WriteLog("[doCompulsoryMove] Compulsory Move: Next point to go " & Bestemming)
+            If Init.DebugRun Then WriteLog("[doCompulsoryMove] Compulsory Move: Next point to go " & Bestemming)
 
             If Init.Matrixpos(BronPos).InUseBy <> "None" Then
-                Dim Ldebug3 As Boolean = Init.DebugRun
-                If Ldebug3 Then WriteLog("[doCompulsoryMove] Compulsory Move: In use by " & Init.Matrixpos(BronPos).InUseBy)
+                If Init.DebugRun Then WriteLog("[doCompulsoryMove] Compulsory Move: In use by " & Init.Matrixpos(BronPos).InUseBy)
 
                 ' Shoot reads ShootingPawn to know where the bullet starts. It must be set before
                 ' StrikePawn.
@@ -264,22 +261,17 @@ Partial Public Class Quatevik
                 Call MovePawnFromA2B(BronPicBox, bestemmingPicBox)
 
             Else
-                Dim Ldebug4 As Boolean = Init.DebugRun
-                If Ldebug4 Then WriteLog("[doCompulsoryMove] Compulsory Move: Next Point is vrij ")
+                If Init.DebugRun Then WriteLog("[doCompulsoryMove] Compulsory Move: Next Point is vrij ")
                 If Not IsNothing(BronPicBox) Then
-                    Dim Ldebug5 As Boolean = Init.DebugRun
-                    If Ldebug5 Then WriteLog("[doCompulsoryMove] Bron=" & BronPicBox.Name)
+                    If Init.DebugRun Then WriteLog("[doCompulsoryMove] Bron=" & BronPicBox.Name)
                 Else
-                    Dim Ldebug6 As Boolean = Init.DebugRun
-                    If Ldebug6 Then WriteLog("[doCompulsoryMove] Bron= Nothing")
+                    If Init.DebugRun Then WriteLog("[doCompulsoryMove] Bron= Nothing")
                 End If
 
                 If Not IsNothing(bestemmingPicBox) Then
-                    Dim Ldebug7 As Boolean = Init.DebugRun
-                    If Ldebug7 Then WriteLog("[doCompulsoryMove] Bestemming=" & bestemmingPicBox.Name)
+                    If Init.DebugRun Then WriteLog("[doCompulsoryMove] Bestemming=" & bestemmingPicBox.Name)
                 Else
-                    Dim Ldebug8 As Boolean = Init.DebugRun
-                    If Ldebug8 Then WriteLog("[doCompulsoryMove] Bestemming= Nothing")
+                    If Init.DebugRun Then WriteLog("[doCompulsoryMove] Bestemming= Nothing")
                 End If
 
                 BronPicBox.BringToFront()
@@ -314,8 +306,7 @@ Partial Public Class Quatevik
 
         Catch ex As Exception
 
-            Dim Ldebug9 As Boolean = Init.DebugRun
-            If Ldebug9 Then WriteLog("[doCompulsoryMove] error: " & ex.Message)
+            If Init.DebugRun Then WriteLog("[doCompulsoryMove] error: " & ex.Message)
             MsgBox("[doCompulsoryMove] error: " & ex.Message)
 
         End Try
