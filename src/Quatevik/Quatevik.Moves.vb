@@ -335,10 +335,8 @@ Partial Public Class Quatevik
 
     Private Sub Quatevik_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
-        Dim L_e As System.Windows.Forms.KeyEventArgs = Nothing
-
         ' The help handler gets Nothing as its event arguments.
-        If e.KeyCode = Keys.F1 Then Call mnuHelp_Click(Me, L_e)
+        If e.KeyCode = Keys.F1 Then Call mnuHelp_Click(Me, Nothing)
 
 
     End Sub
