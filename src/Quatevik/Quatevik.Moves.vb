@@ -19,8 +19,6 @@ Partial Public Class Quatevik
 
             Dim BronPos As Integer = -1
             Dim BronPawn As Integer = -1
-            Dim bronVinden As Boolean = False
-            Dim bron As String = ""
             Dim kleur As String = Init.PlayerSequence(Init.CurrentPlayer).MyColor
             Dim myPawn As String = ""
 
