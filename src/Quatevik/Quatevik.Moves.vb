@@ -12,8 +12,6 @@ Partial Public Class Quatevik
     ''' </summary>
     Private Sub SetSelectPawnToegestaanJN(ByVal p As PictureBox)
 
-        Dim BrnJaNee = True
-
 
         Try
 
@@ -87,7 +85,7 @@ Partial Public Class Quatevik
 
             ' Whether the pawn may move comes from the Pawns entry for that name, not from the
             ' colour check above.
-            If Init.Pawns(BronPawn).CanMoveThisGo = BrnJaNee Then
+            If Init.Pawns(BronPawn).CanMoveThisGo Then
                 Me.Cursor = Init.AanWijzer
                 focuskader.Parent = p
                 focuskader.Top = 0
