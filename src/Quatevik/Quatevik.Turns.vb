@@ -503,10 +503,7 @@ Partial Public Class Quatevik
         If DebugRun Then WriteLog("LooseThisTurn] " & PlayerSequence(CurrentPlayer).myAlias _
                                   & ":no pawns can move " & Oog & " places")
         Show_Message("LDO-00023", PlayerSequence(CurrentPlayer).myAlias, Oog, "", "", "")
-        Dim x As Integer = CInt(Oog)
-        Dim CP As Integer = NextPlayer(x)
-        Oog = CStr(x)
-        CurrentPlayer = CP
+        CurrentPlayer = NextPlayer(CInt(Oog))
         If AllPlayersFinisished = True Then
             Exit Sub
         End If
