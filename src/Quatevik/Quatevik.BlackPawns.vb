@@ -94,9 +94,8 @@ Partial Public Class Quatevik
     End Sub
 
     Private Sub Black1_MouseLeave(sender As Object, e As EventArgs) Handles Black1.MouseLeave
-        ' 0 converts to False, hiding the frame when the pointer leaves the pawn and letting
-        ' MouseHover highlight again.
-        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = 0
+        ' Hiding the frame when the pointer leaves the pawn lets MouseHover highlight again.
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
 
@@ -176,7 +175,7 @@ Partial Public Class Quatevik
     End Sub
 
     Private Sub Black2_MouseLeave(sender As Object, e As EventArgs) Handles Black2.MouseLeave
-        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = 0
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
     Private Sub Black2_MouseDown(sender As Object, e As MouseEventArgs) Handles Black2.MouseDown
@@ -250,7 +249,7 @@ Partial Public Class Quatevik
     End Sub
 
     Private Sub Black3_MouseLeave(sender As Object, e As EventArgs) Handles Black3.MouseLeave
-        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = 0
+        If Not sender.Bounds.Contains(PointToClient(MousePosition)) Then focuskader.Visible = False
     End Sub
 
     Private Sub Black3_MouseDown(sender As Object, e As MouseEventArgs) Handles Black3.MouseDown

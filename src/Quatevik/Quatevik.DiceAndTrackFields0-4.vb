@@ -153,8 +153,7 @@ Partial Public Class Quatevik
                 TriesforSixCounter = TriesforSixCounter + 1
                 If TriesforSixCounter >= MaxTriesForSix Then
                     If DebugRun = True Then WriteLog("[Timer_Tick] waiting too Long For six, giving it away")
-                    ' The string is converted to the Integer 6 on assignment.
-                    Gooi = "6"
+                    Gooi = 6
                 End If
             End If
             ' Gegooid takes the throw as played, the forced six included; Spreek redraws the die
