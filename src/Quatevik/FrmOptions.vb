@@ -28,7 +28,6 @@ Public Class FrmOptions
     End Sub
     Private Sub FrmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FormisLoading = True
-        Dim strUitleg As String
         ' Taken before chk_automove is set, because the handler is guarded while loading and would
         ' not change the value anyway.
         AutoMoveOldValue = AutomaticIfOnlyOneAvailable
@@ -140,12 +139,11 @@ Public Class FrmOptions
                 Next
             End If
         End If
-        strUitleg = "When during your turn only one single token can move, you  could decide to let the computer perform that move for you. " & vbCrLf & _
+        txt_uitleg.Text = "When during your turn only one single token can move, you  could decide to let the computer perform that move for you. " & vbCrLf & _
         "(less clicking, less chance for a carpal tunnel injury or RSI). " & vbCrLf & vbCrLf & _
         "However, if you play for instance against two or more Computer Opponents who by their nature perform all their moves automatically, you could be a spectator to the game for a long long time until such time you are required to make a tactical decision to choose between two or more Pawns." & _
         vbCrLf & vbCrLf & _
         "It will make you a passive bystander but the option is there if you want it."
-        txt_uitleg.Text = strUitleg
         ' Becomes True only when the saved culture has a known voice, and it decides whether the
         ' sound controls are usable. A culture outside these six leaves every radio unchecked and
         ' the controls disabled.

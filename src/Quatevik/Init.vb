@@ -289,9 +289,8 @@ Module Init
             '================================================
             If VoiceFound = False Then
                 'voice from user settings not found, revert to standard system voice(culture)
-                Dim TestCount As Integer = Init.Talen.Count
                 ' No voices are listed at all, so speech stays off and only the language is set.
-                If TestCount = 0 Then
+                If Init.Talen.Count = 0 Then
                     'voice and culture are not found on system, revert to English and disable speech voice
                     If My.Settings.Culture = "" Then My.Settings.Culture = Microsoft.VisualBasic.Left(CurrentCultureName, 2)
                     SetSound("Off")
