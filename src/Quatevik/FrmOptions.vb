@@ -271,7 +271,7 @@ Public Class FrmOptions
             Voice = cmb_nl.Text
             My.Settings.Voice = Init.Voice
             My.Settings.Culture = "nl"
-            My.Settings.Speech = 1
+            My.Settings.Speech = Speech.Enabled
             Quatevik.txt_voice.Text = Init.Voice
             Quatevik.chk_speech.Checked = True
             Init.UserDisabledAvailableVoice = False
@@ -290,7 +290,7 @@ Public Class FrmOptions
             Voice = cmb_de.Text
             My.Settings.Voice = Init.Voice
             My.Settings.Culture = "de"
-            My.Settings.Speech = 1
+            My.Settings.Speech = Speech.Enabled
             Quatevik.txt_voice.Text = Init.Voice
             Init.UserDisabledAvailableVoice = False
             grp_controls.Enabled = True
@@ -306,7 +306,7 @@ Public Class FrmOptions
         If rb_el.Checked Then
             Voice = cmb_el.Text
             My.Settings.Culture = "el"
-            My.Settings.Speech = 1
+            My.Settings.Speech = Speech.Enabled
             Quatevik.txt_voice.Text = Init.Voice
             Quatevik.chk_speech.Checked = True
             Init.UserDisabledAvailableVoice = False
@@ -323,7 +323,7 @@ Public Class FrmOptions
         If rb_en.Checked Then
             Voice = cmb_en.Text
             My.Settings.Culture = "en"
-            My.Settings.Speech = 1
+            My.Settings.Speech = Speech.Enabled
             Quatevik.txt_voice.Text = Init.Voice
             Quatevik.chk_speech.Checked = True
             Init.UserDisabledAvailableVoice = False
@@ -340,7 +340,7 @@ Public Class FrmOptions
         If rb_es.Checked Then
             Voice = cmb_es.Text
             My.Settings.Culture = "es"
-            My.Settings.Speech = 1
+            My.Settings.Speech = Speech.Enabled
             Quatevik.txt_voice.Text = Init.Voice
             Quatevik.chk_speech.Checked = True
             Init.UserDisabledAvailableVoice = False
@@ -357,7 +357,7 @@ Public Class FrmOptions
         If rb_fr.Checked Then
             Voice = cmb_fr.Text
             My.Settings.Culture = "fr"
-            My.Settings.Speech = 1
+            My.Settings.Speech = Speech.Enabled
             Quatevik.txt_voice.Text = Init.Voice
             Init.UserDisabledAvailableVoice = False
             Quatevik.chk_speech.Checked = True

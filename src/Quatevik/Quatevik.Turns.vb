@@ -151,9 +151,9 @@ Partial Public Class Quatevik
             'if ok proceed
             SetSound("On")
             ' The setting is stored as the string "1" or "0", not as a Boolean.
-            My.Settings.Speech = CStr(1)
+            My.Settings.Speech = Speech.Enabled
         Else
-            My.Settings.Speech = CStr(0)
+            My.Settings.Speech = Speech.Disabled
             SetSound("Off")
         End If
         My.Settings.Save()
