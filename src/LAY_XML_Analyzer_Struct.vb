@@ -97,7 +97,16 @@ Public Class LAY_XML_Analyzer_Struct
         lst_sAttributs.Clear()
 
         'tableauLayoutPanel clean
+        Dim oOlds(TLP_Attributs.Controls.Count - 1) As Control
+        TLP_Attributs.Controls.CopyTo(oOlds, 0)
         TLP_Attributs.Controls.Clear()
+        For Each oOld As Control In oOlds
+            Dim oOldAttr As LAY_XML_Analyzer_Attribut = TryCast(oOld, LAY_XML_Analyzer_Attribut)
+            If IsSomething(oOldAttr) Then
+                RemoveHandler oOldAttr.eDelete, AddressOf HANDLER_DeleteAttribut
+            End If
+            oOld.Dispose()
+        Next
 
         'test oNode
         If IsSomething(oNode) Then
@@ -248,7 +257,7 @@ Public Class LAY_XML_Analyzer_Struct
             iCpt += 1
         End While
 
-        Return True
+        Return bpResult
     End Function
 
 
@@ -395,7 +404,7 @@ Public Class LAY_XML_Analyzer_Struct
         sElementName = InputBox("Choose a new node name", "Add node")
 
         'control ref
-        If NoSpace(sElementName) = "" Then
+        If NoSpace(sElementName) = "" OrElse Not XmlReader.IsName(sElementName) OrElse sElementName.Contains(".") Then
             Return Nothing
         End If
 
