@@ -91,6 +91,7 @@ Public Module Functions
         End If
 
         cReader = cCommand.ExecuteReader()
+        Try
 
         If cReader.HasRows And nColumncount > 0 Then
 
@@ -116,6 +117,9 @@ Public Module Functions
             Return False
 
         End If
+        Finally
+            cReader.Close()
+        End Try
 
     End Function
 
@@ -148,6 +152,7 @@ Public Module Functions
             MsgBox("Just No !", MsgBoxStyle.Information, "Nooooooooooo !!!")
             Return False
         End If
+        Try
 
         If nColumncount > 0 Then
 
@@ -174,6 +179,9 @@ Public Module Functions
             Return False
 
         End If
+        Finally
+            cReader.Close()
+        End Try
 
     End Function
 
@@ -201,6 +209,7 @@ Public Module Functions
         End If
 
         cReader = cCommand.ExecuteReader()
+        Try
 
         If cReader.HasRows And nColumncount > 0 Then
 
@@ -226,6 +235,9 @@ Public Module Functions
             Return False
 
         End If
+        Finally
+            cReader.Close()
+        End Try
 
     End Function
 
@@ -273,6 +285,7 @@ Public Module Functions
             Loop
         Catch ex As Exception
             MsgBox("Exception " + ex.Message, MsgBoxStyle.Critical, "")
+            nResult = 0
         End Try
 
         Return nResult
