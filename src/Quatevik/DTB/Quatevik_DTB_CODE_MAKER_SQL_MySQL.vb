@@ -107,7 +107,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
             ' Each carriage return starts a new "-- " line, and the trailing vbCrLf puts the column
             ' definition on its own line (MySQL ends a "--" comment only at a line feed). For example
             ' "a" & vbCr & "b" gives the lines "-- a" and "-- b".
-            sComment = vbTab & "-- " & Replace(oRow.getComment(), vbCr, vbCr & "-- ") & vbCrLf
+            sComment = vbTab & "-- " & Replace(Replace(oRow.getComment(), vbCrLf, vbCr), vbCr, vbCr & "-- ") & vbCrLf
         End If
 
 
@@ -152,7 +152,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
             oStream.WriteLine("-- Table " & oTable.getTrueName())
         End If
         oStream.WriteLine("-- Description :")
-        oStream.WriteLine("-- " & vbTab & Replace(oTable.getComment(), vbCr, vbCr & "-- "))
+        oStream.WriteLine("-- " & vbTab & Replace(Replace(oTable.getComment(), vbCrLf, vbCr), vbCr, vbCr & "-- "))
         oStream.WriteLine("-- ++++++++++++++++++++++++++++++++++++")
         oStream.WriteLine("")
         oStream.Flush()
@@ -162,9 +162,13 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
         iCpt = 0
         Dim oList = oTable.getRows()
         iNb = oList.Count
+        Dim iLast As Integer = iNb - 1
+        While iLast >= 0 AndAlso Not GenerateRow(oList(iLast), IO.StreamWriter.Null, False)
+            iLast -= 1
+        End While
         While iCpt < iNb
-            ' Only the last row is generated with bNext False.
-            If iCpt + 1 = iNb Then
+            ' Only the last row that GenerateRow accepts is generated with bNext False.
+            If iCpt = iLast Then
                 GenerateRow(oList(iCpt), oStream, False)
             Else
                 GenerateRow(oList(iCpt), oStream, True)
