@@ -59,7 +59,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_SqlServer
 
         If sTypeValue.StartsWith("s") Then
             If NoSpace(sTypeValue.Substring(1)) = "X" Then
-                sValueType = "VARCHAR "
+                sValueType = "VARCHAR(MAX)"
             ElseIf NoSpace(sTypeValue.Substring(1)) <> "" Then
                 If Integer.TryParse(NoSpace(sTypeValue.Substring(1)), iLength) Then
                     sValueType = "VARCHAR(" & iLength.ToString() & ")"
@@ -97,7 +97,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_SqlServer
 
         ' Each carriage return in the comment starts a new "-- " line, and the final vbCr keeps
         ' the definition on its own line.
-        If oRow.getComment() <> "" Then sComment = vbTab & "-- " & Replace(oRow.getComment(), vbCr, vbCr & "-- ") & vbCr
+        If oRow.getComment() <> "" Then sComment = vbTab & "-- " & Replace(Replace(oRow.getComment(), vbCrLf, vbCr), vbCr, vbCr & "-- ") & vbCr
 
         If bIsAutoIncrement Then
             ' PRIMARY KEY is written directly here. The row's nullability and default are not
