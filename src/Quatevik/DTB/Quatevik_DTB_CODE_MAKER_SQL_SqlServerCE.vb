@@ -1,6 +1,6 @@
 Namespace Quatevik.DTB
 ''' <summary>
-''' Same rules as the SQL Server generator, except that strings map to NVARCHAR and x maps to FLOAT.
+''' Same rules as the SQL Server generator, except that strings map to NVARCHAR (sX to NTEXT) and x maps to FLOAT.
 ''' </summary>
 Public Class Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE
     Inherits Quatevik_DTB_CODE_MAKER_SQL
@@ -57,11 +57,11 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE
         End If
 
 
-        ' "sX" gives NVARCHAR with no length, "s40" gives NVARCHAR(40), and any other suffix
+        ' "sX" gives NTEXT, "s40" gives NVARCHAR(40), and any other suffix
         ' rejects the row.
         If sTypeValue.StartsWith("s") Then
             If NoSpace(sTypeValue.Substring(1)) = "X" Then
-                sValueType = "NVARCHAR "
+                sValueType = "NTEXT "
             ElseIf NoSpace(sTypeValue.Substring(1)) <> "" Then
                 If Integer.TryParse(NoSpace(sTypeValue.Substring(1)), iLength) Then
                     sValueType = "NVARCHAR(" & iLength.ToString() & ")"
@@ -99,7 +99,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE
 
         ' Each carriage return in the comment starts a new "-- " line, and the final vbCr keeps
         ' the definition on its own line.
-        If oRow.getComment() <> "" Then sComment = vbTab & "-- " & Replace(oRow.getComment(), vbCr, vbCr & "-- ") & vbCr
+        If oRow.getComment() <> "" Then sComment = vbTab & "-- " & Replace(Replace(oRow.getComment(), vbCrLf, vbCr), vbCr, vbCr & "-- ") & vbCr
 
         If bIsAutoIncrement Then
             ' The identity form writes PRIMARY KEY itself and leaves out the row's nullability and
