@@ -272,7 +272,7 @@ Partial Class FrmOptions
         'rate_bar
         '
         Me.rate_bar.Location = New System.Drawing.Point(6, 102)
-        Me.rate_bar.Maximum = 20
+        Me.rate_bar.Maximum = 29
         Me.rate_bar.Minimum = 4
         Me.rate_bar.Name = "rate_bar"
         Me.rate_bar.Size = New System.Drawing.Size(133, 15)
