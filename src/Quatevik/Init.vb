@@ -261,8 +261,8 @@ Module Init
                         Init.Voice = tr.Voice
                         My.Settings.Voice = Init.Voice
                         VoiceFound = True
-                        SetSound("On")
                         Quatevik.txt_voice.Text = Init.Voice
+                        SetSound("On")
                         Quatevik.setLanguage()
                         Quatevik.setFlag()
                         Exit For

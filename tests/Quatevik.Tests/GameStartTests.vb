@@ -14,6 +14,23 @@ Public Class GameStartTests
     End Sub
 
     <Fact>
+    Sub ASavedLanguageWithoutAVoiceTakesThatLanguagesVoiceWithSpeechOn()
+        Ui.Run(Sub()
+                   Dim board = Play.Board()
+                   Dim before = board.txt_voice.Text
+                   Global.My.MySettings.Default.Culture = "en"
+                   Global.My.MySettings.Default.Voice = ""
+                   board.txt_voice.Text = ""
+                   Init.InitchkSpeech()
+                   Assert.Equal(Init.Talen.First(Function(t) t.Culture.Contains("en")).Voice, board.txt_voice.Text)
+                   Assert.True(board.chk_speech.Enabled)
+                   Assert.NotEqual(CStr(Speech.Disabled), Global.My.MySettings.Default.Speech)
+                   Global.My.MySettings.Default.Voice = before
+                   Init.InitchkSpeech()
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub SetupWithoutPlayersAsksAndCancelsOnNo()
         Ui.Run(Sub()
                    Dim board = Play.Board()
