@@ -298,10 +298,11 @@ Namespace Quatevik.MSG
 
             If (Not oXML.HasChildNodes()) Then Return (False)
 
-            elmEntry = oXML.FirstChild()
+            elmEntry = TryCast(oXML.FirstChild(), XmlElement)
 
             ' FirstChild is checked rather than the document element, so a file whose first node
             ' is an XML declaration or a comment is rejected here.
+            If (IsNothing(elmEntry)) Then Return (False)
             If (elmEntry.Name <> "Quatevik_Msg") Then Return (False)
 
             elmList = elmEntry.ChildNodes()
