@@ -295,9 +295,8 @@ Partial Public Class Quatevik
             Init.CurrentPlayer = NextPlayer(Oog)
             If Init.AllPlayersFinisished Then Exit Sub
 
-            ' When now, the current operator is getting the Compulsory move ... On a six PerformMove
-            ' goes on with this throw, so the next throw waits until it has.
-            If Oog <> "6" Then Call PrepareOrPerformNextMove()
+            ' When now, the current operator is getting the Compulsory move ...
+            Call PrepareOrPerformNextMove()
 
 
         Catch ex As Exception

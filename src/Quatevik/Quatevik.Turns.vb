@@ -322,7 +322,7 @@ Partial Public Class Quatevik
                         ' Busy-waits until the pawn click handler sets PawnSelected, pumping
                         ' messages with DoEvents so clicks still arrive. There is no timeout; the
                         ' loop only changes the prompt.
-                        Do Until PawnSelected = True
+                        Do Until PawnSelected = True OrElse Me.IsDisposed
                             Waited = DateTime.Now.Subtract(WaitStart)
                             ' Minutes is the minute component, not the total. At 2:59 elapsed it
                             ' is 2, so the new prompt first appears at 3:00, and it drops back to
@@ -375,8 +375,8 @@ Partial Public Class Quatevik
                 End If
 
             Else
-                ' After the compulsory move the player throws again only on a six; any other value
-                ' ends processing here.
+                ' After the compulsory move processing ends here; on a six the same player is
+                ' prompted to throw again.
                 If CompulsoryMove Then
                     Call doCompulsoryMove(Oog)
                     If AllPlayersFinisished Then
@@ -386,9 +386,7 @@ Partial Public Class Quatevik
                         Exit Sub
                     Else
                         DiceClickBeingProcessed = False
-                        If Oog <> "6" Then
-                            Exit Sub
-                        End If
+                        Exit Sub
                     End If
                 End If
 

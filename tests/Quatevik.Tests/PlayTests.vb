@@ -53,6 +53,15 @@ Public Class PlayTests
                    Assert.Equal("c36", Location("Red0"))
                    Assert.False(Init.CompulsoryMove)
                    Assert.Equal("Bob", Init.PlayerSequence(Init.CurrentPlayer).myAlias)
+
+                   ' A six on the forced move moves only that pawn, then the same player throws again.
+                   Playing(board, "Red")
+                   Roll(board, 6)
+                   Roll(board, 6)
+                   Assert.StartsWith("Red", Init.Matrixpos(38).InUseBy)
+                   Assert.Equal(2, AantalInBase("Red"))
+                   Assert.False(Init.CompulsoryMove)
+                   Assert.Equal("Ann", Init.PlayerSequence(Init.CurrentPlayer).myAlias)
                End Sub)
     End Sub
 
