@@ -361,11 +361,11 @@ Partial Public Class Quatevik
     Public Sub Shoot(ByRef Bestemming As PictureBox)
         'Move the bullet from pawn to pawn
 
-        If Init.DebugRun Then WriteLog("[Shoot] top Bron=" & Init.Pawns(Init.ShootingPawn).MyCurrentLocation & " en dest=" & Bestemming.Name)
-
         Try
             ' -1 means no shooter is set. Shoot puts ShootingPawn back to -1 when it ends.
             If Init.ShootingPawn = -1 Then Exit Sub
+
+            If Init.DebugRun Then WriteLog("[Shoot] top Bron=" & Init.Pawns(Init.ShootingPawn).MyCurrentLocation & " en dest=" & Bestemming.Name)
 
             Dim speed As Integer = 2
             Dim bx As Single
