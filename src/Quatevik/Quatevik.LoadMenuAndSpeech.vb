@@ -173,6 +173,8 @@ Partial Public Class Quatevik
             Case "en"
                 ' The US flag is shown only when the voice in txt_voice has a culture containing
                 ' "US"; otherwise the English flag is used.
+                pb_flag.Image = graphics.pb_english_flag.Image
+                pb_flag.Visible = True
                 For Each rec As TaalRecord In Talen
                     If txt_voice.Text = rec.Voice Then
                         If InStr(rec.Culture, "US") Then pb_flag.Image = graphics.pb_us_flag.Image Else pb_flag.Image = graphics.pb_english_flag.Image
@@ -259,6 +261,7 @@ Partial Public Class Quatevik
                 Case 6 : pb_dice.Image = graphics.pb_dice_6.Image
             End Select
 
+            If synthVoice IsNot Nothing Then synthVoice.Dispose()
             synthVoice = New SpeechSynthesizer()
             synthVoice.SetOutputToDefaultAudioDevice()
             synthVoice.SelectVoice(Voice)
