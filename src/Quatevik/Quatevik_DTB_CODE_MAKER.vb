@@ -195,7 +195,7 @@ Namespace Quatevik
                 If oRow.getComment() <> "" Then
                     ' Each carriage return in the comment is followed by "-- ", so the text after
                     ' it starts another SQL comment line.
-                    sComment = vbTab & "-- " & Replace(oRow.getComment(), vbCr, vbCr & "-- ") & vbCr
+                    sComment = vbTab & "-- " & Replace(Replace(oRow.getComment(), vbCrLf, vbCr), vbCr, vbCrLf & "-- ") & vbCr
                 End If
 
                 If sDefault <> "" Then
@@ -236,7 +236,7 @@ Namespace Quatevik
                 oStream.WriteLine("-- Description :")
                 ' The same carriage return handling as for column comments keeps a multi-line
                 ' description inside comment lines.
-                oStream.WriteLine("-- " & vbTab & Replace(oTable.getComment, vbCr, vbCr & "-- "))
+                oStream.WriteLine("-- " & vbTab & Replace(Replace(oTable.getComment, vbCrLf, vbCr), vbCr, vbCrLf & "-- "))
                 oStream.WriteLine("-- ++++++++++++++++++++++++++++++++++++")
                 oStream.WriteLine("")
                 oStream.Flush()
@@ -245,11 +245,15 @@ Namespace Quatevik
                 i = 0
                 With oTable.getRows()
                     nMax = .Count
+                    Dim nLast As Integer = nMax - 1
+                    Do While nLast >= 0 AndAlso GenerateRow(.Item(nLast), StreamWriter.Null, False) = False
+                        nLast = nLast - 1
+                    Loop
                     Do While i < nMax
-                        ' Only the last column is written without a trailing comma. The result of
+                        ' Only the last accepted column is written without a trailing comma. The result of
                         ' GenerateRow is not checked, so a refused column is simply missing from
                         ' the table.
-                        If i + 1 = nMax Then
+                        If i = nLast Then
                             GenerateRow(.Item(i), oStream, False)
                         Else
                             GenerateRow(.Item(i), oStream, True)
@@ -283,7 +287,7 @@ Namespace Quatevik
                     oStream.WriteLine("-- Created on " & oModule.getDT())
                 End If
                 oStream.WriteLine("-- Description :")
-                oStream.WriteLine("-- " & Replace(oModule.getComment, vbCr, vbCr & "-- "))
+                oStream.WriteLine("-- " & Replace(Replace(oModule.getComment, vbCrLf, vbCr), vbCr, vbCrLf & "-- "))
                 oStream.WriteLine("-- ************************************")
                 oStream.WriteLine("")
                 oStream.WriteLine("")
