@@ -145,8 +145,12 @@ Namespace Quatevik
                 If File.Exists(sFilename) = False Then Return False
 
                 Dim oStream As New StreamReader(sFilename)
-                Dim bResult As Boolean = import(oStream, PG_Modules, LAB_Module, PG_Tables)
-                oStream.Close()
+                Dim bResult As Boolean
+                Try
+                    bResult = import(oStream, PG_Modules, LAB_Module, PG_Tables)
+                Finally
+                    oStream.Close()
+                End Try
                 Return bResult
             End Function
             ' Import a xml code in the database schema behind the variable lst_oModule.
@@ -218,7 +222,7 @@ Namespace Quatevik
                 ' The list is cleared before the file is parsed, so a rejected file leaves the
                 ' schema empty rather than unchanged.
                 clearModule()
-                Return import(sFilename, Nothing, Nothing, Nothing)
+                Return import(sFilename, PG_Modules, LAB_Module, PG_Tables)
             End Function
             ' Load a database schema xml file.
             ' @param[in,out] oStream The stream of the database schema xml file
@@ -232,7 +236,7 @@ Namespace Quatevik
                           Optional ByRef LAB_Module As Label = Nothing, Optional ByRef PG_Tables As ProgressBar = Nothing) As Boolean
                 If IsNothing(oStream) = True Then Return False
                 clearModule()
-                Return import(oStream, Nothing, Nothing, Nothing)
+                Return import(oStream, PG_Modules, LAB_Module, PG_Tables)
             End Function
             ' Save this database schema in a file
             ' @param[in] sFilename The filename to save the database code
@@ -246,7 +250,7 @@ Namespace Quatevik
                 If NoSpace(sFilename) = "" Then Return False
                 ' A StreamWriter opened on a path creates the file or overwrites an existing one.
                 Dim oStream As New StreamWriter(sFilename)
-                If save(oStream, Nothing, Nothing, Nothing) = False Then
+                If save(oStream, PG_Modules, LAB_Module, PG_Tables) = False Then
                     oStream.Close()
                     Return False
                 End If
