@@ -145,7 +145,7 @@ Public Class Element_Rich
 
             nCounter += 1 'Next piece of text
         Loop
-        Return False
+        Return True
     End Function
 #End Region
 
