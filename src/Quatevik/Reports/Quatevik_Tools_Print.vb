@@ -620,6 +620,7 @@ Public Class Element_Section_Header_And_Footer
     Public Function setnTypeFooter(ByVal nType As Integer) As Boolean
         If Quatevik_Tools.IsSomething(nType) Then
             nTypeFooter = nType
+            Return True
         End If
 
         Return False
