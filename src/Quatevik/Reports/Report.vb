@@ -60,7 +60,7 @@ Public Class Report
             oAttr.Value = Me.sBKGD
             oBkgd.SetAttributeNode(oAttr)
 
-            oDocument.AppendChild(oBkgd)
+            oDocument.PrependChild(oBkgd)
         End If
         oDoc.AppendChild(oDocument)
 
