@@ -209,6 +209,15 @@ Public Class Style
                 oPr.AppendChild(oChar)
             End If
 
+            If bBold Then
+                oBold = oDoc.CreateElement("w:b", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
+                oPr.AppendChild(oBold)
+            End If
+            If bItalic Then
+                oItalic = oDoc.CreateElement("w:i", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
+                oPr.AppendChild(oItalic)
+            End If
+
             If Not sColor = "" Then
                 oColor = oDoc.CreateElement("w:color", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                 oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
@@ -230,14 +239,6 @@ Public Class Style
                 oPr.AppendChild(oHighLight)
             End If
 
-            If bBold Then
-                oBold = oDoc.CreateElement("w:b", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
-                oPr.AppendChild(oBold)
-            End If
-            If bItalic Then
-                oItalic = oDoc.CreateElement("w:i", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
-                oPr.AppendChild(oItalic)
-            End If
             If bUnderLine Then
                 oUnderLine = oDoc.CreateElement("w:u", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                 oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
@@ -266,8 +267,6 @@ Public Class Style
                     oAttr = oDoc.CreateAttribute("w:val", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                     oAttr.Value = "both" : oAlign.SetAttributeNode(oAttr)
             End Select
-            If Not IsNothing(oAlign) Then oPr.AppendChild(oAlign)
-
             If nIndentLeft <> 0 Or nIndentRight <> 0 Then
                 oIndent = oDoc.CreateElement("w:ind", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
                 oAttr = oDoc.CreateAttribute("w:hanging", "http://schemas.openxmlformats.org/wordprocessingml/2006/main")
@@ -280,6 +279,7 @@ Public Class Style
                 oAttr.Value = nIndentRight.ToString : oIndent.SetAttributeNode(oAttr)
                 oPr.AppendChild(oIndent)
             End If
+            If Not IsNothing(oAlign) Then oPr.AppendChild(oAlign)
         End If
         Return True
     End Function
