@@ -189,6 +189,7 @@ Public Class SetUpGame
             End If
             CancelWasPressed = True
             Me.Close()
+            Return
         End If
         '-------------------------------------------------------------
         '---------- set the players alTernative colors to order  -----
