@@ -163,11 +163,12 @@ Namespace Quatevik.UP
         Public Function load(Optional ByRef PG_UI As ProgressBar = Nothing) As Boolean
             'Load the UP file and check it content!
             If Trim(sFilename) = "" Then Return False
-            ' No Try is used here, so an unreadable package or malformed XML throws from
+            ' Exceptions are passed on here, so an unreadable package or malformed XML throws from
             ' Package.Open or oXML.Load to the caller.
             If IO.File.Exists(sFilename) = False Then Return False
             Dim oZPK As Package
             oZPK = Package.Open(sFilename, FileMode.Open, FileAccess.Read)
+            Try
             'opens the file.
             If oZPK.PartExists(New Uri("/up.xml", UriKind.Relative)) = False Then
                 ' Every early exit closes the package before returning. Any new check added here
@@ -226,6 +227,10 @@ Namespace Quatevik.UP
             'reset of the globaler.
             oZPK.Close()
             Return True
+            Catch
+                oZPK.Close()
+                Throw
+            End Try
         End Function
         'save():Boolean
         'Param: No Param.
@@ -255,6 +260,7 @@ Namespace Quatevik.UP
             ' OpenOrCreate keeps the other parts already in the package, such as the file entries
             ' the ops read. Only /up.xml is rewritten.
             oZPK = Package.Open(sFilename, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+            Try
             'Creation/Loading/Opening of a zpk file.
             Dim oPART As PackagePart
             If oZPK.PartExists(New Uri("/up.xml", UriKind.Relative)) Then
@@ -272,6 +278,10 @@ Namespace Quatevik.UP
             oS.Close()
             oZPK.Close()
             Return True
+            Catch
+                oZPK.Close()
+                Throw
+            End Try
         End Function
         'doTasks():Boolean
         'Param: No Param.
