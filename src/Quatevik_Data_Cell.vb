@@ -26,8 +26,6 @@ Public Class Quatevik_Data_Cell
         If nType = 7 Then setType = True
 
         If setType Then Me.nType = nType
-
-        setType = True
     End Function
 
     Public Function getBoolean() As Int32
