@@ -38,6 +38,8 @@ Public Class Quatevik_Data_Line
     Public Sub New(ByVal nSize As Integer)
         Dim i As Integer = 0
 
+        ary_clCell = New List(Of Quatevik_Data_Cell)
+
         If nSize > 0 Then
             ary_clCell = New List(Of Quatevik_Data_Cell)(nSize)
 
