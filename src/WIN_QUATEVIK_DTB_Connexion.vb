@@ -99,7 +99,7 @@ Public Class WIN_QUATEVIK_DTB_Connexion
         'init keyvalue
         sName = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "name", "")
 
-        If Me.Name = "" Then Return False
+        If sName = "" Then Return False
         ' Missing keys read as "", so a section without "msg" empties the description box.
         sTitle = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "msg", "")
         sImgUrl = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "img", "")
