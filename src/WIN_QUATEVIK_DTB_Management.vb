@@ -62,6 +62,7 @@ Public Class WIN_QUATEVIK_DTB_Management
 
         ' obtaining the new connexion
         oConnexion = frm.getConnexion
+        frm.Dispose()
 
         ' Adding ito the list
         If IsSomething(oConnexion) Then
@@ -128,6 +129,7 @@ Public Class WIN_QUATEVIK_DTB_Management
 
             tmpTab.Controls.Add(tmpLayout)
 
+            Return True
         End If
 
         Return False
@@ -214,7 +216,13 @@ Public Class WIN_QUATEVIK_DTB_Management
         ' removing the selected one: the focus leaves the page and the next tab is chosen first.
         TBCTRL_Query.Focus()
         TBCTRL_Query.SelectedIndex = TBCTRL_Query.SelectedIndex + 1
-        TBCTRL_Query.Controls.RemoveByKey(Replace(tmpCtrl.Name, "LAY_", "TABPG_"))
+        Dim sKey As String = Replace(tmpCtrl.Name, "LAY_", "TABPG_")
+        Dim tmpPage As Control = TBCTRL_Query.Controls.Item(sKey)
+
+        TBCTRL_Query.Controls.RemoveByKey(sKey)
+        If IsSomething(tmpPage) Then
+            tmpPage.Dispose()
+        End If
     End Sub
 
     Private Sub openListTab(ByVal sender As Object, ByVal e As Quatevik.EVENTS.QuatevikListEventArgs)
