@@ -34,7 +34,7 @@ Public Class WIN_QUATEVIK_FTP_Connexion
         ' Fill the combo
         Quatevik.FTP.Functions.iniConnectionsToCOMBO(sIni, COMBO_FTP, sConnectionTag)
 
-        Return False
+        Return True
     End Function
 
     ' Select Current
@@ -88,10 +88,14 @@ Public Class WIN_QUATEVIK_FTP_Connexion
 
         ' Set the image
         If sImage <> "" Then
-            ' When "img" is empty the previous logo stays visible. Load reads the path at once and
-            ' throws if it cannot be loaded.
+            ' When "img" is empty the previous logo stays visible. Load reads the path at once.
             IMG_Logo.ImageLocation = sImage
-            IMG_Logo.Load()
+            Try
+                IMG_Logo.Load()
+            Catch ex As Exception
+                ' An image that cannot be loaded shows no logo.
+                IMG_Logo.Image = Nothing
+            End Try
         End If
 
         Return True
