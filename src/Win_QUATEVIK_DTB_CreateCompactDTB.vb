@@ -61,11 +61,20 @@ Public Class WIN_QUATEVIK_DTB_CreateCompactDTB
 
         ' The new file is encrypted with the typed password and a fixed LCID of 1033, and attachCE
         ' then opens it with the same NoSpace-trimmed password and path.
-        oSqlCEen = New SqlCeEngine(sPhrase)
-        ' No Try here, so an exception from CreateDatabase goes back through action to the calling
-        ' event handler.
-        oSqlCEen.CreateDatabase()
-        oSqlCEen.Dispose()
+        ' An exception from CreateDatabase is shown here and creationCE returns False, so action
+        ' stops before the attach.
+        Try
+            oSqlCEen = New SqlCeEngine(sPhrase)
+            oSqlCEen.CreateDatabase()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Creation Error")
+            SAI_File.Focus()
+            Return False
+        Finally
+            If oSqlCEen IsNot Nothing Then
+                oSqlCEen.Dispose()
+            End If
+        End Try
 
         Return True
 
@@ -83,12 +92,12 @@ Public Class WIN_QUATEVIK_DTB_CreateCompactDTB
             oConnexion.open()
 
         Catch ex As Exception
-            ' Any exception from the constructor or from open ends up here, and the message is
-            ' always the password one. oConnexion is cleared so that getConnexion returns Nothing
+            ' Any exception from the constructor or from open ends up here, and its message is
+            ' shown. oConnexion is cleared so that getConnexion returns Nothing
             ' after a failed attach.
             oConnexion = Nothing
 
-            MsgBox("PassWord wrong !!!", MsgBoxStyle.Critical, "Security Error")
+            MsgBox("Unable to attach the database :" + vbCrLf + ex.Message, MsgBoxStyle.Critical, "Security Error")
             SAI_Password.Focus()
             Return False
         End Try
@@ -131,11 +140,6 @@ Public Class WIN_QUATEVIK_DTB_CreateCompactDTB
             If System.IO.File.Exists(NoSpace(SAI_File.Text)) Then
                 If MsgBox("This database, already exists ! would you re-create it ?", MsgBoxStyle.YesNo, "Security") <> MsgBoxResult.Yes Then
                     Return False
-                Else
-                    ' The existing file is deleted as soon as the user confirms, before the
-                    ' password question below, because CreateDatabase fails if the target file
-                    ' already exists.
-                    System.IO.File.Delete(NoSpace(SAI_File.Text))
                 End If
             End If
         Else
@@ -154,6 +158,12 @@ Public Class WIN_QUATEVIK_DTB_CreateCompactDTB
                 SAI_Password.Focus()
                 Return False
             End If
+        End If
+
+        ' The existing file is deleted once the user has confirmed, after the password
+        ' question above, because CreateDatabase fails if the target file already exists.
+        If bModeCreation AndAlso System.IO.File.Exists(NoSpace(SAI_File.Text)) Then
+            System.IO.File.Delete(NoSpace(SAI_File.Text))
         End If
 
 
