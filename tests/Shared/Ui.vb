@@ -40,16 +40,19 @@ Module Ui
     End Sub
 
     ''' <summary>
-    ''' Runs action on the next form of type T that opens while the UI thread waits in a dialog.
+    ''' Runs action on the next form of type T that opens while the UI thread waits in a dialog,
+    ''' once it has stayed open for two ticks: a tick can also come while its Load pumps messages.
     ''' </summary>
     Sub WhenOpen(Of T As Form)(action As Action(Of T))
         Dim tick As New System.Windows.Forms.Timer With {.Interval = 50}
+        Dim seen As T = Nothing
         AddHandler tick.Tick, Sub()
                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                  If f IsNot Nothing Then
+                                  If f IsNot Nothing AndAlso f Is seen Then
                                       tick.Dispose()
                                       action(f)
                                   End If
+                                  seen = f
                               End Sub
         tick.Start()
     End Sub
