@@ -311,6 +311,7 @@ Public Class Quatevik_DTB_Connexion
 			c += 1
 		End While
 		oReader = oLocalCmd.ExecuteReader()
+		Try
 		' With no rows or no column names the result is still returned, with the names set and no
 		' lines.
 		If oReader.HasRows And nNbOfColumn > 0 Then
@@ -338,6 +339,9 @@ Public Class Quatevik_DTB_Connexion
             oConnection_SQL_SERVER.Close() : bNativeOpen = False
             Return oResult
 		End If	                
+		Finally
+			oReader.Close()
+		End Try
 	End Function
 	
 	Private Function DataFromQueryCompact(ByVal sQuery As String,Optional ByRef PG_Progress_Bar As  ProgressBar = Nothing) As Quatevik_Data
@@ -370,6 +374,7 @@ Public Class Quatevik_DTB_Connexion
 			c += 1
 		End While
 		oReader = oLocalCmd.ExecuteReader()
+		Try
 		' Only the column count is checked here; an empty result leaves the read loop at once.
 		If nNbOfColumn > 0 Then
 		
@@ -392,6 +397,9 @@ Public Class Quatevik_DTB_Connexion
 			oLocalCmd.Dispose() 
 			Return oResult
 		End If	                
+		Finally
+			oReader.Close()
+		End Try
 	End Function
 	
 	Private Function DataFromQueryOleDb(ByVal sQuery As String,Optional ByRef PG_Progress_Bar As  ProgressBar = Nothing) As Quatevik_Data
@@ -423,6 +431,7 @@ Public Class Quatevik_DTB_Connexion
 			c += 1
 		End While
 		oReader = oLocalCmd.ExecuteReader()
+		Try
 		If oReader.HasRows And nNbOfColumn > 0 Then
 		
 			Dim nId As Integer = 0
@@ -443,6 +452,9 @@ Public Class Quatevik_DTB_Connexion
 			oReader.Close()
 			Return oResult
 		End If	                                
+		Finally
+			oReader.Close()
+		End Try
 	End Function
 	
 	''' <summary>
