@@ -173,8 +173,8 @@ Namespace Quatevik.DTB
             ' sPrefix stays "" for language 0 and for unknown numbers. Language 0 returns the block
             ' form and unknown numbers return "".
             If sPrefix = "" Then Return sResult
-            ' Lines are split only on vbCr. Every vbCr is followed by the prefix and a space.
-            sResult = sPrefix + " " + Replace(sTxt, vbCr, vbCr + sPrefix + " ")
+            ' Lines are split on vbCr, a vbCrLf counting as one. Every vbCr is followed by the prefix and a space.
+            sResult = sPrefix + " " + Replace(Replace(sTxt, vbCrLf, vbCr), vbCr, vbCr + sPrefix + " ")
             Return sResult
         End Function
 #End Region
