@@ -110,7 +110,12 @@ Public Class WIN_QUATEVIK_DTB_Connexion
         If sImgUrl <> "" Then
             'image in ini.
             Me.IMG_Logo.ImageLocation = sImgUrl
-            Me.IMG_Logo.Load()
+            Try
+                Me.IMG_Logo.Load()
+            Catch ex As Exception
+                ' An image that cannot be loaded shows no logo.
+                Me.IMG_Logo.Image = Nothing
+            End Try
         End If
 
         Return True
