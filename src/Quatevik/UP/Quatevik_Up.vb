@@ -189,7 +189,7 @@ Namespace Quatevik.UP
                 Return False
             End If
             'does it contains childnode?
-            oXE = oXML.FirstChild
+            oXE = TryCast(oXML.FirstChild, XmlElement)
             If IsNothing(oXE) Then
                 oZPK.Close()
                 Return False
