@@ -20,7 +20,7 @@ Partial Public Class WIN_QUATEVIK_DTB_Code_Maker
         ' List(Of T) raises no change notification, so generators added to the list later do not
         ' appear until the data source is set again.
         LIST_Generators.DataSource = lst_oCodeMaker
-        Return False
+        Return True
     End Function
     Public Function generate() As Boolean
         Dim schema As Quatevik.DTB.Quatevik_DTB_Schema
