@@ -1659,6 +1659,7 @@ Module Quatevik_Tools
         End If
 
         opc = Package.Open(sZipFilename, FileMode.Open, FileAccess.Read)
+        Try
         If sFileName.StartsWith("/") Then
             bExist = opc.PartExists(New Uri(sFileName, UriKind.Relative))
         Else
@@ -1666,6 +1667,10 @@ Module Quatevik_Tools
         End If
         opc.Close()
         Return bExist
+        Catch
+            opc.Close()
+            Throw
+        End Try
     End Function
     Public Function ZIP_PathExists(ByVal sZipFilename As String, ByVal sPath As String) As Boolean
         Return True
@@ -1702,6 +1707,7 @@ Module Quatevik_Tools
 
         ' OpenOrCreate creates the package file when it does not exist yet.
         opc = Package.Open(sZipFilename, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+        Try
         If opc.PartExists(New Uri(sPackFileNameTemp, UriKind.Relative)) Then
             eP = opc.GetPart(New Uri(sPackFileNameTemp, UriKind.Relative))
         Else
@@ -1721,6 +1727,10 @@ Module Quatevik_Tools
 
         opc.Close()
         Return True
+        Catch
+            opc.Close()
+            Throw
+        End Try
     End Function
     ''' <summary>
     ''' Extracts sPackFileName to sFileName, creating the destination folder and overwriting any
@@ -1751,6 +1761,7 @@ Module Quatevik_Tools
         End If
 
         opc = Package.Open(sZipFilename, FileMode.Open, FileAccess.ReadWrite)
+        Try
         If Not (opc.PartExists(New Uri(sPackFileNameTemp, UriKind.RelativeOrAbsolute))) Then
             opc.Close()
             Return False
@@ -1770,6 +1781,10 @@ Module Quatevik_Tools
         sStreamOut.Close()
         opc.Close()
         Return True
+        Catch
+            opc.Close()
+            Throw
+        End Try
     End Function
     ''' <summary>
     ''' Lists part names under sURI with that prefix removed, so sURI "data/" turns "/data/a.txt"
@@ -1797,6 +1812,7 @@ Module Quatevik_Tools
         If Not (ZIP_PathExists(sZipFilename, sPath)) Then Return ZIP_FileList
 
         opc = Package.Open(sZipFilename, FileMode.Open, FileAccess.Read)
+        Try
         listF = opc.GetParts
 
         Do While nSup < listF.Count
@@ -1808,6 +1824,10 @@ Module Quatevik_Tools
         opc.Close()
 
         Return lst_sFiles
+        Catch
+            opc.Close()
+            Throw
+        End Try
     End Function
 #End Region
 #Region "XML_Manipulation"
