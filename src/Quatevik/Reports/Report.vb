@@ -73,6 +73,7 @@ Public Class Report
 
         'Create parts
         oPkg = Package.Open(sFileName, FileMode.Create, FileAccess.ReadWrite)
+        Try
         oDocPart = oPkg.CreatePart(New Uri(sDocumentPath, UriKind.Relative), _
                     "application/vnd.openxmlformats-officedocument.wordprocessingml.document.main+xml")
         'Write document to archive
@@ -90,6 +91,10 @@ Public Class Report
 
         oPkg.Flush()
         oPkg.Close()
+        Catch
+            oPkg.Close()
+            Throw
+        End Try
 
         Quatevik_Tools.PGZero(PG_Works, 100)
         Return True
