@@ -110,4 +110,28 @@ Public Class CodeMakerTests
         Assert.False(vb.generate(NewDir()))
     End Sub
 
+    <Fact>
+    Sub ARefusedLastColumnOrAWindowsLineBreakInACommentLeavesTheScriptValid()
+        Dim oTable As New Quatevik_DTB_Table()
+        oTable.setTrueName("t")
+        oTable.setName("t")
+        For Each type In {"n", "n", "q"}
+            Dim oRow As New Quatevik_DTB_Row()
+            oRow.setTrueName("c" & type & oTable.getRows().Count)
+            oRow.setName("c" & type & oTable.getRows().Count)
+            oRow.setValuetype(type)
+            If oTable.getRows().Count = 0 Then oRow.setComment("a" & vbCrLf & "b")
+            oTable.add(oRow)
+        Next
+        For Each maker In {New Quatevik_DTB_CODE_MAKER_SQL(), New Quatevik_DTB_CODE_MAKER_SQL_MySql(), New Quatevik_DTB_CODE_MAKER_SQL_POSTGRE(),
+                           New Quatevik_DTB_CODE_MAKER_SQL_SqlServer(), New Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE()}
+            Using stream As New MemoryStream(), writer As New StreamWriter(stream)
+                Assert.True(maker.GenerateTable(oTable, writer))
+                writer.Flush()
+                Dim script = Text.Encoding.UTF8.GetString(stream.ToArray())
+                Assert.Matches("\tcn1 \w+  NOT NULL\s*\)", script)
+                Assert.DoesNotMatch("(?m)^b(?!')", script)
+            End Using
+        Next
+    End Sub
 End Class

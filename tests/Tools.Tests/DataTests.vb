@@ -152,4 +152,11 @@ Public Class DataTests
                End Sub)
         Assert.Equal("Name;City;Age" & vbCr & "Dave;Metz;55" & vbCr & "Bob;Lyon;42" & vbCr & "Carol;Nice;27" & vbCr & "Alice;Paris;31", File.ReadAllText(csv))
     End Sub
+    <Fact>
+    Sub ALineAddedBeforeAnyColumnTakesTheFirstColumn()
+        Dim table As New Quatevik_Data()
+        Assert.Equal(0, table.addLine())
+        Assert.Equal(0, table.addColumn("a", "x"))
+        Assert.Equal("x", table.getCellValueString(0, 0))
+    End Sub
 End Class

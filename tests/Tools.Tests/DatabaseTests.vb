@@ -303,4 +303,33 @@ Public Class DatabaseTests
         Assert.False(SQL_CE_CreateCompact(sdf, dir, Nothing, "pw"))
     End Sub
 
+    <Fact>
+    Sub AScriptThatFailsPartwayCountsNoRows()
+        Dim sdf = NewCompact(NewDir(), "partway.sdf")
+        Ui.Run(Sub()
+                   Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", sdf, "sql_server_ce")
+                   Assert.True(cnx.open())
+                   cnx.update("CREATE TABLE person (id INTEGER, name NVARCHAR(20)); INSERT INTO person VALUES (7, 'Ann')")
+                   ' The first statement deletes a row, the second is refused: a message box, and no count.
+                   Ui.Answer("OK")
+                   Assert.Equal(0, cnx.delete("DELETE FROM person WHERE id = 7; DELETE FROM nobody"))
+                   Assert.True(cnx.close())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub DecliningAnEmptyPasswordKeepsTheDatabaseAskedToBeRecreated()
+        Dim sdf = NewCompact(NewDir(), "kept.sdf")
+        Ui.Run(Sub()
+                   Using d As New WIN_QUATEVIK_DTB_CreateCompactDTB(True)
+                       d.Show()
+                       Find(Of TextBox)(d, "SAI_File").Text = sdf
+                       ' Yes to re-create the existing file, then No to the empty password.
+                       AddHandler CType(Ui.Answer("Yes"), ComponentModel.Component).Disposed, Sub() Ui.Answer("No")
+                       Assert.False(d.action())
+                       Assert.Null(d.getConnexion())
+                   End Using
+               End Sub)
+        Assert.True(File.Exists(sdf))
+    End Sub
 End Class

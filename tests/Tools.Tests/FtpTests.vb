@@ -126,4 +126,17 @@ Public Class FtpTests
         Assert.Equal(local, confirmFile(local, "readme.txt", oFTP))
         Assert.Equal("kept", File.ReadAllText(local))
     End Sub
+    <Fact>
+    Sub AConnectionWhoseLogoIsMissingStillOpens()
+        Dim dir = NewDir()
+        Dim ini = Path.Combine(dir, "ftp.ini")
+        File.WriteAllText(ini, "[ftp_connection0]" & vbLf & "name=Docs" & vbLf & "msg=The docs folder" & vbLf & "img=" & Path.Combine(dir, "missing.png") & vbLf & "srv=127.0.0.1:2126/docs/" & vbLf)
+        Dim desc = ""
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_FTP_Connexion(ini)
+                       desc = Find(Of TextBox)(w, "TXT_Desc_DTB").Text
+                   End Using
+               End Sub)
+        Assert.Equal("The docs folder", desc)
+    End Sub
 End Class

@@ -103,4 +103,10 @@ Public Class MsgTests
         Assert.False(oMsg.load(Path.Combine(dir, "b.msg")))
         Assert.Equal("", oMsg.getAuthor())
     End Sub
+    <Fact>
+    Sub LoadRefusesAFileThatStartsWithADeclaration()
+        Dim msg = Path.Combine(NewDir(), "c.msg")
+        File.WriteAllText(msg, "<?xml version=""1.0""?><Quatevik_Msg><Author>x</Author></Quatevik_Msg>")
+        Assert.False(New Quatevik_Msg().load(msg))
+    End Sub
 End Class

@@ -81,4 +81,29 @@ Public Class ReportTests
         Assert.Same(impair, table.getCellFont(0, 3))
         Assert.False(New Element_Array().Resize(0, 2))
     End Sub
+    Private Class ColouredReport
+        Inherits Report
+        Sub New()
+            sBKGD = "FFFF00"
+        End Sub
+    End Class
+
+    <Fact>
+    Sub PropertiesAndTheBackgroundComeInTheSchemaOrder()
+        Dim r As New ColouredReport()
+        Dim st As New Style()
+        st.setBold(True) : st.setItalic(True) : st.setColor(COLOR_RED) : st.setFontSize(24) : st.setUnderLine(True)
+        st.setTextAlign(TXT_ALIGN_MIDDLE) : st.setIndentLeft(720)
+        Dim p As New Element_Pr("x")
+        p.setFont(st)
+        r.AddElement(p)
+        Dim f = Path.GetTempFileName()
+        Assert.True(r.saveAsDocx(f))
+        Dim ns As XmlNamespaceManager = Nothing
+        Dim x = DocumentXml(f, ns)
+        Dim names = Function(xp As String) x.SelectSingleNode(xp, ns).ChildNodes.Cast(Of XmlNode)().Select(Function(n) n.LocalName).ToArray()
+        Assert.Equal({"background", "body"}, names("/w:document"))
+        Assert.Equal({"ind", "jc"}, names("//w:p/w:pPr"))
+        Assert.Equal({"b", "i", "color", "sz", "u"}, names("//w:r/w:rPr"))
+    End Sub
 End Class

@@ -190,4 +190,13 @@ Public Class UpTests
         Assert.Equal("", result)
         Assert.False(Directory.Exists(Path.Combine(dir, "default")))
     End Sub
+    <Fact>
+    Sub APackageWhoseUpXmlIsBrokenIsClosedAgain()
+        Dim pkg = Path.Combine(NewDir(), "update.zip")
+        Put(pkg, "/up.xml", Text.Encoding.UTF8.GetBytes("<Quatevik_Up><Ops>"))
+        Dim oUp As New Quatevik_Up()
+        oUp.setFileName(pkg)
+        Assert.Throws(Of Xml.XmlException)(Sub() oUp.load())
+        Put(pkg, "/files/a.txt", {1})
+    End Sub
 End Class

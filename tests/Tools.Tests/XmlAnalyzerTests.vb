@@ -119,4 +119,24 @@ Public Class XmlAnalyzerTests
         Assert.Equal({"library", "library.book[0]", "library.book[0].title[0]", "library.book[1]", "library.book[1].title[0]",
                       "library.shelf[0]", "library.box[0]", "library.box[0].item[0]"}, XML_StructInLines(x))
     End Sub
+    <Fact>
+    Sub ANodeNameThatNoPathCanHoldIsRefused()
+        Dim f = Path.GetTempFileName()
+        File.WriteAllText(f, Library)
+        Ui.Run(Sub()
+                   Using w As New WIN_QUATEVIK_XML_Analyzer(f)
+                       w.Show()
+                       Dim s = Struct(w)
+                       s.TREE_XmlNodes.SelectedNode = Node(s.TREE_XmlNodes.Nodes, "library.book[1]")
+                       Dim old = s.TLP_Attributs.Controls(0)
+                       Answer("first edition")
+                       Assert.False(s.addNode())
+                       Answer("a.b")
+                       Assert.False(s.addNode())
+                       Assert.Null(Node(s.TREE_XmlNodes.Nodes, "library.book[1].a[0]"))
+                       s.TREE_XmlNodes.SelectedNode = Node(s.TREE_XmlNodes.Nodes, "library.book[0]")
+                       Assert.True(old.IsDisposed)
+                   End Using
+               End Sub)
+    End Sub
 End Class
