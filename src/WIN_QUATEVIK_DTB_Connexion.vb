@@ -99,7 +99,7 @@ Public Class WIN_QUATEVIK_DTB_Connexion
         'init keyvalue
         sName = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "name", "")
 
-        If Me.Name = "" Then Return False
+        If sName = "" Then Return False
         ' Missing keys read as "", so a section without "msg" empties the description box.
         sTitle = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "msg", "")
         sImgUrl = INI.Fcts.IniRead(sIni, sSuffixe & koSelected.getValue.ToString, "img", "")
@@ -110,7 +110,12 @@ Public Class WIN_QUATEVIK_DTB_Connexion
         If sImgUrl <> "" Then
             'image in ini.
             Me.IMG_Logo.ImageLocation = sImgUrl
-            Me.IMG_Logo.Load()
+            Try
+                Me.IMG_Logo.Load()
+            Catch ex As Exception
+                ' An image that cannot be loaded shows no logo.
+                Me.IMG_Logo.Image = Nothing
+            End Try
         End If
 
         Return True

@@ -295,9 +295,8 @@ Partial Public Class Quatevik
             Init.CurrentPlayer = NextPlayer(Oog)
             If Init.AllPlayersFinisished Then Exit Sub
 
-            ' When now, the current operator is getting the Compulsory move ... On a six PerformMove
-            ' goes on with this throw, so the next throw waits until it has.
-            If Oog <> "6" Then Call PrepareOrPerformNextMove()
+            ' When now, the current operator is getting the Compulsory move ...
+            Call PrepareOrPerformNextMove()
 
 
         Catch ex As Exception
@@ -362,11 +361,11 @@ Partial Public Class Quatevik
     Public Sub Shoot(ByRef Bestemming As PictureBox)
         'Move the bullet from pawn to pawn
 
-        If Init.DebugRun Then WriteLog("[Shoot] top Bron=" & Init.Pawns(Init.ShootingPawn).MyCurrentLocation & " en dest=" & Bestemming.Name)
-
         Try
             ' -1 means no shooter is set. Shoot puts ShootingPawn back to -1 when it ends.
             If Init.ShootingPawn = -1 Then Exit Sub
+
+            If Init.DebugRun Then WriteLog("[Shoot] top Bron=" & Init.Pawns(Init.ShootingPawn).MyCurrentLocation & " en dest=" & Bestemming.Name)
 
             Dim speed As Integer = 2
             Dim bx As Single
