@@ -112,17 +112,17 @@ Partial Public Class Quatevik
     End Sub
 
     Private Sub btn_test_Click(sender As Object, e As EventArgs)
-        Dim x As Boolean
-        ' Speech is forced on so the test message is spoken, then x restores the previous state.
+        Dim SpeechWasOn As Boolean
+        ' Speech is forced on so the test message is spoken, then SpeechWasOn restores the previous state.
         ' Each change of Checked raises chk_speech_CheckedChanged, which checks the voice and
         ' saves the setting again.
-        x = chk_speech.Checked
-        If x = False Then
+        SpeechWasOn = chk_speech.Checked
+        If SpeechWasOn = False Then
             chk_speech.Checked = True
         End If
 
         Show_Message("LDO-00000", "", "", "", "", "")
-        chk_speech.Checked = x
+        chk_speech.Checked = SpeechWasOn
     End Sub
 
     Private Sub chk_speech_CheckedChanged(sender As Object, e As EventArgs) Handles chk_speech.CheckedChanged
