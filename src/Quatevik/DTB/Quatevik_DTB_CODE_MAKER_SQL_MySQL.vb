@@ -107,7 +107,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
             ' Each carriage return starts a new "-- " line, and the trailing vbCrLf puts the column
             ' definition on its own line (MySQL ends a "--" comment only at a line feed). For example
             ' "a" & vbCr & "b" gives the lines "-- a" and "-- b".
-            sComment = vbTab & "-- " & Replace(Replace(oRow.getComment(), vbCrLf, vbCr), vbCr, vbCr & "-- ") & vbCrLf
+            sComment = vbTab & createComment(oRow.getComment(), QUATEVIK_DTB_LANGUAGE_SQL) & vbCrLf
         End If
 
 

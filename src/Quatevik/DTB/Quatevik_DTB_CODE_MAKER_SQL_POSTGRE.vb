@@ -119,7 +119,7 @@ Partial Public Class Quatevik_DTB_CODE_MAKER_SQL_POSTGRE
             sDefaultValue = NoSpace(oRow.getDefaultValue())
         End If
 
-        If oRow.getComment() <> "" Then sComment = vbTab & "-- " & Replace(Replace(oRow.getComment(), vbCrLf, vbCr), vbCr, vbCr & "-- ") & vbCr
+        If oRow.getComment() <> "" Then sComment = vbTab & createComment(oRow.getComment(), QUATEVIK_DTB_LANGUAGE_SQL) & vbCr
 
 
         If bIsAutoIncrement Then

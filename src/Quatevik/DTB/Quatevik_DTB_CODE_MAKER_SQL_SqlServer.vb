@@ -97,7 +97,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_SqlServer
 
         ' Each carriage return in the comment starts a new "-- " line, and the final vbCr keeps
         ' the definition on its own line.
-        If oRow.getComment() <> "" Then sComment = vbTab & "-- " & Replace(Replace(oRow.getComment(), vbCrLf, vbCr), vbCr, vbCr & "-- ") & vbCr
+        If oRow.getComment() <> "" Then sComment = vbTab & createComment(oRow.getComment(), QUATEVIK_DTB_LANGUAGE_SQL) & vbCr
 
         If bIsAutoIncrement Then
             ' PRIMARY KEY is written directly here. The row's nullability and default are not
