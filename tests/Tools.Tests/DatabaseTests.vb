@@ -140,6 +140,9 @@ Public Class DatabaseTests
                    ' A statement the engine refuses is reported in a message box and counts 0 rows.
                    Ui.Answer("OK")
                    Assert.Equal(0, cnx.update("UPDATE nobody SET age = 1"))
+                   ' So does a script refused partway, though its first statement ran.
+                   Ui.Answer("OK")
+                   Assert.Equal(0, cnx.delete("DELETE FROM person WHERE id = 1; DELETE FROM nobody"))
                    Assert.True(cnx.close())
                    Assert.Null(cnx.DataFromQuery(query))
                End Sub)
@@ -301,20 +304,6 @@ Public Class DatabaseTests
         Assert.Equal("2.5", cnx.DataFromQuery("SELECT credit FROM shop_customer").getCellValueString(0, 0))
         Assert.False(SQL_CE_CreateCompact(" ", dir, oSch, "pw"))
         Assert.False(SQL_CE_CreateCompact(sdf, dir, Nothing, "pw"))
-    End Sub
-
-    <Fact>
-    Sub AScriptThatFailsPartwayCountsNoRows()
-        Dim sdf = NewCompact(NewDir(), "partway.sdf")
-        Ui.Run(Sub()
-                   Dim cnx As New Quatevik_DTB_Connexion("", "", "pw", sdf, "sql_server_ce")
-                   Assert.True(cnx.open())
-                   cnx.update("CREATE TABLE person (id INTEGER, name NVARCHAR(20)); INSERT INTO person VALUES (7, 'Ann')")
-                   ' The first statement deletes a row, the second is refused: a message box, and no count.
-                   Ui.Answer("OK")
-                   Assert.Equal(0, cnx.delete("DELETE FROM person WHERE id = 7; DELETE FROM nobody"))
-                   Assert.True(cnx.close())
-               End Sub)
     End Sub
 
     <Fact>

@@ -65,7 +65,16 @@ Public Class XmlAnalyzerTests
                    Answer("year")
                    s.OPT_TreeNode_Add.PerformClick()
                    Assert.NotNull(Node(tree.Nodes, "library.book[1].year[0]"))
+                   ' A name that no path can hold is refused.
+                   tree.SelectedNode = Node(tree.Nodes, "library.book[1]")
+                   Dim oldAttribut = s.TLP_Attributs.Controls(0)
+                   Answer("first edition")
+                   Assert.False(s.addNode())
+                   Answer("a.b")
+                   Assert.False(s.addNode())
+                   Assert.Null(Node(tree.Nodes, "library.book[1].a[0]"))
                    tree.SelectedNode = Node(tree.Nodes, "library.shelf[0]")
+                   Assert.True(oldAttribut.IsDisposed)
                    s.OPT_TreeNode_Delete.PerformClick()
                    Assert.Null(Node(tree.Nodes, "library.shelf[0]"))
 
@@ -118,25 +127,5 @@ Public Class XmlAnalyzerTests
         Assert.Equal("new", x.SelectSingleNode("/library/box/item").InnerText)
         Assert.Equal({"library", "library.book[0]", "library.book[0].title[0]", "library.book[1]", "library.book[1].title[0]",
                       "library.shelf[0]", "library.box[0]", "library.box[0].item[0]"}, XML_StructInLines(x))
-    End Sub
-    <Fact>
-    Sub ANodeNameThatNoPathCanHoldIsRefused()
-        Dim f = Path.GetTempFileName()
-        File.WriteAllText(f, Library)
-        Ui.Run(Sub()
-                   Using w As New WIN_QUATEVIK_XML_Analyzer(f)
-                       w.Show()
-                       Dim s = Struct(w)
-                       s.TREE_XmlNodes.SelectedNode = Node(s.TREE_XmlNodes.Nodes, "library.book[1]")
-                       Dim old = s.TLP_Attributs.Controls(0)
-                       Answer("first edition")
-                       Assert.False(s.addNode())
-                       Answer("a.b")
-                       Assert.False(s.addNode())
-                       Assert.Null(Node(s.TREE_XmlNodes.Nodes, "library.book[1].a[0]"))
-                       s.TREE_XmlNodes.SelectedNode = Node(s.TREE_XmlNodes.Nodes, "library.book[0]")
-                       Assert.True(old.IsDisposed)
-                   End Using
-               End Sub)
     End Sub
 End Class
