@@ -112,6 +112,16 @@ Namespace Quatevik
                 Return False
             End Function
 
+            ' The index of the last row that GenerateRow accepts, tried on StreamWriter.Null, or -1:
+            ' that row is the one written without a trailing comma.
+            Protected Function LastAcceptedRow(ByVal oRows As List(Of Quatevik_DTB_Row)) As Integer
+                Dim nLast As Integer = oRows.Count - 1
+                Do While nLast >= 0 AndAlso GenerateRow(oRows(nLast), StreamWriter.Null, False) = False
+                    nLast = nLast - 1
+                Loop
+                Return nLast
+            End Function
+
             ' Generate the sql code corresponding to a table row
             ' @param[in] oRow The row to translate
             ' @param[in,out] oStream The stream already opened to write the code
@@ -245,10 +255,7 @@ Namespace Quatevik
                 i = 0
                 With oTable.getRows()
                     nMax = .Count
-                    Dim nLast As Integer = nMax - 1
-                    Do While nLast >= 0 AndAlso GenerateRow(.Item(nLast), StreamWriter.Null, False) = False
-                        nLast = nLast - 1
-                    Loop
+                    Dim nLast As Integer = LastAcceptedRow(oTable.getRows())
                     Do While i < nMax
                         ' Only the last accepted column is written without a trailing comma. The result of
                         ' GenerateRow is not checked, so a refused column is simply missing from

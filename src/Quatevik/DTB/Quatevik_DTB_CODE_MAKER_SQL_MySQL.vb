@@ -162,10 +162,7 @@ Public Class Quatevik_DTB_CODE_MAKER_SQL_MySql
         iCpt = 0
         Dim oList = oTable.getRows()
         iNb = oList.Count
-        Dim iLast As Integer = iNb - 1
-        While iLast >= 0 AndAlso Not GenerateRow(oList(iLast), IO.StreamWriter.Null, False)
-            iLast -= 1
-        End While
+        Dim iLast As Integer = LastAcceptedRow(oList)
         While iCpt < iNb
             ' Only the last row that GenerateRow accepts is generated with bNext False.
             If iCpt = iLast Then
