@@ -101,10 +101,6 @@ Public Class LAY_XML_Analyzer_Struct
         TLP_Attributs.Controls.CopyTo(oOlds, 0)
         TLP_Attributs.Controls.Clear()
         For Each oOld As Control In oOlds
-            Dim oOldAttr As LAY_XML_Analyzer_Attribut = TryCast(oOld, LAY_XML_Analyzer_Attribut)
-            If IsSomething(oOldAttr) Then
-                RemoveHandler oOldAttr.eDelete, AddressOf HANDLER_DeleteAttribut
-            End If
             oOld.Dispose()
         Next
 
