@@ -33,7 +33,7 @@ Public Class DataGridViewDateCell
         If bChangeFormat = False Then
             Return MyBase.SetValue(rowIndex, value)
         End If
-        sValue = value
+        sValue = "" & value
         If sValue.Length >= 8 Then
             ' A value that already contains "/" counts as formatted and is kept unchanged.
             If sValue.Contains("/") = False Then
@@ -89,7 +89,7 @@ Public Class DataGridViewDateCell
     ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, _
     ByVal paintParts As DataGridViewPaintParts)
 
-        Dim szValue As String = value
+        Dim szValue As String = "" & value
 
         'Retrieve the brushes to be used to fill the cells
         Dim backBrush As Brush = New SolidBrush(cellStyle.BackColor)
@@ -128,7 +128,7 @@ Public Class DataGridViewDateCell
     ''' Creates a new cell of this type.
     ''' </summary>
     Sub New()
-        ValueType = Type.GetType("String")
+        ValueType = GetType(String)
     End Sub
 End Class
 
@@ -308,7 +308,7 @@ Public Class DataGridViewProgressCell
     ''' Creates a new cell of this type.
     ''' </summary>
     Sub New()
-        ValueType = Type.GetType("Integer")
+        ValueType = GetType(Integer)
         bText = True
     End Sub
 End Class

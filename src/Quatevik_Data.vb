@@ -853,7 +853,7 @@ Public Class DataGridViewDateTxtCell
             Return MyBase.SetValue(rowIndex, value)
         End If
 
-        s = value
+        s = "" & value
 
         ' Values of 8 or more characters with no slash are read as year, month and day and
         ' reordered to day/month/year. The day is the last two characters, the month characters 5

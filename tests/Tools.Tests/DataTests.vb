@@ -130,6 +130,31 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Sub DateAndProgressCellsWithoutAValueAreDrawnAndStoredBlank()
+        Ui.Run(Sub()
+                   Using f As New Form(), g As New DataGridView With {.Dock = DockStyle.Fill}
+                       g.Columns.Add(New DataGridViewDateColumn())
+                       g.Columns.Add(New DataGridViewProgressColumn())
+                       g.Columns.Add(New DataGridViewDateTextColumn())
+                       f.Controls.Add(g)
+                       f.Show()
+                       g.Rows.Add()
+                       CType(g.Rows(0).Cells(0), DataGridViewDateCell).changeFormat = True
+                       For Each value In {Nothing, DBNull.Value}
+                           g.Rows(0).Cells(0).Value = value
+                           g.Rows(0).Cells(2).Value = value
+                           Assert.Equal({"", ""}, {g.Rows(0).Cells(0).Value, g.Rows(0).Cells(2).Value})
+                       Next
+                       Assert.Equal({GetType(String), GetType(Integer)}, {g.Rows(0).Cells(0).ValueType, g.Rows(0).Cells(1).ValueType})
+                       ' The new-row line has no value in any cell.
+                       Using page As New Bitmap(f.Width, f.Height)
+                           f.DrawToBitmap(page, New Rectangle(Point.Empty, page.Size))
+                       End Using
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub TheGridEditorLoadsACsvAddsAndMovesRowsAndSavesIt()
         Dim csv = Path.GetTempFileName()
         File.WriteAllText(csv, People)
