@@ -1160,7 +1160,8 @@ Module Quatevik_Tools
 
     ''' <summary>
     ''' Moves each listed row by nMove through a swap and returns the resulting indexes sorted. A
-    ''' row whose swap fails, for example past either end, keeps its index in the result.
+    ''' row whose swap fails, for example past either end, keeps its index in the result, and so
+    ''' does a row whose new place is already taken by a listed row that stayed.
     ''' </summary>
     Public Function DGV_MoveRowsFromIntList(ByRef DGV_Table As DataGridView, ByVal lst_nIndex As List(Of Integer), ByVal nMove As Integer) As List(Of Integer)
         Dim n As Integer = 0
@@ -1169,7 +1170,7 @@ Module Quatevik_Tools
         ' top. For example, rows 2 and 3 moving up swap 2 with 1, then 3 with 2, and end at 1 and
         ' 2 without overtaking each other.
         Do While n < lst_nIndex.Count
-            If DGV_SwitchRows(DGV_Table, lst_nIndex(n), lst_nIndex(n) + nMove) Then
+            If Not DGV_MoveRowsFromIntList.Contains(lst_nIndex(n) + nMove) AndAlso DGV_SwitchRows(DGV_Table, lst_nIndex(n), lst_nIndex(n) + nMove) Then
                 DGV_MoveRowsFromIntList.Add(lst_nIndex(n) + nMove)
             Else
                 DGV_MoveRowsFromIntList.Add(lst_nIndex(n))
@@ -1272,10 +1273,10 @@ Module Quatevik_Tools
     End Function
 
     ''' <summary>
-    ''' Replaces every exact, case-sensitive sValueA in column nCol with sValueB. Error codes are -1
-    ''' for no grid, -3 and -4 for a Nothing value, -5 for a negative column and -6 for a column
-    ''' past the end. On success it returns the last row index scanned, RowCount - 1, not the number
-    ''' of cells changed; 5 rows give 4.
+    ''' Replaces every exact, case-sensitive sValueA in column nCol with sValueB; an empty cell reads
+    ''' as "". Error codes are -1 for no grid, -3 and -4 for a Nothing value, -5 for a negative
+    ''' column and -6 for a column past the end. On success it returns the last row index scanned,
+    ''' RowCount - 1, not the number of cells changed; 5 rows give 4.
     ''' </summary>
     Public Function DGV_ChangeColumnValueAIntoB(ByRef DGV_ As DataGridView, nCol As Integer, ByVal sValueA As String, ByVal sValueB As String) As Integer
         Dim nCurrentLine As Integer = 0, nLineMax As Integer = 0
@@ -1290,7 +1291,7 @@ Module Quatevik_Tools
         nLineMax = DGV_.RowCount
         If nLineMax = 0 Then Return 0
         Do While nCurrentLine < nLineMax
-            If DGV_.Rows(nCurrentLine).Cells(nCol).Value.ToString.Equals(sValueA) Then
+            If Convert.ToString(DGV_.Rows(nCurrentLine).Cells(nCol).Value).Equals(sValueA) Then
                 DGV_.Rows(nCurrentLine).Cells(nCol).Value = sValueB
             End If
             nCurrentLine = nCurrentLine + 1
@@ -1314,7 +1315,7 @@ Module Quatevik_Tools
         nLineMax = DGV_.RowCount
         If nLineMax = 0 Then Return 0
         Do While nCurrentLine < nLineMax
-            If DGV_.Rows(nCurrentLine).Cells(nCol).Value.ToString.Equals(bValueA.ToString) Then
+            If Convert.ToString(DGV_.Rows(nCurrentLine).Cells(nCol).Value).Equals(bValueA.ToString) Then
                 DGV_.Rows(nCurrentLine).Cells(nCol).Value = bValueB
             End If
             nCurrentLine = nCurrentLine + 1

@@ -111,6 +111,15 @@ Public Class DataTests
         Assert.Equal({0, 1}, DGV_GetSelectedIndex(g))
         Assert.True(DGV_DownSelectedRows(g))
         Assert.Equal({"Alice", "Carol", Nothing, "Bob"}, g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+        ' The top row cannot go up, so the row below it stays under it.
+        g.ClearSelection()
+        g.Rows(0).Selected = True
+        g.Rows(1).Selected = True
+        Assert.True(DGV_UpSelectedRows(g))
+        Assert.Equal({"Alice", "Carol", Nothing, "Bob"}, g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+        Assert.Equal({0, 1}, DGV_GetSelectedIndex(g))
+        Assert.Equal(3, DGV_ChangeColumnValueAIntoB(g, 0, "Bob", "Robert"))
+        Assert.Equal({"Alice", "Carol", Nothing, "Robert"}, g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
         Assert.False(DGV_SwitchRows(g, 1, 1))
         Assert.False(DGV_SwitchRows(g, 1, 4))
     End Sub
