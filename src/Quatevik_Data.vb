@@ -405,7 +405,7 @@ Public Class Quatevik_Data
         End If
 
         '--- --- extraction des colonnes
-        ary_sSplit = Quatevik_Tools.arrayToList(Split(lst_sLine.Item(0), ";"))
+        ary_sSplit = Quatevik_Tools.CSVSplit(lst_sLine.Item(0), ";")
         nIndex = 0
         While nIndex < ary_sSplit.Count()
             addColumn(ary_sSplit.Item(nIndex), "")
@@ -416,7 +416,7 @@ Public Class Quatevik_Data
         While lst_Lines.Count() < lst_sLine.Count() - 1
 
             addLine()
-            ary_sSplit = Quatevik_Tools.arrayToList(Split(lst_sLine.Item(lst_Lines.Count), ";"))
+            ary_sSplit = Quatevik_Tools.CSVSplit(lst_sLine.Item(lst_Lines.Count), ";")
             nIndex = 0
             While nIndex < ary_sSplit.Count
                 setCellValueString(nIndex, lst_Lines.Count - 1, ary_sSplit.Item(nIndex))
@@ -450,7 +450,7 @@ Public Class Quatevik_Data
         Dim file As New System.IO.StreamReader(sFilename, System.Text.Encoding.Default)
 
         '--- --- on ajoute les colonnes
-        ary_sSplit = Quatevik_Tools.arrayToList(Split(file.ReadLine(), ";"))
+        ary_sSplit = Quatevik_Tools.CSVSplit(file.ReadLine(), ";")
         nIndex = 0
         While nIndex < ary_sSplit.Count()
             addColumn(ary_sSplit.Item(nIndex), "")
@@ -460,7 +460,7 @@ Public Class Quatevik_Data
         '--- --- on charge le csv ds le DGV
         While file.EndOfStream = False
             addLine()
-            ary_sSplit = Quatevik_Tools.arrayToList(Split(file.ReadLine(), ";"))
+            ary_sSplit = Quatevik_Tools.CSVSplit(file.ReadLine(), ";")
             nIndex = 0
             While nIndex < ary_sSplit.Count
                 setCellValueString(nIndex, lst_Lines.Count - 1, ary_sSplit.Item(nIndex))
@@ -501,10 +501,10 @@ Public Class Quatevik_Data
         sw = New StreamWriter(sFilename, False, System.Text.Encoding.Default)
 
         '--- --- on écrit le nom des colonnes
-        sLine = Quatevik_Tools.NoSpace(getColumnName(nIndexColumn))
+        sLine = Quatevik_Tools.CSVField(Quatevik_Tools.NoSpace(getColumnName(nIndexColumn)), ";")
         nIndexColumn += 1
         While nIndexColumn < nNumberOfColumn
-            sLine = sLine & ";" & Quatevik_Tools.NoSpace(getColumnName(nIndexColumn))
+            sLine = sLine & ";" & Quatevik_Tools.CSVField(Quatevik_Tools.NoSpace(getColumnName(nIndexColumn)), ";")
             nIndexColumn += 1
         End While
         sw.Write(sLine)
@@ -515,11 +515,11 @@ Public Class Quatevik_Data
 
         While nIndexLine < nNumberOfLines
             nIndexColumn = 0
-            sLine = getCellValueString(nIndexColumn, nIndexLine)
+            sLine = Quatevik_Tools.CSVField(getCellValueString(nIndexColumn, nIndexLine), ";")
 
             nIndexColumn += 1
             While nIndexColumn < nNumberOfColumn
-                sLine = sLine & ";" & getCellValueString(nIndexColumn, nIndexLine)
+                sLine = sLine & ";" & Quatevik_Tools.CSVField(getCellValueString(nIndexColumn, nIndexLine), ";")
                 nIndexColumn += 1
             End While
 

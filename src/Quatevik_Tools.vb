@@ -1642,6 +1642,41 @@ Module Quatevik_Tools
         Loop
         Return arrayToList
     End Function
+    ''' <summary>
+    ''' Splits a CSV line on sSep. A field that starts with a double quote runs to its closing
+    ''' quote, so it may hold sSep, and each doubled quote inside it stands for one quote: the line
+    ''' a;"b;""c""" gives a and b;"c". CSVField writes such fields.
+    ''' </summary>
+    Public Function CSVSplit(ByVal sLine As String, ByVal sSep As String) As List(Of String)
+        Dim lst_sPart As List(Of String) = arrayToList(Split(sLine, sSep))
+        Dim lst_sField As New List(Of String)
+        Dim n As Integer = 0
+        Do While n < lst_sPart.Count
+            ' A quoted field that holds an odd number of quotes so far was cut at a separator.
+            If lst_sField.Count > 0 AndAlso lst_sField(lst_sField.Count - 1).StartsWith("""") AndAlso Split(lst_sField(lst_sField.Count - 1), """").Length Mod 2 = 0 Then
+                lst_sField(lst_sField.Count - 1) = lst_sField(lst_sField.Count - 1) & sSep & lst_sPart(n)
+            Else
+                lst_sField.Add(lst_sPart(n))
+            End If
+            n = n + 1
+        Loop
+        n = 0
+        Do While n < lst_sField.Count
+            If lst_sField(n).Length > 1 AndAlso lst_sField(n).StartsWith("""") AndAlso lst_sField(n).EndsWith("""") Then
+                lst_sField(n) = Replace(lst_sField(n).Substring(1, lst_sField(n).Length - 2), """""", """")
+            End If
+            n = n + 1
+        Loop
+        Return lst_sField
+    End Function
+    ''' <summary>
+    ''' Quotes a value that holds sSep or a double quote, doubling its quotes, so that CSVSplit
+    ''' gives it back whole. Other values are written as they are.
+    ''' </summary>
+    Public Function CSVField(ByVal sValue As String, ByVal sSep As String) As String
+        If InStr(sValue, sSep) > 0 Or InStr(sValue, """") > 0 Then Return """" & Replace(sValue, """", """""") & """"
+        Return sValue
+    End Function
 
 #End Region
 #Region "ZIP_MANIPULATION"

@@ -34,6 +34,12 @@ Public Class DataTests
         Assert.Equal(4, rows.Count)
         Assert.Equal("Bob", rows(2).FirstChild.InnerText)
         Assert.Equal("4", x.GetElementsByTagName("Table")(0).Attributes("ss:ExpandedRowCount").Value)
+
+        ' A value holding the separator or a quote comes back whole, in its own column.
+        Assert.True(back.setCellValueString(1, 0, "Paris; ""Rive Gauche"""))
+        Assert.True(back.SaveToCSV(saved))
+        Assert.True(table.LoadCSVFromFile(saved))
+        Assert.Equal({"Paris; ""Rive Gauche""", "31"}, {table.getCellValueString(1, 0), table.getCellValueString(2, 0)})
     End Sub
 
     <Fact>
