@@ -1749,7 +1749,7 @@ Module Quatevik_Tools
         Else
             eP = opc.CreatePart(New Uri(sPackFileNameTemp, UriKind.Relative), "application/octet-stream", CompressionOption.Normal)
         End If
-        sStreamIn = File.Open(sFileName, FileMode.Open, FileAccess.ReadWrite)
+        sStreamIn = File.Open(sFileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
 
 
         ' FileMode.Create truncates the part, so a shorter file leaves no old bytes behind.
@@ -1796,7 +1796,7 @@ Module Quatevik_Tools
             sPackFileNameTemp = "/" & sPackFileName
         End If
 
-        opc = Package.Open(sZipFilename, FileMode.Open, FileAccess.ReadWrite)
+        opc = Package.Open(sZipFilename, FileMode.Open, FileAccess.Read, FileShare.Read)
         Try
         If Not (opc.PartExists(New Uri(sPackFileNameTemp, UriKind.RelativeOrAbsolute))) Then
             opc.Close()
@@ -1804,11 +1804,11 @@ Module Quatevik_Tools
         End If
         eP = opc.GetPart(New Uri(sPackFileNameTemp, UriKind.Relative))
 
-        If Not (IO.Directory.Exists(Path.GetDirectoryName(sFileName))) Then
+        If Path.GetDirectoryName(sFileName) <> "" AndAlso Not (IO.Directory.Exists(Path.GetDirectoryName(sFileName))) Then
             IO.Directory.CreateDirectory(Path.GetDirectoryName(sFileName))
         End If
         sStreamIn = File.Open(sFileName, FileMode.Create, FileAccess.Write)
-        sStreamOut = eP.GetStream(FileMode.Open, FileAccess.ReadWrite)
+        sStreamOut = eP.GetStream(FileMode.Open, FileAccess.Read)
 
 
         sStreamOut.CopyTo(sStreamIn)

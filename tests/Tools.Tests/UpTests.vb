@@ -191,6 +191,31 @@ Public Class UpTests
         Assert.False(Directory.Exists(Path.Combine(dir, "default")))
     End Sub
     <Fact>
+    Sub FilesThatAnotherProgramReadsAndABareFileNameAreStillUsed()
+        Dim dir = NewDir()
+        Dim app = Path.Combine(dir, "app")
+        Directory.CreateDirectory(app)
+        File.WriteAllText(Path.Combine(app, "b.txt"), "old b")
+        Dim pkg = Path.Combine(dir, "update.zip")
+        Put(pkg, "/up.ini", Text.Encoding.UTF8.GetBytes("ini"))
+        Using reader As New FileStream(pkg, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.True(New Quatevik_Up_Ops_CRT("up.ini", "up.ini").doTask(pkg, app))
+        End Using
+        Using reader As New FileStream(Path.Combine(app, "b.txt"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.True(ZIP_Save(pkg, Path.Combine(app, "b.txt"), "saved/b.txt"))
+        End Using
+        Assert.Equal("old b", Entry(pkg, "/saved/b.txt"))
+        Dim cwd = Environment.CurrentDirectory
+        Environment.CurrentDirectory = dir
+        Try
+            Assert.True(ZIP_Load(pkg, "up.ini", "/up.ini"))
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
+        Assert.Equal({"ini", "ini"}, {File.ReadAllText(Path.Combine(app, "up.ini")), File.ReadAllText(Path.Combine(dir, "up.ini"))})
+    End Sub
+
+    <Fact>
     Sub APackageWhoseUpXmlIsBrokenIsClosedAgain()
         Dim pkg = Path.Combine(NewDir(), "update.zip")
         Put(pkg, "/up.xml", Text.Encoding.UTF8.GetBytes("<Quatevik_Up><Ops>"))
