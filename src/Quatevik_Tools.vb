@@ -255,7 +255,11 @@ Module Quatevik_Tools
 
     Public Function StrToRtf(ByVal sStr As String) As String
         StrToRtf = ""
-        StrToRtf = Replace(sStr, vbCr, " \line ")
+        ' RTF's own characters are escaped first, before the control words below add backslashes.
+        StrToRtf = Replace(sStr, "\", "\\")
+        StrToRtf = Replace(StrToRtf, "{", "\{")
+        StrToRtf = Replace(StrToRtf, "}", "\}")
+        StrToRtf = Replace(StrToRtf, vbCr, " \line ")
         StrToRtf = Replace(StrToRtf, vbCrLf, " \line ")
         StrToRtf = Replace(StrToRtf, vbTab, " \Tab ")
 
