@@ -131,9 +131,10 @@ Public Class Quatevik_Div
                 xLastYpos = xYpos
             Else
                 ' This limit is the page margin, not the area. With bPageNext, the current line
-                ' and everything after it move to the next page undrawn, and bOk stays True.
+                ' and everything after it move to the next page undrawn, and bOk stays True. A line
+                ' that does not fit even at the area top would never fit, so it is reported instead.
                 If oLineSize.Height + xYpos > nHeight + nY Then
-                    If bPageNext Then
+                    If bPageNext And xYpos > rec.Top Then
                         e.HasMorePages = True
                         sContinu = ""
                         While nCounter < Lines.Length

@@ -62,7 +62,10 @@ Public Class PrintTests
         big.bAutoExtensible = True
         Dim header = Block(100, 40, "not a body")
         header.nClass = DIV_CLASS_Header
-        doc.lst_oDivs.AddRange({left, big, header})
+        ' A single line taller than the page cannot go on to the next page either.
+        Dim tall = Block(200, 700, String.Join(" ", Enumerable.Repeat("word", 3000)))
+        tall.bPageNext = True
+        doc.lst_oDivs.AddRange({left, big, tall, header})
         Dim debug = ""
         Using page As New Bitmap(850, 1100)
             Assert.False(PrintPage(doc, page, debug))
@@ -70,6 +73,6 @@ Public Class PrintTests
         End Using
         Assert.Contains("Left Position too Left", debug)
         Assert.Contains("Text Is Too big", debug)
-        Assert.Equal(3, doc.nCurrentDiv)
+        Assert.Equal(4, doc.nCurrentDiv)
     End Sub
 End Class
