@@ -179,14 +179,18 @@ Namespace Quatevik
                 If sValueType = "" Then Return False
 
                 ' Only primary, unique, foreign and other are translated; any other key text is
-                ' written into the SQL as it stands.
+                ' written into the SQL as it stands. A foreign column references the column of its
+                ' foreign path, or gets no key clause when that column is not found.
                 sKey = oRow.getKeyProperty()
                 If sKey = "primary" Then
                     sKey = "PRIMARY KEY"
                 ElseIf sKey = "unique" Then
                     sKey = "UNIQUE"
                 ElseIf sKey = "foreign" Then
-                    sKey = "FOREIGN KEY"
+                    sKey = ""
+                    If IsSomething(oRow.getOriginalRow()) AndAlso IsSomething(oRow.getOriginalRow().getParentTable()) Then
+                        sKey = "REFERENCES " & oRow.getOriginalRow().getParentTable().getName() & " (" & oRow.getOriginalRow().getName() & ")"
+                    End If
                 ElseIf sKey = "other" Then
                     sKey = ""
                 ElseIf sKey = "" Then

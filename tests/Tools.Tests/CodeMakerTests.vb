@@ -12,7 +12,7 @@ Public Class CodeMakerTests
         Dim dir = NewDir()
         Dim makers As New List(Of Quatevik_DTB_CODE_MAKER) From {
             New Quatevik_DTB_CODE_MAKER_SQL_MySql(), New Quatevik_DTB_CODE_MAKER_SQL_POSTGRE(), New Quatevik_DTB_CODE_MAKER_SQL_SqlServer(),
-            New Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE(), New Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK()}
+            New Quatevik_DTB_CODE_MAKER_SQL_SqlServerCE(), New Quatevik_DTB_CODE_MAKER_VB_NET_QUATEVIK(), New Quatevik_DTB_CODE_MAKER_SQL()}
         Ui.Run(Sub()
                    Using w As New WIN_QUATEVIK_DTB_Code_Maker(makers)
                        w.Show()
@@ -33,6 +33,7 @@ Public Class CodeMakerTests
         Assert.Equal(columns, Dtb.Psql(script(1), "SELECT string_agg(table_name || '.' || column_name, '|' ORDER BY table_name, ordinal_position) FROM information_schema.columns WHERE table_schema = 'public'"))
         Assert.Equal("sales_invoice>shop_customer|shop_customer>shop_person", Dtb.Psql(script(1), "SELECT string_agg(conrelid::regclass || '>' || confrelid::regclass, '|' ORDER BY conrelid::regclass::text) FROM pg_constraint WHERE contype = 'f'"))
         Assert.Contains("CREATE TABLE sales_invoice (", File.ReadAllText(script(2)))
+        Assert.Contains(vbTab & "customer INTEGER REFERENCES shop_customer (id) NOT NULL,", File.ReadAllText(script(5)))
 
         Dim sdf = Path.Combine(dir, "made.sdf")
         Dim engine As New System.Data.SqlServerCe.SqlCeEngine("Data Source='" & sdf & "'")
