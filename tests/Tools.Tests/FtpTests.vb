@@ -55,6 +55,8 @@ Public Class FtpTests
         Assert.Equal(-1L, oFTP.getFileSize("missing.txt"))
         Assert.False(oFTP.ImportFile("missing.txt", Path.Combine(dir, "missing.txt")))
         Assert.False(File.Exists(Path.Combine(dir, "missing.txt")))
+        ' The connection's password goes only with its own requests.
+        Assert.NotEqual("guest", DirectCast(Net.WebRequest.Create(FtpServer.Url).Credentials, Net.NetworkCredential).Password)
     End Sub
 
     <Fact>

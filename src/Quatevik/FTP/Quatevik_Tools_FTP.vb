@@ -267,8 +267,7 @@ Namespace Quatevik.FTP
             oFTP.Method = System.Net.WebRequestMethods.Ftp.GetFileSize
             oFTP.Timeout = If(nTimeOut = 0, System.Threading.Timeout.Infinite, nTimeOut)
             oFTP.UseBinary = True
-            oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").UserName = sUser
-            oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").Password = sPwd
+            oFTP.Credentials = New System.Net.NetworkCredential(sUser, sPwd)
 
             Try
                 ' Every failure maps to -1: a missing file, a refused login, a timeout or a
@@ -309,8 +308,7 @@ Namespace Quatevik.FTP
             oFTP.Method = System.Net.WebRequestMethods.Ftp.ListDirectory
             oFTP.Timeout = If(nTimeOut = 0, System.Threading.Timeout.Infinite, nTimeOut)
             oFTP.UseBinary = True
-            oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").UserName = sUser
-            oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").Password = sPwd
+            oFTP.Credentials = New System.Net.NetworkCredential(sUser, sPwd)
 
             ' Errors from GetResponse are not caught here and reach the caller.
             oFTPResponse = DirectCast(oFTP.GetResponse(), System.Net.FtpWebResponse)
@@ -453,8 +451,7 @@ Namespace Quatevik.FTP
             oFTP.Method = System.Net.WebRequestMethods.Ftp.DownloadFile
             oFTP.Timeout = If(nTimeOut = 0, System.Threading.Timeout.Infinite, nTimeOut)
             oFTP.UseBinary = True
-            oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").UserName = sUser
-            oFTP.Credentials.GetCredential(oFTP.RequestUri(), "basic").Password = sPwd
+            oFTP.Credentials = New System.Net.NetworkCredential(sUser, sPwd)
 
             REM //I hope you understand all of this ^^
             oFTPResponse = DirectCast(oFTP.GetResponse(), System.Net.FtpWebResponse)
