@@ -474,19 +474,22 @@ Public Class FrmOptions
         End If
     End Sub
     Private Sub rb_msg_nl_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_msg_nl.CheckedChanged
-        If rb_msg_nl.Checked Then My.Settings.Culture = "nl"
-        Quatevik.setFlag()
-        Quatevik.setLanguage()
-        If rb_nl.Enabled = False Then
-            Voice = ""
-            My.Settings.Voice = ""
-            Quatevik.txt_voice.Text = frmTalen.Get_Message("LDO-00038", "", "", "", "", "")
-            SetSound("Off")
-        Else
-            Voice = cmb_nl.Text
-            My.Settings.Voice = Init.Voice
-            Quatevik.txt_voice.Text = Init.Voice
-            SetSound("On")
+        If FormisLoading Then Exit Sub
+        If rb_msg_nl.Checked Then
+            My.Settings.Culture = "nl"
+            Quatevik.setFlag()
+            Quatevik.setLanguage()
+            If rb_nl.Enabled = False Then
+                Voice = ""
+                My.Settings.Voice = ""
+                Quatevik.txt_voice.Text = frmTalen.Get_Message("LDO-00038", "", "", "", "", "")
+                SetSound("Off")
+            Else
+                Voice = cmb_nl.Text
+                My.Settings.Voice = Init.Voice
+                Quatevik.txt_voice.Text = Init.Voice
+                SetSound("On")
+            End If
         End If
     End Sub
     ''' <summary>

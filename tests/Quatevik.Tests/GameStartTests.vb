@@ -68,4 +68,22 @@ Public Class GameStartTests
                End Sub)
     End Sub
 
+    <Fact>
+    Sub OpeningTheOptionsKeepsADutchPlayersSpeechSwitchedOff()
+        Ui.Run(Sub()
+                   Dim board = Play.Board()
+                   Dim before = board.txt_voice.Text
+                   Global.My.MySettings.Default.Culture = "nl"
+                   board.txt_voice.Text = "Dutch"
+                   board.chk_speech.Checked = False
+                   Ui.WhenOpen(Of FrmOptions)(Sub(f) f.btn_cancel.PerformClick())
+                   board.pb_menu.ContextMenu.MenuItems(3).PerformClick()
+                   Dim speech = board.chk_speech.Checked
+                   Global.My.MySettings.Default.Culture = "en"
+                   board.txt_voice.Text = before
+                   board.chk_speech.Checked = True
+                   Assert.False(speech)
+               End Sub)
+    End Sub
+
 End Class
