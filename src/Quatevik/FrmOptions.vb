@@ -471,6 +471,7 @@ Public Class FrmOptions
                 Quatevik.txt_voice.Text = Init.Voice
                 SetSound("On")
             End If
+            My.Settings.Save()
         End If
     End Sub
     Private Sub rb_msg_nl_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_msg_nl.CheckedChanged
@@ -490,6 +491,7 @@ Public Class FrmOptions
                 Quatevik.txt_voice.Text = Init.Voice
                 SetSound("On")
             End If
+            My.Settings.Save()
         End If
     End Sub
     ''' <summary>

@@ -86,4 +86,22 @@ Public Class GameStartTests
                End Sub)
     End Sub
 
+    <Fact>
+    Sub OptionsSaveTheMessageLanguageAtOnceAsCancelExpects()
+        Ui.Run(Sub()
+                   Dim board = Play.Board()
+                   Dim saved As New List(Of String)
+                   For Each pick In {"fr", "nl", "en"}
+                       Ui.WhenOpen(Of FrmOptions)(Sub(f)
+                                                      CType(f.Controls.Find("rb_msg_" & pick, True)(0), RadioButton).Checked = True
+                                                      f.btn_cancel.PerformClick()
+                                                  End Sub)
+                       board.pb_menu.ContextMenu.MenuItems(3).PerformClick()
+                       Global.My.MySettings.Default.Reload()
+                       saved.Add(Global.My.MySettings.Default.Culture)
+                   Next
+                   Assert.Equal({"fr", "nl", "en"}, saved)
+               End Sub)
+    End Sub
+
 End Class
