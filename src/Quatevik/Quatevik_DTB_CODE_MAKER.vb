@@ -138,6 +138,7 @@ Namespace Quatevik
 
 
                 Dim nChain As Integer = 0
+                Dim oOriginalRow As Quatevik_DTB_Row = Nothing
                 If IsNothing(oRow) = True Then Return False
                 If IsNothing(oStream) = True Then Return False
 
@@ -188,8 +189,9 @@ Namespace Quatevik
                     sKey = "UNIQUE"
                 ElseIf sKey = "foreign" Then
                     sKey = ""
-                    If IsSomething(oRow.getOriginalRow()) AndAlso IsSomething(oRow.getOriginalRow().getParentTable()) Then
-                        sKey = "REFERENCES " & oRow.getOriginalRow().getParentTable().getName() & " (" & oRow.getOriginalRow().getName() & ")"
+                    oOriginalRow = oRow.getOriginalRow()
+                    If IsSomething(oOriginalRow) AndAlso IsSomething(oOriginalRow.getParentTable()) Then
+                        sKey = "REFERENCES " & oOriginalRow.getParentTable().getName() & " (" & oOriginalRow.getName() & ")"
                     End If
                 ElseIf sKey = "other" Then
                     sKey = ""
