@@ -90,6 +90,7 @@ Public Class GameStartTests
     Sub OptionsSaveTheMessageLanguageAtOnceAsCancelExpects()
         Ui.Run(Sub()
                    Dim board = Play.Board()
+                   Dim before = board.txt_voice.Text
                    Dim saved As New List(Of String)
                    For Each pick In {"fr", "nl", "en"}
                        Ui.WhenOpen(Of FrmOptions)(Sub(f)
@@ -100,6 +101,10 @@ Public Class GameStartTests
                        Global.My.MySettings.Default.Reload()
                        saved.Add(Global.My.MySettings.Default.Culture)
                    Next
+                   Init.Voice = before
+                   Global.My.MySettings.Default.Voice = before
+                   Global.My.MySettings.Default.Save()
+                   board.txt_voice.Text = before
                    Assert.Equal({"fr", "nl", "en"}, saved)
                End Sub)
     End Sub
